@@ -1,0 +1,54 @@
+Partial Class DepoForm
+    Inherits DevExpress.XtraBars.TabForm
+
+    Friend WithEvents GridColumn10 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SimpleButton5 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents PopupMenu1 As DevExpress.XtraBars.PopupMenu
+    Friend WithEvents stokmenu As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents silmenu As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents tumsilmenu As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents kaydetmenu As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents yenilemenu As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SimpleButton6 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents SimpleButton7 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BarButtonItem1 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents TabFormContentContainer1 As DevExpress.XtraBars.TabFormContentContainer
+    Friend WithEvents TabFormControl1 As DevExpress.XtraBars.TabFormControl
+    Friend WithEvents TabFormPage1 As DevExpress.XtraBars.TabFormPage
+    Friend WithEvents TabFormPage2 As DevExpress.XtraBars.TabFormPage
+    Friend WithEvents TabFormContentContainer2 As DevExpress.XtraBars.TabFormContentContainer
+    Friend WithEvents TabFormContentContainer3 As DevExpress.XtraBars.TabFormContentContainer
+    Friend WithEvents TabFormPage3 As DevExpress.XtraBars.TabFormPage
+    Friend WithEvents BarSubItem1 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents user_menu As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents sql_menu As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents tema_menu As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents kapat_menu As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RepositoryItemImageComboBox1 As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents RepositoryItemTextEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents RepositoryItemImageComboBox2 As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents SimpleButton8 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButton9 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents ımageCollection2 As DevExpress.Utils.ImageCollection
+    Friend WithEvents SimpleButton10 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButton11 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BarButtonItem2 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents PopupMenu2 As DevExpress.XtraBars.PopupMenu
+    Friend WithEvents girisonaymenu As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents cikisonaymenu As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem5 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem6 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents PopupMenu3 As DevExpress.XtraBars.PopupMenu
+    Friend WithEvents BarButtonItem3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SimpleButton12 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents GridControl2 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView3 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents GridColumn14 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn31 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn32 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn33 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn34 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents GridColumn35 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemImageComboBox6 As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+End Class
