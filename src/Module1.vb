@@ -4,8 +4,6 @@ Imports System.IO
 Module Module1
 
     Public lg As UnityObjects.UnityApplication
-    Public Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationname As String, ByVal lpKeyname As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
-    Public Declare Auto Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileString" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Public arabulsql As String
     Public arabulsql2 As String
     Public arabulsqltip As String
@@ -599,8 +597,7 @@ Module Module1
         End Try
     End Function
     ''' <summary>
-    ''' Goes through the ANSI entry point, while ReadINI uses the Auto declaration. Errors are
-    ''' swallowed.
+    ''' Errors are swallowed.
     ''' </summary>
     Public Sub WriteINI(ByVal iSection As String, ByVal iKeyName As String, ByVal iNewString As String, ByVal iFileName As String)
         Try
