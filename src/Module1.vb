@@ -533,7 +533,7 @@ Module Module1
             ' ignores the date.
             If onoff <> "1" Then
                 If doviztablosecimi = "0" Then
-                    maincmd.Connection = maincon
+                    maincmd.Connection = con
                     ' The date is written into the SQL text with the current culture's date
                     ' format.
                     maincmd.CommandText = "SELECT * FROM L_DAILYEXCHANGES WHERE CRTYPE='" & sqltirnak(dovizturno) & "' AND EDATE='" & tarih.Date & "'"
@@ -547,7 +547,7 @@ Module Module1
                     Loop
                     mainrs.Close()
                 ElseIf doviztablosecimi = "1" Then
-                    maincmd.Connection = maincon
+                    maincmd.Connection = con
                     ' The firm number is padded to three digits, so firm 5 reads LG_EXCHANGE_005.
                     maincmd.CommandText = "SELECT * FROM LG_EXCHANGE_" & firmasec.ToString("000") & " WHERE CRTYPE='" & sqltirnak(dovizturno) & "' AND EDATE='" & tarih.Date & "'"
                     mainrs = maincmd.ExecuteReader

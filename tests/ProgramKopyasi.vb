@@ -17,6 +17,29 @@ Public Class ProgramKopyasi
         Next
     End Sub
 
+    ''' <summary>Points the copy's control server at a free port of this machine.</summary>
+    Public Function KontrolPortuAyarla() As Integer
+        Dim dinleyici As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        dinleyici.Start()
+        Dim port = CType(dinleyici.LocalEndpoint, Net.IPEndPoint).Port
+        dinleyici.Stop()
+        WriteINI("controlserver", "port", port.ToString(), Path.Combine(Klasor, "DepoSetting.ini"))
+        Return port
+    End Function
+
+    Public Function Dinliyor(port As Integer) As Boolean
+        For i = 1 To 40
+            Try
+                Using istemci As New Net.Sockets.TcpClient("127.0.0.1", port)
+                    Return True
+                End Using
+            Catch
+                Threading.Thread.Sleep(250)
+            End Try
+        Next
+        Return False
+    End Function
+
     Public Function Baslat(Optional komutSatiri As String = "") As Process
         Dim bilgi As New ProcessStartInfo("mono", """" & Path.Combine(Klasor, "LogoDepoYonetim.exe") & """ " & komutSatiri) With {
             .UseShellExecute = False, .WorkingDirectory = Klasor, .RedirectStandardOutput = True, .RedirectStandardError = True}
