@@ -203,6 +203,13 @@ Namespace SqlServerStandIn
                     While i < sql.Length AndAlso sql(i) <> vbLf : i += 1 : End While
                     Continue While
                 End If
+                ' T-SQL needs no semicolons: CREATE/ALTER/INSERT starting a line at depth 0 starts a statement
+                If depth <= 0 AndAlso Char.IsLetter(c) Then
+                    Dim cur = sb.ToString(), nl = cur.LastIndexOf(vbLf)
+                    If nl >= 0 AndAlso cur.Substring(nl).Trim() = "" AndAlso cur.Trim() <> "" AndAlso Regex.IsMatch(sql.Substring(i, Math.Min(7, sql.Length - i)), "^(CREATE|ALTER|INSERT)\b", RegexOptions.IgnoreCase) Then
+                        l.Add(cur) : sb.Clear()
+                    End If
+                End If
                 If c = "("c Then depth += 1
                 If c = ")"c Then depth -= 1
                 If c = ";"c AndAlso depth <= 0 Then

@@ -251,7 +251,6 @@ Namespace SqlServerStandIn
         End Sub
 
         Private Sub Login(msg As Byte(), w As W)
-            Dim r As New R(msg)
             Dim f = Function(off As Integer) As String
                         Dim o = BitConverter.ToUInt16(msg, off), l = BitConverter.ToUInt16(msg, off + 2)
                         Return Encoding.Unicode.GetString(msg, o, l * 2)
