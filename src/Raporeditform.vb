@@ -53,6 +53,8 @@ Partial Public Class raporeditform
     Friend WithEvents BarButtonItem6 As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Dim REPNAME As String = ""
+    Dim REPTYPE As String = ""
 
     Private Sub raporeditform_Closed(sender As System.Object, e As System.EventArgs)
 
@@ -62,7 +64,7 @@ Partial Public Class raporeditform
 
     End Sub
 
-    Private Sub raporeditform_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub raporeditform_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' These commands are hidden before raporac opens a report, so the first design already
         ' appears without them.
         ReportDesigner1.SetCommandVisibility(CType(1, ReportCommand), CommandVisibility.None)
@@ -158,6 +160,78 @@ Partial Public Class raporeditform
         ' The panel's report state is set before raporkaydet runs.
         raporkaydet()
 
+    End Sub
+
+    ''' <summary>
+    ''' Saves the open design. A new one (empty yazdirraporidedit) is inserted under REPNAME, asked
+    ''' for when empty, and its new ID is kept so later saves update it; an opened one is updated.
+    ''' </summary>
+    Public Sub raporkaydet()
+        Dim ms As New MemoryStream
+        ReportDesigner1.ActiveDesignPanel.Report.SaveLayout(ms)
+        rcmd.Connection = rcon
+        rcmd.Parameters.Clear()
+        If yazdirraporidedit = "" Then
+            If REPNAME = "" Then REPNAME = InputBox("Tasarım Adı", "Kaydet")
+            If REPNAME = "" Then Exit Sub
+            rcmd.CommandText = "INSERT INTO REPORTDESIGN (REPNAME,REPTYPE,REPDATA) VALUES(@REPNAME,@REPTYPE,@REPDATA); SELECT SCOPE_IDENTITY() AS SCOPE_ID_COLUMN"
+            rcmd.Parameters.AddWithValue("@REPNAME", REPNAME)
+            rcmd.Parameters.AddWithValue("@REPTYPE", REPTYPE)
+            rcmd.Parameters.AddWithValue("@REPDATA", ms.ToArray)
+            rrs = rcmd.ExecuteReader
+            Do While rrs.Read
+                yazdirraporidedit = rrs("SCOPE_ID_COLUMN").ToString
+            Loop
+            rrs.Close()
+        Else
+            rcmd.CommandText = "UPDATE REPORTDESIGN SET REPDATA=@REPDATA WHERE ID=@ID"
+            rcmd.Parameters.AddWithValue("@REPDATA", ms.ToArray)
+            rcmd.Parameters.AddWithValue("@ID", yazdirraporidedit)
+            rcmd.ExecuteNonQuery()
+        End If
+        rcmd.Parameters.Clear()
+    End Sub
+
+    Private Sub BarButtonItem3_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem3.ItemClick
+        ' Save as: the design is inserted under the new name and stays open as that new design.
+        Raporfarklikaydetadi = InputBox("Yeni Tasarım Adı", "Farklı Kaydet", REPNAME)
+        If Raporfarklikaydetadi = "" Then Exit Sub
+        REPNAME = Raporfarklikaydetadi
+        yazdirraporidedit = ""
+        Me.ReportDesigner1.ActiveDesignPanel.ReportState = CType(0, DevExpress.XtraReports.UserDesigner.ReportState)
+        raporkaydet()
+    End Sub
+
+    Private Sub BarButtonItem4_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem4.ItemClick
+        Raporfiletip = "Rapor Tasarımı (*.rtd)|*.rtd"
+        SaveFileDialog1.Filter = Raporfiletip
+        SaveFileDialog1.FileName = REPNAME
+        If SaveFileDialog1.ShowDialog <> DialogResult.OK Then Exit Sub
+        rapordosyaadi = SaveFileDialog1.FileName
+        rapordosyaadifilename = Path.GetFileName(rapordosyaadi)
+        Using dosya As New FileStream(rapordosyaadi, FileMode.Create)
+            ReportDesigner1.ActiveDesignPanel.Report.SaveLayout(dosya)
+        End Using
+        DevExpress.XtraEditors.XtraMessageBox.Show("Tasarım " & rapordosyaadifilename & " Dosyasına Aktarıldı.", "Bilgi", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Sub BarButtonItem5_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem5.ItemClick
+        Raporacfiletip = "Rapor Tasarımı (*.rtd)|*.rtd|Tüm Dosyalar (*.*)|*.*"
+        OpenFileDialog1.Filter = Raporacfiletip
+        If OpenFileDialog1.ShowDialog <> DialogResult.OK Then Exit Sub
+        rapordosyaadi = OpenFileDialog1.FileName
+        ' The imported layout replaces the open one; saving then writes it to this design.
+        Dim xtrep As XtraReport = New XtraReport
+        xtrep.DataSource = New Rapordata
+        Using dosya As New FileStream(rapordosyaadi, FileMode.Open)
+            xtrep.LoadLayout(dosya)
+        End Using
+        xtrep.DisplayName = ReportDesigner1.ActiveDesignPanel.Report.DisplayName
+        ReportDesigner1.ActiveDesignPanel.OpenReport(xtrep)
+    End Sub
+
+    Private Sub BarButtonItem6_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem6.ItemClick
+        Me.Close()
     End Sub
 
 

@@ -41,6 +41,7 @@ Public Class kulgiris
         End If
         girisyapildi = True
         Me.Hide()
+        DepoForm.Show()
     End Sub
 
     Private Sub SimpleButton2_Click(sender As Object, e As EventArgs) Handles SimpleButton2.Click

@@ -45,6 +45,7 @@ Public Class malfisi
             SimpleButton2.Enabled = False
             SimpleButton4.Enabled = False
             SimpleButton17.Enabled = False
+            SimpleButton5.Enabled = False
             GroupBox2.Enabled = False
             GroupBox2.Enabled = False
             tarih.Enabled = False
@@ -177,6 +178,7 @@ Public Class malfisi
         fisno.Text = fisnot
         Dim CariCode As String = ""
         Dim CariUnvani As String = ""
+        Dim fisambar As String = ""
         If degistirref = 0 Then Exit Sub
         data1.Rows.Clear()
         rcmd.Connection = rcon
@@ -189,11 +191,13 @@ Public Class malfisi
             crkod.Text = rrs("CARIKODU").ToString
             unvan.Text = rrs("UNVAN").ToString
             girisisyr.Text = rrs("ISYERI").ToString
-            girisambar.Text = rrs("AMBAR").ToString
+            fisambar = rrs("AMBAR").ToString
             ack.Text = rrs("ACK").ToString
             tarih.EditValue = rrs("TARIH").ToString
         End While
         rrs.Close()
+        girisambar_yukleme()
+        girisambar.Text = fisambar
 
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT * FROM KMKTRANS WHERE FISREF='" & degistirref & "'"
@@ -342,6 +346,7 @@ Public Class malfisi
             rcmd.Connection = rcon
             rcmd.CommandText = "UPDATE KMKTRANS SET MIKTAR='" & rakamvn(miktar1) & "',TUTAR='" & rakamvn(tutarx) & "'  WHERE ID='" & idref & "'"
             rcmd.ExecuteNonQuery()
+            view.SetRowCellValue(view.FocusedRowHandle, "TUTAR", tutarx)
         End If
         If view.FocusedColumn.FieldName = "FIYAT" Then
             Dim miktar1 As Double = CDbl(view.GetRowCellValue(view.FocusedRowHandle, "MIKTAR"))
@@ -352,6 +357,7 @@ Public Class malfisi
             rcmd.Connection = rcon
             rcmd.CommandText = "UPDATE KMKTRANS SET FIYAT='" & rakamvn(fiyat1) & "',TUTAR='" & rakamvn(tutarx) & "'  WHERE ID='" & idref & "'"
             rcmd.ExecuteNonQuery()
+            view.SetRowCellValue(view.FocusedRowHandle, "TUTAR", tutarx)
         End If
         If view.FocusedColumn.FieldName = "BIRIM" Then
             Dim idref As Double = CDbl(view.GetRowCellValue(view.FocusedRowHandle, "ID"))
@@ -403,7 +409,6 @@ Public Class malfisi
                 End If
 
             End If
-            yukle()
         End If
     End Sub
     Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles SimpleButton1.Click
@@ -533,6 +538,7 @@ Public Class malfisi
         FROM " & sorgufirmalıdonemlı & "_ORFICHE ORFIS WITH(NOLOCK) 
         LEFT OUTER JOIN " & sorgufirmalı & "_CLCARD CARIKARD WITH(NOLOCK) ON (ORFIS.CLIENTREF = CARIKARD.LOGICALREF) 
         WHERE CARIKARD.CARDTYPE <> '22' AND ORFIS.LOGICALREF = '" & alimsiparisref & "'"
+        Dim sipambar As Integer = -1
         rs = cmd.ExecuteReader
         While rs.Read
             For l1 As Integer = 0 To girisisyr.Properties.Items.Count - 1
@@ -541,18 +547,20 @@ Public Class malfisi
                     girisisyr.SelectedIndex = l1
                 End If
             Next
-            For l2 As Integer = 0 To girisambar.Properties.Items.Count - 1
-                Dim ambar As Integer = CInt(Split(girisambar.Properties.Items(l2), ",")(0))
-                If ambar = rs("AMBAR") Then
-                    girisambar.SelectedIndex = l2
-                End If
-            Next
+            sipambar = rs("AMBAR")
             bno.Text = rs("BELGENO")
             crkod.Tag = rs("CARIREF")
             crkod.Text = rs("CARIKODU")
             unvan.Text = rs("UNVAN")
         End While
         rs.Close()
+        girisambar_yukleme()
+        For l2 As Integer = 0 To girisambar.Properties.Items.Count - 1
+            Dim ambar As Integer = CInt(Split(girisambar.Properties.Items(l2), ",")(0))
+            If ambar = sipambar Then
+                girisambar.SelectedIndex = l2
+            End If
+        Next
 
         Dim data3 As New DataTable
         data3.Columns.Clear()
@@ -649,7 +657,7 @@ Public Class malfisi
                 data1.Rows.Add(dr)
 
                 rcmd.Connection = rcon
-                rcmd.CommandText = "INSERT INTO KMKTRANS VALUES('" & rs("LOGICALREF").ToString & "','" & sqltirnak(rs("CODE").ToString) & "','" & sqltirnak(rs("NAME").ToString) & "','" & sqltirnak(rs("BIRIM").ToString) & "','" & data3.Rows(m1)("UOMREF") & "','" & data3.Rows(m1)("USREF") & "','" & rakamvn(SipMiktar) & "','" & rakamvn(SipFiyat) & "','" & rakamvn(SipTutar) & "','" & rakamvn(data3.Rows(m1)("VAT")) & "','" & degistirref & "','" & rs("TRACKTYPE").ToString & "','" & sqltirnak(rs("BARCODE").ToString) & "','" & sesref & "'); SELECT SCOPE_IDENTITY() AS SCOPE_ID_COLUMN"
+                rcmd.CommandText = "INSERT INTO KMKTRANS VALUES('" & rs("LOGICALREF").ToString & "','" & sqltirnak(rs("CODE").ToString) & "','" & sqltirnak(rs("NAME").ToString) & "','" & sqltirnak(rs("BIRIM").ToString) & "','" & data3.Rows(m1)("UOMREF") & "','" & data3.Rows(m1)("USREF") & "','" & rakamvn(SipMiktar) & "','" & rakamvn(SipFiyat) & "','" & rakamvn(SipTutar) & "','" & rakamvn(data3.Rows(m1)("VAT")) & "','" & degistirref & "','" & rs("TRACKTYPE").ToString & "','" & sqltirnak(rs("BARCODE").ToString) & "','" & sesref & "',''); SELECT SCOPE_IDENTITY() AS SCOPE_ID_COLUMN"
                 rrs = rcmd.ExecuteReader
                 While rrs.Read
                     dr("ID") = rrs("SCOPE_ID_COLUMN").ToString

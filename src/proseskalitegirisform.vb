@@ -622,6 +622,7 @@ Public Class proseskalitegirisform
                 tx.Commit()
                 KaydedildiMi = True
                 DevExpress.XtraEditors.XtraMessageBox.Show("Bilgiler başarı ile kaydedildi")
+                DialogResult = DialogResult.OK
             Catch ex As Exception
                 tx.Rollback()
                 DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, "Hata", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -231,6 +231,55 @@ Module sqlservermodul
         Catch
 
         End Try
+        Try
+            rcmd.Connection = rcon
+            rcmd.CommandText = My.Resources.Resources.PROSESKALITEFORM
+            rcmd.ExecuteNonQuery()
+        Catch
+
+        End Try
+        Try
+            rcmd.Connection = rcon
+            rcmd.CommandText = My.Resources.Resources.PROSESKALITEFORMALAN
+            rcmd.ExecuteNonQuery()
+        Catch
+
+        End Try
+        Try
+            rcmd.Connection = rcon
+            rcmd.CommandText = My.Resources.Resources.PROSESKALITEFORMALANSECENEK
+            rcmd.ExecuteNonQuery()
+        Catch
+
+        End Try
+        Try
+            rcmd.Connection = rcon
+            rcmd.CommandText = My.Resources.Resources.PROSESKALITEFORMDEGER
+            rcmd.ExecuteNonQuery()
+        Catch
+
+        End Try
+        Try
+            rcmd.Connection = rcon
+            rcmd.CommandText = My.Resources.Resources.PROSESKALITEFORMFOTOGRAF
+            rcmd.ExecuteNonQuery()
+        Catch
+
+        End Try
+        Try
+            rcmd.Connection = rcon
+            rcmd.CommandText = My.Resources.Resources.PROSESKALITEFORMKAYDI
+            rcmd.ExecuteNonQuery()
+        Catch
+
+        End Try
+        Try
+            rcmd.Connection = rcon
+            rcmd.CommandText = My.Resources.Resources.URETIM
+            rcmd.ExecuteNonQuery()
+        Catch
+
+        End Try
     End Sub
     Public Function rstveritabanibul() As Boolean
         rstveritabanibul = False

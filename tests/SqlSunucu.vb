@@ -31,6 +31,10 @@ Public Class SqlSunucu
         SqlSifre = sifre
         firmasec = 1
         donemsec = 1
+        Rstfirma = "1"
+        sorgufirmalı = "LG_001"
+        sorgufirmalıdonemlı = "LG_001_01"
+        sorgufirmalıdonemlıwiev = "LV_001_01"
     End Sub
 
     Public Function Oku(database As String, sql As String) As DataTable

@@ -191,6 +191,42 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property PROSESKALITEFORM() As String
+            Get
+                Return ResourceManager.GetString("PROSESKALITEFORM", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property PROSESKALITEFORMALAN() As String
+            Get
+                Return ResourceManager.GetString("PROSESKALITEFORMALAN", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property PROSESKALITEFORMALANSECENEK() As String
+            Get
+                Return ResourceManager.GetString("PROSESKALITEFORMALANSECENEK", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property PROSESKALITEFORMDEGER() As String
+            Get
+                Return ResourceManager.GetString("PROSESKALITEFORMDEGER", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property PROSESKALITEFORMFOTOGRAF() As String
+            Get
+                Return ResourceManager.GetString("PROSESKALITEFORMFOTOGRAF", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property PROSESKALITEFORMKAYDI() As String
+            Get
+                Return ResourceManager.GetString("PROSESKALITEFORMKAYDI", resourceCulture)
+            End Get
+        End Property
+
         '''<summary>
         '''  Looks up a localized System.Drawing.Bitmap similar to (Bitmap).
         '''</summary>
@@ -236,6 +272,12 @@ Namespace My.Resources
         Friend ReadOnly Property tirnak() As String
             Get
                 Return ResourceManager.GetString("tirnak", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property URETIM() As String
+            Get
+                Return ResourceManager.GetString("URETIM", resourceCulture)
             End Get
         End Property
     End Module
