@@ -322,6 +322,16 @@ Partial Public Class DepoForm
         RstConServisControlClose()
     End Sub
 
+    Private Sub tema_menu_ItemClick(sender As Object, e As ItemClickEventArgs) Handles tema_menu.ItemClick
+        temalar.ShowDialog()
+        temalar.Dispose()
+    End Sub
+    Private Sub malkabultasarimmenu_ItemClick(sender As Object, e As ItemClickEventArgs) Handles malkabultasarimmenu.ItemClick
+        yazdiractipi = "edit"
+        tasarimlisteform.ShowDialog()
+        tasarimlisteform.Dispose()
+    End Sub
+
     Sub teslimalanyukle()
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT * FROM DEPOUSER"

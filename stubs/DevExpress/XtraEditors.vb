@@ -388,6 +388,7 @@ Namespace DevExpress.XtraEditors
                 seciliyor = True
                 Kutu.SelectedItem = Properties.Items.FirstOrDefault(Function(i) AyniDeger(i.Value, value))
                 seciliyor = False
+                DegerDegisti()
             End Set
         End Property
         Friend Overrides Sub OzellikleriUygula()
