@@ -59,5 +59,9 @@ Public Class ProgramKopyasi
             Catch
             End Try
         Next
+        Try
+            Directory.Delete(Klasor, True)
+        Catch
+        End Try
     End Sub
 End Class
