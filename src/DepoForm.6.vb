@@ -124,9 +124,10 @@ Partial Public Class DepoForm
             fisgerialmenu.Enabled = 0
         End If
 
-        ' objcek=1 in DepoSetting.ini overrides the ONAY-based choice above.
+        ' Without objcek=1 in DepoSetting.ini nothing went through the control service, so there is
+        ' nothing to take back.
         Dim readver As String = ReadINI("controlserver", "objcek", Application.StartupPath + "\DepoSetting.ini")
-        If readver = "1" Then
+        If readver <> "1" Then
             fisislemenu.Enabled = True
             fisgerialmenu.Enabled = False
         End If

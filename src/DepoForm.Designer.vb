@@ -309,6 +309,10 @@ Partial Class DepoForm
         CType(Me.ımageCollection1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ımageCollection2, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ımageCollection3, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.TabFormContentContainer1.SuspendLayout()
+        Me.TabFormContentContainer2.SuspendLayout()
+        Me.TabFormContentContainer3.SuspendLayout()
+        Me.TabFormContentContainer4.SuspendLayout()
         Me.SuspendLayout()
         '
         'BarManager1
@@ -1527,6 +1531,7 @@ Partial Class DepoForm
         Me.TabFormContentContainer1.Controls.Add(Me.GridControl1)
         Me.TabFormContentContainer1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TabFormContentContainer1.Name = "TabFormContentContainer1"
+        Me.TabFormContentContainer1.Size = New System.Drawing.Size(1270, 620)
         Me.TabFormPage1.ContentContainer = Me.TabFormContentContainer1
         Me.TabFormPage1.Name = "TabFormPage1"
         Me.TabFormPage1.Text = "Depo Transfer"
@@ -1541,6 +1546,7 @@ Partial Class DepoForm
         Me.TabFormContentContainer2.Controls.Add(Me.GridControl2)
         Me.TabFormContentContainer2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TabFormContentContainer2.Name = "TabFormContentContainer2"
+        Me.TabFormContentContainer2.Size = New System.Drawing.Size(1270, 620)
         Me.TabFormPage2.ContentContainer = Me.TabFormContentContainer2
         Me.TabFormPage2.Name = "TabFormPage2"
         Me.TabFormPage2.Text = "Onay Bekleyenler"
@@ -1551,6 +1557,7 @@ Partial Class DepoForm
         Me.TabFormContentContainer3.Controls.Add(Me.GridControl3)
         Me.TabFormContentContainer3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TabFormContentContainer3.Name = "TabFormContentContainer3"
+        Me.TabFormContentContainer3.Size = New System.Drawing.Size(1270, 620)
         Me.TabFormPage3.ContentContainer = Me.TabFormContentContainer3
         Me.TabFormPage3.Name = "TabFormPage3"
         Me.TabFormPage3.Text = "Transfer Listesi"
@@ -1565,6 +1572,7 @@ Partial Class DepoForm
         Me.TabFormContentContainer4.Controls.Add(Me.GridControl4)
         Me.TabFormContentContainer4.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TabFormContentContainer4.Name = "TabFormContentContainer4"
+        Me.TabFormContentContainer4.Size = New System.Drawing.Size(1270, 620)
         Me.TabFormPage4.ContentContainer = Me.TabFormContentContainer4
         Me.TabFormPage4.Name = "TabFormPage4"
         Me.TabFormPage4.Text = "Mal Kabul"
@@ -1622,6 +1630,10 @@ Partial Class DepoForm
         CType(Me.ımageCollection1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ımageCollection2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ımageCollection3, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.TabFormContentContainer1.ResumeLayout(False)
+        Me.TabFormContentContainer2.ResumeLayout(False)
+        Me.TabFormContentContainer3.ResumeLayout(False)
+        Me.TabFormContentContainer4.ResumeLayout(False)
         Me.ResumeLayout(False)
     End Sub
 End Class

@@ -21,6 +21,10 @@ Namespace SqlServerStandIn
         Private Shared NextTran As Long
         Public DbName As String
 
+        Shared Sub New()
+            SqliteFunction.RegisterFunction(GetType(SqlReplace))
+        End Sub
+
         Sub New(dir As String)
             Me.Dir = dir
         End Sub
@@ -573,5 +577,16 @@ Namespace SqlServerStandIn
                     w.B.Write(0)
             End Select
         End Sub
+    End Class
+
+    ' REPLACE turns a number into text as SQL Server does (2 gives "2", not SQLite's "2.0").
+    <SqliteFunction(Name:="REPLACE", Arguments:=3, FuncType:=FunctionType.Scalar)>
+    Friend Class SqlReplace
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(args As Object()) As Object
+            If args.Any(Function(a) a Is Nothing OrElse IsDBNull(a)) Then Return DBNull.Value
+            Dim metin = If(TypeOf args(0) Is Double, CDbl(args(0)).ToString("G6", CultureInfo.InvariantCulture), Convert.ToString(args(0), CultureInfo.InvariantCulture))
+            Return If(CStr(args(1)) = "", metin, metin.Replace(CStr(args(1)), Convert.ToString(args(2), CultureInfo.InvariantCulture)))
+        End Function
     End Class
 End Namespace
