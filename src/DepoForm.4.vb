@@ -368,6 +368,7 @@ Partial Public Class DepoForm
             If carikodu <> "" Then
                 crkod.Text = carikodu
                 unvan.Text = cariunvani
+                crkod.Tag = carirefi
             End If
         End If
     End Sub
@@ -389,7 +390,7 @@ Partial Public Class DepoForm
             If carikodu <> "" Then
                 crkod.Text = carikodu
                 unvan.Text = cariunvani
-                ' The Tag holds the customer reference. It is set only on this path.
+                ' The Tag holds the customer reference.
                 crkod.Tag = carirefi
             End If
         End If
@@ -402,6 +403,7 @@ Partial Public Class DepoForm
             If carikodu <> "" Then
                 crkod.Text = carikodu
                 unvan.Text = cariunvani
+                crkod.Tag = carirefi
             End If
         End If
     End Sub
@@ -411,12 +413,14 @@ Partial Public Class DepoForm
         If e.Button.Index = 1 Then
             crkod.Text = ""
             unvan.Text = ""
+            crkod.Tag = ""
         Else
             cariform.ShowDialog()
             cariform.Dispose()
             If carikodu <> "" Then
                 crkod.Text = carikodu
                 unvan.Text = cariunvani
+                crkod.Tag = carirefi
             End If
         End If
     End Sub

@@ -52,7 +52,7 @@ Module LogoFisiModul
         itemss.Columns.Add("UNITSETREF", System.Type.GetType("System.String")).DefaultValue = "0"
         itemss.Columns.Add("TRACKTYPE", System.Type.GetType("System.String")).DefaultValue = "0"
         rcmd.Connection = rcon
-        rcmd.CommandText = "Select ITEM.ITEMREF As LOGICALREF, ITEM.CODE As CODE, ITEM.NAME As NAME, ITEM.BIRIM As BIRIM, ITEM.BIRIMREF As BIRIMREF, ISNULL(ITEM.BSETREF,'0') AS UNITSETREF, ITEM.ID AS ID, ISNULL(REPLACE(ITEM.MIKTAR,',','.'),'1') AS MIKTAR, ITEM.TRACKTYPE AS TRACKTYPE FROM DEPOTRANS ITEM WHERE ITEM.FISREF='" & id & "'"
+        rcmd.CommandText = "Select ITEM.ITEMREF As LOGICALREF, ITEM.CODE As CODE, ITEM.NAME As NAME, ITEM.BIRIM As BIRIM, ITEM.BIRIMREF As BIRIMREF, ISNULL(ITEM.BSETREF,'0') AS UNITSETREF, ITEM.ID AS ID, ISNULL(ITEM.MIKTAR,'1') AS MIKTAR, ITEM.TRACKTYPE AS TRACKTYPE FROM DEPOTRANS ITEM WHERE ITEM.FISREF='" & id & "'"
         rs = rcmd.ExecuteReader
         itemss.Load(rs)
         rs.Close()
@@ -653,7 +653,7 @@ Module LogoFisiModul
             'Logo Kendi Yaptığın Satılan Kalemleri Stok Düşmüş Şekle Çevriyor
             cmd.Connection = con
             cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR FROM " & sorgufirmalıdonemlı & "_SLTRANS TRANS With(NOLOCK) WHERE (TRANS.ITEMREF = '" & pridsrfcld(satysts).ToString & "') " & _
-                              "AND (TRANS.SLTYPE = 1) AND (TRANS.CANCELLED = 0) AND (TRANS.LPRODSTAT = 0) " & _
+                              "AND (TRANS.SLTYPE IN (1,2)) AND (TRANS.CANCELLED = 0) AND (TRANS.LPRODSTAT = 0) " & _
                               "AND (TRANS.INVENNO = '" & CInt(Split(xscyrm, ",")(0)) & "') " & _
                               "AND (TRANS.EXIMFCTYPE IN ( 0 , 4 , 7 )) AND (TRANS.STATUS = 0) " & _
                               "AND (TRANS.DATE_ <= '" & System.DateTime.Now.Date & "') AND (TRANS.IOCODE IN (1,2))"
@@ -1200,7 +1200,7 @@ Module LogoFisiModul
                 writer.WriteElementString("SOURCEINDEX", CInt(Split(xsglmtll, ",")(0)))
                 writer.WriteElementString("SOURCECOSTGRP", CInt(Split(xsglmtll, ",")(0)))
                 writer.WriteElementString("QUANTITY", rakamvn(ssmktar))
-                writer.WriteElementString("PRICE", itemss.Rows(ksmlclr)("FIYAT"))
+                writer.WriteElementString("PRICE", rakamvn(itemss.Rows(ksmlclr)("FIYAT")))
                 writer.WriteElementString("UNIT_CODE", itemss.Rows(ksmlclr)("BIRIM"))
                 writer.WriteElementString("UNIT_CONV1", rakamvn(srspmktar))
                 writer.WriteElementString("UNIT_CONV2", rakamvn(srpmiktar))
@@ -1220,14 +1220,14 @@ Module LogoFisiModul
                     writer.WriteStartElement("SERIAL_LOT_TRN")
                     writer.WriteElementString("SOURCE_MT_REFERENCE", "0")
                     writer.WriteElementString("SOURCE_SLT_REFERENCE", "0")
-                    writer.WriteElementString("SOURCE_QUANTITY", rakamvn(ssmktar))
+                    writer.WriteElementString("SOURCE_QUANTITY", rakamvn(rs("MIKTAR")))
                     writer.WriteElementString("IOCODE", "1")
                     writer.WriteElementString("SOURCE_WH", CInt(Split(xsglmtll, ",")(0)))
                     writer.WriteElementString("SL_TYPE", rs("TIP"))
                     writer.WriteElementString("SL_CODE", rs("SERILOT"))
-                    writer.WriteElementString("MU_QUANTITY", rakamvn(ssmktar))
+                    writer.WriteElementString("MU_QUANTITY", rakamvn(rs("MIKTAR")))
                     writer.WriteElementString("UNIT_CODE", itemss.Rows(ksmlclr)("BIRIM"))
-                    writer.WriteElementString("QUANTITY", rakamvn(ssmktar))
+                    writer.WriteElementString("QUANTITY", rakamvn(rs("MIKTAR")))
                     writer.WriteElementString("UNIT_CONV1", rakamvn(srspmktar))
                     writer.WriteElementString("UNIT_CONV2", rakamvn(srpmiktar))
                     writer.WriteElementString("DATE_EXPIRED", Format(dzngdri.Day, "00") & "." & Format(dzngdri.Month, "00") & "." & dzngdri.Year)

@@ -41,7 +41,7 @@ Public Class AyarlarTests
 
     <Fact>
     Public Sub ListeYaziTipiAcilistaOkunur()
-        Dim klasor = Path.Combine(Application.StartupPath, "liste")
+        Dim klasor = Path.Combine(Application.StartupPath, "Liste")
         Directory.CreateDirectory(klasor)
         WriteINI("DepoTransfer", "Value", New Drawing.FontConverter().ConvertToString(New Drawing.Font("DejaVu Sans", 14)), Path.Combine(klasor, "DepoTransfer_Font.ini"))
         Using form As New DepoForm

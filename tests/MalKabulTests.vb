@@ -174,6 +174,10 @@ Public Class MalKabulTests
     <Fact>
     Public Sub OnaylanirVeGeriAlinir()
         Dim id = FisKaydet()
+        Using komut As New SqlCommand("UPDATE KMKTRANS SET MIKTAR=40, FIYAT=12.5 WHERE CODE='M003'; UPDATE DEPOSERILOT SET MIKTAR=25; " &
+                                      "INSERT INTO DEPOSERILOT (DTRANSREF, SLTRANSREF, SLREF, SERILOT, TIP, MIKTAR, PLACE, EXPDATE) SELECT DTRANSREF, SLTRANSREF, SLREF, 'LOT-IKI', TIP, 15, PLACE, EXPDATE FROM DEPOSERILOT", rcon)
+            komut.ExecuteNonQuery()
+        End Using
         Using program As New ProgramKopyasi, form = Pencere()
             Dim port = program.KontrolPortuAyarla()
             Process.Start("mono", """" & Path.Combine(program.Klasor, "RstConServis", "RstConServis.exe") & """ start")
@@ -195,7 +199,9 @@ Public Class MalKabulTests
                 Assert.Contains("<CODE>LOT-YENI</CODE>", File.ReadAllText(Path.Combine(veri, dosyalar(0))))
                 Dim irsaliye = File.ReadAllText(Path.Combine(veri, dosyalar(1)))
                 Assert.Contains("<MASTER_CODE>M003</MASTER_CODE>", irsaliye)
-                Assert.Contains("<SL_CODE>LOT-YENI</SL_CODE>", irsaliye)
+                Dim satir = Xml.Linq.XDocument.Parse(irsaliye).Descendants("TRANSACTION").Single(Function(t) t.Element("MASTER_CODE").Value = "M003")
+                Assert.Equal({"40", "12.5"}, {satir.Element("QUANTITY").Value, satir.Element("PRICE").Value})
+                Assert.Equal({"LOT-YENI 25 25 25", "LOT-IKI 15 15 15"}, satir.Descendants("SERIAL_LOT_TRN").Select(Function(t) String.Join(" ", {"SL_CODE", "SOURCE_QUANTITY", "MU_QUANTITY", "QUANTITY"}.Select(Function(a) t.Element(a).Value))))
                 Dim fis = Oku("SELECT DRM, LFREF FROM KMKFIS WHERE ID=" & id).Rows(0)
                 Assert.Equal({"1", dosyalar(1).Split("."c)(0)}, {fis("DRM").ToString, fis("LFREF").ToString})
                 Assert.Equal("1", form.GridView6.GetRowCellValue(form.GridView6.FocusedRowHandle, "DRM"))

@@ -42,14 +42,16 @@ Public Class OnayTests
         Return id
     End Function
 
-    ''' <summary>A transfer from 000 MERKEZ AMBAR to 002 ANKARA AMBAR: 2 A4 paper, 4 paint of lot LOT-2026-001, drills SN-0001 and SN-0002.</summary>
-    Private Function FisKaydet(form As DepoForm) As String
+    ''' <summary>A transfer from 000 MERKEZ AMBAR to 002 ANKARA AMBAR: 2 A4 paper and 4 paint of lot LOT-2026-001 (unless only the serials), drills SN-0001 and SN-0002.</summary>
+    Private Function FisKaydet(form As DepoForm, Optional yalnizSeri As Boolean = False) As String
         form.cikisisyr.SelectedIndex = 0
         form.cikisambar_yukleme()
         form.girisisyr.SelectedIndex = 1
         form.girisambar_yukleme()
-        SatirEkle(form, "8691234500019", 2)
-        SatirEkle(form, "8691234500033", 4, 1)
+        If Not yalnizSeri Then
+            SatirEkle(form, "8691234500019", 2)
+            SatirEkle(form, "8691234500033", 4, 1)
+        End If
         SatirEkle(form, "8691234500040", 2, 2, 3)
         form.yukle()
         Dim mesajlar As New MesajKutulari
@@ -247,6 +249,20 @@ Public Class OnayTests
     End Sub
 
     <Fact>
+    Public Sub YalnizSeriliFisObjeIleIslenir()
+        Dim onceki = Ayarla("1")
+        Try
+            Using form = OnayAc(), program = ServisBaslat(form)
+                Dim id = FisKaydet(form, True)
+                Assert.Empty(IkiOnay(form))
+                Assert.Equal("5", FisSatiri(id)("ONAY").ToString())
+            End Using
+        Finally
+            GeriKoy(onceki)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LotlariYetmeyenFisReddedilirOnay4Kalir()
         Dim onceki = Ayarla("1")
         Try
@@ -276,13 +292,14 @@ Public Class OnayTests
             Using form = OnayAc(), program = ServisBaslat(form)
                 Dim id = FisKaydet(form)
                 Dim fisno = FisSatiri(id)("FISNO").ToString()
+                Calistir("UPDATE DEPOTRANS SET MIKTAR=2.5 WHERE ITEMREF=1")
                 Assert.Empty(IkiOnay(form))
                 Dim fis = FisSatiri(id)
                 Assert.Equal({"5", "-1"}, {fis("ONAY").ToString(), fis("LFREF").ToString()})
                 Dim st = sql.Oku("LOGODB", "SELECT * FROM LG_001_01_STFICHE WHERE FICHENO='" & fisno & "'").Rows.Cast(Of DataRow).Single()
                 Assert.Equal({"3", "25", "0", "2"}, {"GRPCODE", "TRCODE", "SOURCEINDEX", "DESTINDEX"}.Select(Function(a) st(a).ToString()))
                 Dim satirlar = sql.Oku("LOGODB", "SELECT * FROM LG_001_01_STLINE WHERE STFICHEREF=" & st("LOGICALREF").ToString() & " ORDER BY LOGICALREF")
-                Assert.Equal({"1 3 0 2", "1 2 2 2", "3 3 0 4", "3 2 2 4", "4 3 0 2", "4 2 2 2"},
+                Assert.Equal({"1 3 0 2,5", "1 2 2 2,5", "3 3 0 4", "3 2 2 4", "4 3 0 2", "4 2 2 2"},
                              satirlar.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r("STOCKREF"), r("IOCODE"), r("SOURCEINDEX"), r("AMOUNT"))))
                 Dim sl = sql.Oku("LOGODB", "SELECT * FROM LG_001_01_SLTRANS WHERE STFICHEREF=" & st("LOGICALREF").ToString() & " ORDER BY LOGICALREF")
                 Assert.Equal({"1 3 0 4", "1 2 2 4", "3 3 0 1", "3 2 2 1", "4 3 0 1", "4 2 2 1"},

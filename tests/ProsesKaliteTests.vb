@@ -190,6 +190,16 @@ Public Class ProsesKaliteTests
     End Sub
 
     <Fact>
+    Public Sub KayitliAlaninTuruSecilenSatiraYazilir()
+        Baglan()
+        Dim alanlar As New proseskaliteformalankayit(OrnekForm().ID)
+        alanlar.Show()
+        HucreSec(alanlar.GridView1, 1, "TUR", "Tarih")
+        Assert.Equal({0S, 4S, 2S}, Enumerable.Range(0, 3).Select(Function(i) CShort(alanlar.GridView1.GetRowCellValue(i, "TUR"))))
+        alanlar.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub AlanlarHerTurleTanimlanirSiralanirVeKaydedilir()
         Baglan()
         Dim form As New PROSESKALITEFORM With {.ACK = "Giriş Kontrol", .AKTIF = True}
@@ -241,7 +251,7 @@ Public Class ProsesKaliteTests
         Assert.Equal(Enumerable.Range(0, 9).Select(Function(i) "Alan " & i), kayitli.Select(Function(r) CStr(r("ACK"))))
         Assert.Equal(Enumerable.Range(0, 9).Select(Function(i) CShort(i)), kayitli.Select(Function(r) CShort(r("TUR"))))
         Assert.Equal({"", "5", "", "True", "Mavi", "", ""}, kayitli.Take(8).Where(Function(r, i) i <> 4).Select(Function(r) CStr(r("VARSAYILANDEGER"))))
-        Assert.Equal(New Date(2026, 12, 15), CDate(kayitli(4)("VARSAYILANDEGER")))
+        Assert.Equal(New Date(2026, 12, 15).ToString(), kayitli(4)("VARSAYILANDEGER"))
         Assert.Equal(Convert.ToBase64String(sablonResmi), kayitli(8)("VARSAYILANDEGER"))
         Assert.Equal({"Kırmızı", "Mavi"}, Oku("SELECT ACK FROM PROSESKALITEFORMALANSECENEK ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
         Dim kayitliForm = Oku("SELECT MAMULRESIMLERINIGOSTER, OZELLIKLERIGORUNTULE FROM PROSESKALITEFORM").Rows(0)

@@ -74,6 +74,36 @@ Public Class TransferTests
         End Using
     End Sub
 
+    ''' <summary>Presses a button of a customer field; the picker it opens chooses the customer with the given code.</summary>
+    Private Shared Sub CariDugmesi(alan As DevExpress.XtraEditors.ButtonEdit, dugme As Integer, Optional kod As String = Nothing)
+        Dim zamanlayici As New Timer With {.Interval = 100}
+        AddHandler zamanlayici.Tick, Sub()
+                                         Dim f = Application.OpenForms.OfType(Of cariform).FirstOrDefault(Function(x) x.Visible)
+                                         If f Is Nothing Then Return
+                                         zamanlayici.Stop()
+                                         f.GridView1.FocusedRowHandle = Enumerable.Range(0, f.GridView1.RowCount).First(Function(i) f.GridView1.GetRowCellValue(i, "CODE").ToString() = kod)
+                                         f.SimpleButton1.PerformClick()
+                                     End Sub
+        zamanlayici.Start()
+        alan.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).First(Function(b) DirectCast(b.Tag, DevExpress.XtraEditors.Controls.EditorButton).Index = dugme).PerformClick()
+        zamanlayici.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub UnvandanSecilenCarininReferansiKaydedilir()
+        Using form As New DepoForm
+            form.Show()
+            malzemesecimref = "1"
+            form.stokekle(2)
+            CariDugmesi(form.crkod, 0, "S001")
+            CariDugmesi(form.unvan, 1)
+            CariDugmesi(form.unvan, 0, "C001")
+            mesajlar.Calistir(Sub() form.kaydet())
+            Dim fis = Oku("SELECT CRKOD, CARIREF FROM DEPOTRANSFIS").Rows(0)
+            Assert.Equal({"C001", "1"}, {fis("CRKOD").ToString(), fis("CARIREF").ToString()})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub KaydetEksikVeHataliSatirlariReddeder()
         Using form As New DepoForm

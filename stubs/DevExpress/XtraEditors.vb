@@ -138,7 +138,8 @@ Namespace DevExpress.XtraEditors
             ic.Dock = DockStyle.Fill
             Controls.Add(ic)
             Size = New Size(100, ic.PreferredSize.Height)
-            AddHandler ic.PreviewKeyDown, Sub(s, e) e.IsInputKey = e.IsInputKey OrElse e.KeyCode = Keys.Enter OrElse e.KeyCode = Keys.Escape
+            ' Enter is the editor's own key only where its form has no accept button, as with a plain text box.
+            AddHandler ic.PreviewKeyDown, Sub(s, e) e.IsInputKey = e.IsInputKey OrElse (e.KeyCode = Keys.Enter AndAlso (FindForm() Is Nothing OrElse FindForm().AcceptButton Is Nothing)) OrElse e.KeyCode = Keys.Escape
             AddHandler ic.KeyDown, Sub(s, e) OnKeyDown(e)
             AddHandler ic.KeyUp, Sub(s, e) OnKeyUp(e)
             AddHandler ic.KeyPress, Sub(s, e) OnKeyPress(e)
@@ -258,9 +259,8 @@ Namespace DevExpress.XtraEditors
         End Sub
         ''' <summary>Presses the button under a point of the editor, as a click on a grid cell does.</summary>
         Friend Sub NoktadakiniTikla(nokta As Point)
-            For Each d As Control In Dugmeler.Controls
-                If d.RectangleToScreen(d.ClientRectangle).Contains(PointToScreen(nokta)) Then Tikla(DirectCast(d.Tag, EditorButton))
-            Next
+            Dim d = Dugmeler.Controls.Cast(Of Control).FirstOrDefault(Function(c) c.RectangleToScreen(c.ClientRectangle).Contains(PointToScreen(nokta)))
+            If d IsNot Nothing Then Tikla(DirectCast(d.Tag, EditorButton))
         End Sub
     End Class
 
@@ -478,6 +478,13 @@ Namespace DevExpress.XtraEditors
             Properties = ozellik
             Kutu.DecimalPlaces = ozellik.Mask.Basamak
             AddHandler Kutu.ValueChanged, Sub(s, e) DegerDegisti()
+            ' A typed number counts once the editor is left or Return is pressed.
+            AddHandler Kutu.Leave, Sub(s, e) YaziyiAl(Kutu)
+            AddHandler Kutu.KeyDown, Sub(s, e) If e.KeyCode = Keys.Return Then YaziyiAl(Kutu)
+        End Sub
+        Friend Shared Sub YaziyiAl(kutu As NumericUpDown)
+            Dim d As Decimal
+            If Decimal.TryParse(kutu.Text, d) Then kutu.Value = Math.Max(kutu.Minimum, Math.Min(kutu.Maximum, d))
         End Sub
         Public Overrides Property EditValue As Object
             Get

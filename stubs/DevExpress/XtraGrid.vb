@@ -945,11 +945,15 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End If
             Dim ed = oge.EditorOlustur()
             ed.Bounds = Izgara.GetCellDisplayRectangle(KolonNo(kolon), SatirNo(_odak), False)
+            ' Mono's grid may move its current cell while the editor is added: the edited row stays focused.
+            aktifSatir = _odak
+            kuruluyor = True
             Izgara.Controls.Add(ed)
+            kuruluyor = False
+            OdakGoster()
             ed.EditValue = GetRowCellValue(_odak, kolon.FieldName)
             ed.Degistirildi = False
             aktif = ed
-            aktifSatir = _odak
             aktifKolon = kolon
             aktifOge = oge
             AddHandler ed.KeyDown, AddressOf EditorTusu

@@ -2,7 +2,7 @@
 ' WritePrivateProfileString), which cannot be had here. Same behaviour as their Windows
 ' counterparts for what the callers use: section and key looked up case-insensitively, the
 ' default when missing, the result cut to the buffer size, the file and section created on
-' write, an existing key replaced. A backslash in the path works.
+'' write, an existing key replaced. A backslash in the path works, and the path's case is ignored.
 Imports System.Text
 
 Namespace Kernel32
@@ -11,7 +11,16 @@ Namespace Kernel32
 
         Private Function YolCevir(dosya As String) As String
             If IO.Path.DirectorySeparatorChar <> "\"c Then dosya = dosya.Replace("\"c, IO.Path.DirectorySeparatorChar)
-            Return dosya
+            ' As on Windows, a part of the path that is missing is the existing file or folder whose name differs only in case.
+            Dim yol = IO.Path.GetPathRoot(dosya)
+            For Each parca In dosya.Substring(yol.Length).Split(IO.Path.DirectorySeparatorChar)
+                Dim klasor = If(yol = "", ".", yol), tam = IO.Path.Combine(yol, parca)
+                If Not IO.File.Exists(tam) AndAlso Not IO.Directory.Exists(tam) AndAlso IO.Directory.Exists(klasor) Then
+                    tam = If(IO.Directory.GetFileSystemEntries(klasor).FirstOrDefault(Function(g) String.Equals(IO.Path.GetFileName(g), parca, StringComparison.OrdinalIgnoreCase)), tam)
+                End If
+                yol = tam
+            Next
+            Return yol
         End Function
 
         Private Function SatirlariOku(dosya As String) As List(Of String)

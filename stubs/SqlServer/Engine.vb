@@ -311,7 +311,6 @@ Namespace SqlServerStandIn
                                                Dim v As Object = Nothing
                                                If prm Is Nothing OrElse Not prm.TryGetValue(m.Groups(1).Value, v) Then Return m.Value
                                                If TypeOf v Is DateTime Then v = Fmt(CDate(v))
-                                               If TypeOf v Is String Then v = DateText(CStr(v))
                                                binds.Add(v) : Return "@p" & (binds.Count - 1)
                                            End Function)
             s = Regex.Replace(s, "\bWITH\s*\(\s*NOLOCK\s*\)", " ", RO)
@@ -351,11 +350,54 @@ Namespace SqlServerStandIn
             s = FixAlias(s)
             Dim ins = Regex.Match(s, "^\s*INSERT\s+(?:INTO\s+)?((?:\[[^\]]+\]\.)?(?:\[[^\]]+\]|\w+))\s*VALUES\s*\(", RO)
             If ins.Success Then s = s.Substring(0, ins.Groups(1).Index + ins.Groups(1).Length) & NonIdentityColumns(ins.Groups(1).Value) & " VALUES (" & s.Substring(ins.Index + ins.Length)
+            Dim metin = TextTargets(s)
+            For i = 0 To binds.Count - 1
+                If TypeOf binds(i) Is String AndAlso Not metin.Contains("@p" & i) Then binds(i) = DateText(CStr(binds(i)))
+            Next
             Return Regex.Replace(s, "§(\d+)§", Function(m)
                                                  Dim l = lits(CInt(m.Groups(1).Value))
                                                  If l.StartsWith(Chr(1)) Then Return l.Substring(1)
-                                                 Return "'" & DateText(l).Replace("'", "''") & "'"
+                                                 Return "'" & If(metin.Contains(m.Value), l, DateText(l)).Replace("'", "''") & "'"
                                              End Function)
+        End Function
+
+        ' The literals and parameters that an INSERT or UPDATE writes into, or compares with, a column of
+        ' its table that is not a date: SQL Server converts day-first text only for date columns.
+        Private Function TextTargets(s As String) As HashSet(Of String)
+            Dim keep As New HashSet(Of String)
+            Dim m = Regex.Match(s, "^\s*(?:INSERT\s+(?:INTO\s+)?|UPDATE\s+)((?:\[[^\]]+\]\.)?(?:\[[^\]]+\]|\w+))", RO)
+            If Not m.Success Then Return keep
+            Dim table = m.Groups(1).Value, dot = table.IndexOf("].")
+            Dim schema = If(dot > 0 AndAlso table.StartsWith("["), table.Substring(0, dot + 2), "")
+            Dim types As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+            Using c = Cn.CreateCommand()
+                c.CommandText = "PRAGMA " & schema & "table_info([" & Unq(table.Substring(schema.Length)) & "])"
+                Using rd = c.ExecuteReader()
+                    While rd.Read() : types(CStr(rd("name"))) = CStr(rd("type")).ToLowerInvariant() : End While
+                End Using
+            End Using
+            Dim pairs As New List(Of String())
+            Dim ins = Regex.Match(s, "^\s*INSERT[^(]*\(([^()]*)\)\s*VALUES\s*\((.*)\)\s*$", RO)
+            If ins.Success Then
+                Dim cols = ins.Groups(1).Value.Split(","c), v = ins.Groups(2).Value, depth = 0, start = 0, n = 0
+                For i = 0 To v.Length
+                    If i < v.Length AndAlso v(i) = "("c Then depth += 1
+                    If i < v.Length AndAlso v(i) = ")"c Then depth -= 1
+                    If i = v.Length OrElse (v(i) = ","c AndAlso depth = 0) Then
+                        If n < cols.Length Then pairs.Add({cols(n), v.Substring(start, i - start)})
+                        n += 1 : start = i + 1
+                    End If
+                Next
+            Else
+                For Each a As Match In Regex.Matches(s, "(\[[^\]]+\]|\w+)\s*(?:=|<>|[<>]=?)\s*(§\d+§|@p\d+)", RO)
+                    pairs.Add({a.Groups(1).Value, a.Groups(2).Value})
+                Next
+            End If
+            For Each p In pairs
+                Dim t As String = Nothing
+                If types.TryGetValue(Unq(p(0)), t) AndAlso Not t.Contains("date") AndAlso Not t.Contains("time") Then keep.Add(p(1).Trim())
+            Next
+            Return keep
         End Function
 
         ' " (col, ...)" without the identity column, or "" when the table has none.
