@@ -478,13 +478,18 @@ Namespace DevExpress.XtraEditors
             Properties = ozellik
             Kutu.DecimalPlaces = ozellik.Mask.Basamak
             AddHandler Kutu.ValueChanged, Sub(s, e) DegerDegisti()
-            ' A typed number counts once the editor is left or Return is pressed.
-            AddHandler Kutu.Leave, Sub(s, e) YaziyiAl(Kutu)
-            AddHandler Kutu.KeyDown, Sub(s, e) If e.KeyCode = Keys.Return Then YaziyiAl(Kutu)
+            YaziyiTut(Kutu)
         End Sub
-        Friend Shared Sub YaziyiAl(kutu As NumericUpDown)
-            Dim d As Decimal
-            If Decimal.TryParse(kutu.Text, d) Then kutu.Value = Math.Max(kutu.Minimum, Math.Min(kutu.Maximum, d))
+        ''' <summary>A typed number counts once the box is left, or on Return or Tab, as in the suite.</summary>
+        Friend Shared Sub YaziyiTut(kutu As NumericUpDown)
+            Dim al = Sub()
+                         Dim d As Decimal
+                         If Decimal.TryParse(kutu.Text, d) Then kutu.Value = Math.Max(kutu.Minimum, Math.Min(kutu.Maximum, d))
+                     End Sub
+            AddHandler kutu.Leave, Sub(s, e) al()
+            For Each yazi In kutu.Controls.OfType(Of TextBox)()
+                AddHandler yazi.PreviewKeyDown, Sub(s, e) If e.KeyCode = Keys.Return OrElse e.KeyCode = Keys.Tab Then al()
+            Next
         End Sub
         Public Overrides Property EditValue As Object
             Get

@@ -163,8 +163,7 @@ Namespace DevExpress.XtraReports.UserDesigner
             Controls.AddRange({Baslik, Sutun, Alanlar, Tablo})
             AddHandler Baslik.TextChanged, Sub() Degistir(Sub(r) r.Baslik = Baslik.Text)
             AddHandler Sutun.ValueChanged, Sub() Degistir(Sub(r) r.Detail.MultiColumn.ColumnCount = CInt(Sutun.Value))
-            AddHandler Sutun.Leave, Sub() XtraEditors.SpinEdit.YaziyiAl(Sutun)
-            AddHandler Sutun.KeyDown, Sub(s, e) If e.KeyCode = Keys.Return Then XtraEditors.SpinEdit.YaziyiAl(Sutun)
+            XtraEditors.SpinEdit.YaziyiTut(Sutun)
             AddHandler Alanlar.ItemCheck, Sub(s, e) Degistir(Sub(r) r.Alanlar = Enumerable.Range(0, Alanlar.Items.Count).Where(Function(i) If(i = e.Index, e.NewValue = CheckState.Checked, Alanlar.GetItemChecked(i))).Select(Function(i) CStr(Alanlar.Items(i))).ToList())
         End Sub
 
