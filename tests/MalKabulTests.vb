@@ -28,24 +28,6 @@ Public Class MalKabulTests
         Return form
     End Function
 
-    ''' <summary>Runs islem while a timer waits for a visible T and hands it to isle.</summary>
-    Private Shared Sub FormdaCalis(Of T As Form)(isle As Action(Of T), islem As Action)
-        Dim zamanlayici As New Timer With {.Interval = 200}
-        AddHandler zamanlayici.Tick, Sub()
-                                         Dim form = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
-                                         If form Is Nothing Then Return
-                                         zamanlayici.Stop()
-                                         isle(form)
-                                     End Sub
-        zamanlayici.Start()
-        Try
-            islem()
-        Finally
-            zamanlayici.Stop()
-            zamanlayici.Dispose()
-        End Try
-    End Sub
-
     ''' <summary>A receipt saved by malfisi: M001 untracked and M003 as lot LOT-YENI.</summary>
     Private Function FisKaydet(Optional lotlu As Boolean = True) As String
         Dim mesajlar As New MesajKutulari

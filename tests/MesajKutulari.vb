@@ -26,3 +26,23 @@ Public Class MesajKutulari
         End Try
     End Sub
 End Class
+
+Public Module Formlar
+    ''' <summary>Runs islem while the first visible form of type T it opens is handled by isle, as a user would.</summary>
+    Public Sub FormdaCalis(Of T As Form)(isle As Action(Of T), islem As Action)
+        Dim zamanlayici As New Timer With {.Interval = 200}
+        AddHandler zamanlayici.Tick, Sub()
+                                         Dim form = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
+                                         If form Is Nothing Then Return
+                                         zamanlayici.Stop()
+                                         isle(form)
+                                     End Sub
+        zamanlayici.Start()
+        Try
+            islem()
+        Finally
+            zamanlayici.Stop()
+            zamanlayici.Dispose()
+        End Try
+    End Sub
+End Module

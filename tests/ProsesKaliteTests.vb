@@ -98,24 +98,6 @@ Public Class ProsesKaliteTests
         Return form.Container1.Controls.OfType(Of DevExpress.XtraBars.Ribbon.GalleryControl).Single().Gallery.Groups(0)
     End Function
 
-    ''' <summary>Runs islem while the first visible form of type T it opens is handled by isle, as a user would.</summary>
-    Private Shared Sub FormdaCalis(Of T As Form)(isle As Action(Of T), islem As Action)
-        Dim zamanlayici As New Timer With {.Interval = 200}
-        AddHandler zamanlayici.Tick, Sub()
-                                         Dim form = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
-                                         If form Is Nothing Then Return
-                                         zamanlayici.Stop()
-                                         isle(form)
-                                     End Sub
-        zamanlayici.Start()
-        Try
-            islem()
-        Finally
-            zamanlayici.Stop()
-            zamanlayici.Dispose()
-        End Try
-    End Sub
-
     ''' <summary>The grid's new-item row.</summary>
     Private Const YeniSatir As Integer = Integer.MinValue + 1
 

@@ -76,17 +76,11 @@ Public Class TransferTests
 
     ''' <summary>Presses a button of a customer field; the picker it opens chooses the customer with the given code.</summary>
     Private Shared Sub CariDugmesi(alan As DevExpress.XtraEditors.ButtonEdit, dugme As Integer, Optional kod As String = Nothing)
-        Dim zamanlayici As New Timer With {.Interval = 100}
-        AddHandler zamanlayici.Tick, Sub()
-                                         Dim f = Application.OpenForms.OfType(Of cariform).FirstOrDefault(Function(x) x.Visible)
-                                         If f Is Nothing Then Return
-                                         zamanlayici.Stop()
-                                         f.GridView1.FocusedRowHandle = Enumerable.Range(0, f.GridView1.RowCount).First(Function(i) f.GridView1.GetRowCellValue(i, "CODE").ToString() = kod)
-                                         f.SimpleButton1.PerformClick()
-                                     End Sub
-        zamanlayici.Start()
-        alan.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).First(Function(b) DirectCast(b.Tag, DevExpress.XtraEditors.Controls.EditorButton).Index = dugme).PerformClick()
-        zamanlayici.Dispose()
+        FormdaCalis(Of cariform)(Sub(f)
+                                     f.GridView1.FocusedRowHandle = Enumerable.Range(0, f.GridView1.RowCount).First(Function(i) f.GridView1.GetRowCellValue(i, "CODE").ToString() = kod)
+                                     f.SimpleButton1.PerformClick()
+                                 End Sub,
+                                 Sub() alan.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).OfType(Of Button).First(Function(b) DirectCast(b.Tag, DevExpress.XtraEditors.Controls.EditorButton).Index = dugme).PerformClick())
     End Sub
 
     <Fact>

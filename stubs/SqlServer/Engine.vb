@@ -367,15 +367,7 @@ Namespace SqlServerStandIn
             Dim keep As New HashSet(Of String)
             Dim m = Regex.Match(s, "^\s*(?:INSERT\s+(?:INTO\s+)?|UPDATE\s+)((?:\[[^\]]+\]\.)?(?:\[[^\]]+\]|\w+))", RO)
             If Not m.Success Then Return keep
-            Dim table = m.Groups(1).Value, dot = table.IndexOf("].")
-            Dim schema = If(dot > 0 AndAlso table.StartsWith("["), table.Substring(0, dot + 2), "")
-            Dim types As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-            Using c = Cn.CreateCommand()
-                c.CommandText = "PRAGMA " & schema & "table_info([" & Unq(table.Substring(schema.Length)) & "])"
-                Using rd = c.ExecuteReader()
-                    While rd.Read() : types(CStr(rd("name"))) = CStr(rd("type")).ToLowerInvariant() : End While
-                End Using
-            End Using
+            Dim types = TableInfo(m.Groups(1).Value).ToDictionary(Function(c) c(0), Function(c) c(1).ToLowerInvariant(), StringComparer.OrdinalIgnoreCase)
             Dim pairs As New List(Of String())
             Dim ins = Regex.Match(s, "^\s*INSERT[^(]*\(([^()]*)\)\s*VALUES\s*\((.*)\)\s*$", RO)
             If ins.Success Then
@@ -400,20 +392,25 @@ Namespace SqlServerStandIn
             Return keep
         End Function
 
-        ' " (col, ...)" without the identity column, or "" when the table has none.
-        Private Function NonIdentityColumns(table As String) As String
+        ' A table's columns as {name, declared type, pk}; the table may be written [db].name.
+        Private Function TableInfo(table As String) As List(Of String())
             Dim dot = table.IndexOf("].")
-            Dim schema = If(dot > 0 AndAlso table.StartsWith("["), table.Substring(0, dot + 2), ""), name = Unq(table.Substring(schema.Length))
-            Dim cols As New List(Of String), ident = False
+            Dim schema = If(dot > 0 AndAlso table.StartsWith("["), table.Substring(0, dot + 2), "")
+            Dim cols As New List(Of String())
             Using c = Cn.CreateCommand()
-                c.CommandText = "PRAGMA " & schema & "table_info([" & name & "])"
+                c.CommandText = "PRAGMA " & schema & "table_info([" & Unq(table.Substring(schema.Length)) & "])"
                 Using rd = c.ExecuteReader()
-                    While rd.Read()
-                        If Convert.ToInt32(rd("pk")) = 1 AndAlso CStr(rd("type")).ToUpperInvariant() = "INTEGER" Then ident = True Else cols.Add("[" & CStr(rd("name")) & "]")
-                    End While
+                    While rd.Read() : cols.Add({CStr(rd("name")), CStr(rd("type")), Convert.ToString(rd("pk"))}) : End While
                 End Using
             End Using
-            Return If(ident, " (" & String.Join(",", cols) & ")", "")
+            Return cols
+        End Function
+
+        ' " (col, ...)" without the identity column, or "" when the table has none.
+        Private Function NonIdentityColumns(table As String) As String
+            Dim cols = TableInfo(table)
+            Dim rest = cols.Where(Function(c) Not (c(2) = "1" AndAlso c(1).ToUpperInvariant() = "INTEGER")).Select(Function(c) "[" & c(0) & "]").ToList()
+            Return If(rest.Count < cols.Count, " (" & String.Join(",", rest) & ")", "")
         End Function
 
         Private Shared Function Ddl(s As String) As String
