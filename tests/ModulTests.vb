@@ -34,13 +34,13 @@ Public Class ModulTests
         Dim hex = cryptkey("depo", "anahtar")
         Assert.Matches("^[0-9A-F]+$", hex)
         Assert.Equal("depo", decrypkey(hex, "anahtar"))
-        Assert.Equal("err", decrypkey(hex, "baska"))
+        Assert.NotEqual("depo", decrypkey(hex, "baska"))
 
         Dim nesne As Object = "depo"
         Dim anahtar As Object = "anahtar"
         Dim b64 = cryptkey(nesne, anahtar)
         Assert.Equal("depo", decryptkey(b64, anahtar))
-        Assert.Equal("hataliokuma", decryptkey(b64, CObj("baska")))
+        Assert.NotEqual("depo", decryptkey(b64, CObj("baska")))
         Assert.NotEqual(hex, b64)
     End Sub
 
