@@ -28,7 +28,7 @@ Partial Public Class DepoForm
             ' than during it. The width only ever grows, so it never shrinks back when shorter
             ' labels are drawn.
             Me.BeginInvoke(New MethodInvoker(Function()
-                                                 Me.GridView1.IndicatorWidth = If(Me.GridView1.IndicatorWidth < requiredWidth, requiredWidth, Me.GridView1.IndicatorWidth)
+                                                 Me.GridView2.IndicatorWidth = If(Me.GridView2.IndicatorWidth < requiredWidth, requiredWidth, Me.GridView2.IndicatorWidth)
                                                  Return True
                                              End Function))
         End If
@@ -51,7 +51,7 @@ Partial Public Class DepoForm
             ' than during it. The width only ever grows, so it never shrinks back when shorter
             ' labels are drawn.
             Me.BeginInvoke(New MethodInvoker(Function()
-                                                 Me.GridView2.IndicatorWidth = If(Me.GridView2.IndicatorWidth < requiredWidth, requiredWidth, Me.GridView2.IndicatorWidth)
+                                                 Me.GridView5.IndicatorWidth = If(Me.GridView5.IndicatorWidth < requiredWidth, requiredWidth, Me.GridView5.IndicatorWidth)
                                                  Return True
                                              End Function))
         End If

@@ -88,8 +88,6 @@ Partial Public Class DepoForm
                 r.Item("TRACKTYPE") = "1-0"
             ElseIf rrs.Item("TRACKTYPE").ToString = "2" Then
                 r.Item("TRACKTYPE") = "2-0"
-            Else
-                r.Item("TRACKTYPE") = "0"
             End If
             data1.Rows.Add(r)
         Loop
@@ -133,8 +131,7 @@ Partial Public Class DepoForm
         Dim barkodditemref As String = ""
         Dim itemrefdeger As String = ""
         If tip = 1 Then
-            ' With tip 1 and an empty barcode box, ek1 stays empty. The query then has no item
-            ' filter, and every item with LOGICALREF above 0 is added and inserted.
+            ' An empty barcode box adds nothing: the query below would have no item filter.
             If bartex.Text <> "" Then
                 cmd.Connection = con
                 cmd.CommandText = "SELECT * FROM " & sorgufirmalı & "_UNITBARCODE WITH(NOLOCK) Where BARCODE=@barkod"
@@ -151,6 +148,8 @@ Partial Public Class DepoForm
                 cmd.Parameters.Clear()
                 ek1 = " AND ITEM.LOGICALREF=@itemref"
                 itemrefdeger = barkodditemref
+            Else
+                Exit Sub
             End If
         ElseIf tip = 2 Then
             ek1 = " AND ITEM.LOGICALREF=@itemref"

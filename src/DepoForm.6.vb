@@ -24,9 +24,8 @@ Partial Public Class DepoForm
             If data1.Rows(i).Item("TRACKTYPE") = "1-0" Or data1.Rows(i).Item("TRACKTYPE") = "2-0" Then DevExpress.XtraEditors.XtraMessageBox.Show("Seri/Lot Numaralarında Hata Var.", "Hata", MessageBoxButtons.OK, MessageBoxIcon.Error) : Exit Sub
             If CDbl(data1.Rows(i).Item("MIKTAR")) <= 0 Then DevExpress.XtraEditors.XtraMessageBox.Show("Miktarı Hatalı Satırlar Var.", "Hata", MessageBoxButtons.OK, MessageBoxIcon.Error) : Exit Sub
         Next
-        ' The slip number is "AT" plus yyMMddHHmmss plus the first digit of the millisecond as
-        ' text. Milliseconds 457, 45 and 4 all give "4".
-        fisno = "AT" + Mid(Now.Year, 3, 2) + Format(Now.Month, "00") + Format(Now.Day, "00") + Format(Now.Hour, "00") + Format(Now.Minute, "00") + Format(Now.Second, "00") + Mid(Now.Millisecond, 1, 1)
+        ' The slip number is "AT" plus yyMMddHHmmss plus the millisecond in three digits.
+        fisno = "AT" + Mid(Now.Year, 3, 2) + Format(Now.Month, "00") + Format(Now.Day, "00") + Format(Now.Hour, "00") + Format(Now.Minute, "00") + Format(Now.Second, "00") + Format(Now.Millisecond, "000")
 
         Dim yetkisi As String = "0"
         ' Order matters: the last check overrides the two before it. "_2_" gives 1, "_3_" gives 2,
@@ -289,52 +288,55 @@ Partial Public Class DepoForm
             rcmd.Connection = rcon
             rcmd.Parameters.Clear()
             rcmd.Parameters.AddWithValue("@DTRANSREF", listedata.Tables(1).Rows(o)("ID"))
-            ' If a line has several serial/lot rows, only the last row's MIKTAR and SLTRANSREF are
-            ' kept. If it has none, logmiktarr stays 0 and slrefr stays "".
+            ' Each serial/lot row of the line is checked in turn. The rows are read first, so the
+            ' reader on rcon is closed before the queries below reuse it.
             rcmd.CommandText = "SELECT ISNULL(SLTRANSREF,'0') AS SLTRANSREF, MIKTAR FROM DEPOSERILOT WHERE DTRANSREF=@DTRANSREF"
             rrs = rcmd.ExecuteReader()
-            While rrs.Read
-                logmiktarr = rrs("MIKTAR")
-                slrefr = rrs("SLTRANSREF")
-            End While
+            Dim serilotlar As New DataTable
+            serilotlar.Load(rrs)
             rrs.Close()
+            For Each serilot As DataRow In serilotlar.Rows
+                logmiktarr = serilot("MIKTAR")
+                slrefr = serilot("SLTRANSREF")
+                sdrmiktar = 0
 
-            tracktype = "0"
-            cmd.Connection = con
-            cmd.Parameters.Clear()
-            cmd.Parameters.AddWithValue("@LOGICALREF", slrefr)
-            ' REMAMOUNT is the ERP's remaining quantity for that serial/lot transaction. tracktype
-            ' is reused here to hold SLREF. If no row is found, it stays "0" and sdrmiktar stays
-            ' 0.
-            cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR,SLREF FROM " & sorgufirmalıdonemlı & "_SLTRANS TRANS With(NOLOCK) WHERE TRANS.LOGICALREF = @LOGICALREF"
-            rs = cmd.ExecuteReader()
-            While rs.Read
-                tracktype = rs("SLREF")
-                sdrmiktar = rs("KMIKTAR")
-            End While
-            rs.Close()
+                tracktype = "0"
+                cmd.Connection = con
+                cmd.Parameters.Clear()
+                cmd.Parameters.AddWithValue("@LOGICALREF", slrefr)
+                ' REMAMOUNT is the ERP's remaining quantity for that serial/lot transaction. tracktype
+                ' is reused here to hold SLREF. If no row is found, it stays "0" and sdrmiktar stays
+                ' 0.
+                cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR,SLREF FROM " & sorgufirmalıdonemlı & "_SLTRANS TRANS With(NOLOCK) WHERE TRANS.LOGICALREF = @LOGICALREF"
+                rs = cmd.ExecuteReader()
+                While rs.Read
+                    tracktype = rs("SLREF")
+                    sdrmiktar = rs("KMIKTAR")
+                End While
+                rs.Close()
 
-            rcmd.Connection = rcon
-            rcmd.Parameters.Clear()
-            rcmd.Parameters.AddWithValue("@SLREF", tracktype)
-            ' Subtracts quantities already held on the same serial/lot in DEPOSERILOT rows whose
-            ' OUTLFISREF or INLFISREF is still '0'. For example, 10 remaining in the ERP minus 7
-            ' held leaves 3, so a line needing 4 is flagged.
-            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR  FROM DEPOSERILOT WHERE SLREF=@SLREF AND (OUTLFISREF='0' OR INLFISREF='0')"
-            rrs = rcmd.ExecuteReader()
-            While rrs.Read
-                sdrmiktar = sdrmiktar - CDbl(rrs("MIKTAR"))
-            End While
-            rrs.Close()
+                rcmd.Connection = rcon
+                rcmd.Parameters.Clear()
+                rcmd.Parameters.AddWithValue("@SLREF", tracktype)
+                ' Subtracts quantities already held on the same serial/lot in DEPOSERILOT rows whose
+                ' OUTLFISREF or INLFISREF is still '0', this row among them. For example, 10
+                ' remaining in the ERP minus 7 held (this row's 4 included) leaves 3, which is
+                ' enough; only a remainder below 0 is a shortage.
+                rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR  FROM DEPOSERILOT WHERE SLREF=@SLREF AND (OUTLFISREF='0' OR INLFISREF='0')"
+                rrs = rcmd.ExecuteReader()
+                While rrs.Read
+                    sdrmiktar = sdrmiktar - CDbl(rrs("MIKTAR"))
+                End While
+                rrs.Close()
 
-            Dim newtracker As String = Mid(listedata.Tables(1).Rows(o)("TRACKTYPE"), 1, 1)
-            ' Only type 1 lines get a message here. Type 2 lines are only switched to "2-0", so
-            ' their ERR is unchanged.
-            If sdrmiktar < logmiktarr Then
-                If newtracker = "1" Then listedata.Tables(1).Rows(o)("ERR") = "Logo Seri/Lot Miktarı Yetersiz." : listedata.Tables(1).Rows(o)("TRACKTYPE") = "1-0"
-                If newtracker = "2" Then listedata.Tables(1).Rows(o)("TRACKTYPE") = "2-0"
-            End If
-
+                Dim newtracker As String = Mid(listedata.Tables(1).Rows(o)("TRACKTYPE"), 1, 1)
+                ' Only type 1 lines get a message here. Type 2 lines are only switched to "2-0", so
+                ' their ERR is unchanged.
+                If sdrmiktar < 0 Then
+                    If newtracker = "1" Then listedata.Tables(1).Rows(o)("ERR") = "Logo Seri/Lot Miktarı Yetersiz." : listedata.Tables(1).Rows(o)("TRACKTYPE") = "1-0"
+                    If newtracker = "2" Then listedata.Tables(1).Rows(o)("TRACKTYPE") = "2-0"
+                End If
+            Next
 
             ' Any slip with a faulty line is marked "ERR" so its row turns red.
             Dim findseri As DataRow() = listedata.Tables(0).Select("ID = '" & listedata.Tables(1).Rows(o)("FISREF") & "'")
@@ -346,8 +348,8 @@ Partial Public Class DepoForm
         Next
         rcmd.Parameters.Clear()
         cmd.Parameters.Clear()
-        ' A level node is added on every reload.
-        GridControl2.LevelTree.Nodes.Add(listedata.Relations("FISDETAY").RelationName, GridView3)
+        ' The level node is added on the first load only.
+        If GridControl2.LevelTree.Nodes.Count = 0 Then GridControl2.LevelTree.Nodes.Add(listedata.Relations("FISDETAY").RelationName, GridView3)
         GridControl2.DataSource = listedata.Tables(0)
         GridView2.ExpandAllGroups()
 

@@ -107,6 +107,7 @@ Partial Public Class DepoForm
         rcmd.CommandText = "UPDATE DEPOTRANSFIS SET ONAY='" & ONAY & "' WHERE ID='" & sqlmetin(ID) & "'"
         rcmd.ExecuteNonQuery()
         GridView2.SetRowCellValue(GridView2.FocusedRowHandle, "ONAY", ONAY)
+        onaybutonayarla()
         ' 4 means both sides are approved, and only then is the slip posted.
         If ONAY = 4 Then
             Logofisiisle(ID)
@@ -131,6 +132,7 @@ Partial Public Class DepoForm
         rcmd.CommandText = "UPDATE DEPOTRANSFIS SET ONAY='" & ONAY & "' WHERE ID='" & sqlmetin(ID) & "'"
         rcmd.ExecuteNonQuery()
         GridView2.SetRowCellValue(GridView2.FocusedRowHandle, "ONAY", ONAY)
+        onaybutonayarla()
         If ONAY = 4 Then
             Logofisiisle(ID)
         End If
@@ -335,50 +337,53 @@ Partial Public Class DepoForm
             GEREF = ""
             MIKTARKAYNAK = 0
             rcmd.Connection = rcon
-            ' If a line has several serial/lot rows, only the last row read sets GERMIKTAR and
-            ' GEREF.
+            ' Each serial/lot row of the line is checked in turn. The rows are read first, so the
+            ' reader on rcon is closed before the queries below reuse it.
             rcmd.CommandText = "SELECT ISNULL(SLTRANSREF,'0') AS SLTRANSREF, MIKTAR FROM DEPOSERILOT WHERE DTRANSREF='" & sqlmetin(listedata2.Tables(1).Rows(i).Item("ID")) & "'"
             rrs = rcmd.ExecuteReader
-            Do While rrs.Read
-                GERMIKTAR = rrs.Item("MIKTAR")
-                GEREF = rrs.Item("SLTRANSREF")
-            Loop
+            Dim serilotlar As New DataTable
+            serilotlar.Load(rrs)
             rrs.Close()
-            SLTRANSREF = "0"
-            cmd.Connection = con
+            For Each serilot As DataRow In serilotlar.Rows
+                GERMIKTAR = serilot("MIKTAR")
+                GEREF = serilot("SLTRANSREF")
+                MIKTARKAYNAK = 0
+                SLTRANSREF = "0"
+                cmd.Connection = con
 
-            ' Remaining stock for that serial/lot transaction comes from the firm/period SLTRANS
-            ' table.
-            cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR,SLREF FROM " + sorgufirmalıdonemlı + "_SLTRANS TRANS With(NOLOCK) WHERE TRANS.LOGICALREF = '" + sqlmetin(GEREF) + "'"
-            rs = cmd.ExecuteReader
-            Do While rs.Read
-                SLTRANSREF = rs.Item("SLREF")
-                MIKTARKAYNAK = rs.Item("KMIKTAR")
-            Loop
-            rs.Close()
-            rcmd.Connection = rcon
-            ' Quantities on rows with the same SLREF that are not yet posted on both sides are
-            ' taken off. Example: remaining 10, pending 6, leaves 4. A line needing 5 is then
-            ' short.
-            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR  FROM DEPOSERILOT WHERE SLREF='" + sqlmetin(SLTRANSREF) + "' AND (OUTLFISREF='0' OR INLFISREF='0')"
-            rrs = rcmd.ExecuteReader
-            Do While rrs.Read
-                MIKTARKAYNAK = MIKTARKAYNAK - CDbl(rrs.Item("MIKTAR"))
-            Loop
-            rrs.Close()
-            Dim TRT As String = Mid(listedata2.Tables(1).Rows(i).Item("TRACKTYPE"), 1, 1)
+                ' Remaining stock for that serial/lot transaction comes from the firm/period SLTRANS
+                ' table.
+                cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR,SLREF FROM " + sorgufirmalıdonemlı + "_SLTRANS TRANS With(NOLOCK) WHERE TRANS.LOGICALREF = '" + sqlmetin(GEREF) + "'"
+                rs = cmd.ExecuteReader
+                Do While rs.Read
+                    SLTRANSREF = rs.Item("SLREF")
+                    MIKTARKAYNAK = rs.Item("KMIKTAR")
+                Loop
+                rs.Close()
+                rcmd.Connection = rcon
+                ' Quantities on rows with the same SLREF that are not yet posted on both sides are
+                ' taken off, this row's among them. Example: remaining 10, pending 6 (this row's 5
+                ' included), leaves 4, which is enough; only a remainder below 0 is short.
+                rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR  FROM DEPOSERILOT WHERE SLREF='" + sqlmetin(SLTRANSREF) + "' AND (OUTLFISREF='0' OR INLFISREF='0')"
+                rrs = rcmd.ExecuteReader
+                Do While rrs.Read
+                    MIKTARKAYNAK = MIKTARKAYNAK - CDbl(rrs.Item("MIKTAR"))
+                Loop
+                rrs.Close()
+                Dim TRT As String = Mid(listedata2.Tables(1).Rows(i).Item("TRACKTYPE"), 1, 1)
 
-            If MIKTARKAYNAK < GERMIKTAR Then
+                If MIKTARKAYNAK < 0 Then
 
-                ' Only type 1 gets a message. Type 2 is just marked "2-0".
-                If TRT = "1" Then
-                    listedata2.Tables(1).Rows(i).Item("ERR") = "Logo Seri/Lot Miktarı Yetersiz."
-                    listedata2.Tables(1).Rows(i).Item("TRACKTYPE") = "1-0"
+                    ' Only type 1 gets a message. Type 2 is just marked "2-0".
+                    If TRT = "1" Then
+                        listedata2.Tables(1).Rows(i).Item("ERR") = "Logo Seri/Lot Miktarı Yetersiz."
+                        listedata2.Tables(1).Rows(i).Item("TRACKTYPE") = "1-0"
+                    End If
+                    If TRT = "2" Then
+                        listedata2.Tables(1).Rows(i).Item("TRACKTYPE") = "2-0"
+                    End If
                 End If
-                If TRT = "2" Then
-                    listedata2.Tables(1).Rows(i).Item("TRACKTYPE") = "2-0"
-                End If
-            End If
+            Next
 
             Dim drr() As DataRow
             ' The line's error is copied up to its slip so the shortage shows on the master row.
@@ -395,7 +400,7 @@ Partial Public Class DepoForm
         Next
 
         ' The FISDETAY relation shows each slip's lines in GridView4 under the slip rows.
-        GridControl3.LevelTree.Nodes.Add(listedata2.Relations("FISDETAY").RelationName, GridView4)
+        If GridControl3.LevelTree.Nodes.Count = 0 Then GridControl3.LevelTree.Nodes.Add(listedata2.Relations("FISDETAY").RelationName, GridView4)
         GridControl3.DataSource = listedata2.Tables(0)
         GridView5.ExpandAllGroups()
     End Sub

@@ -273,6 +273,8 @@ Public Class malfisi
                 End While
                 rs.Close()
                 ekstxt = " AND ITEM.LOGICALREF='" & malzemeref & "'"
+            Else
+                Exit Sub
             End If
         End If
         If tip = 2 Then

@@ -42,15 +42,15 @@ Public Class OnayTests
         Return id
     End Function
 
-    ''' <summary>A transfer from 000 MERKEZ AMBAR to 002 ANKARA AMBAR: 2 A4 paper and 4 paint of lot LOT-2026-001 (unless only the serials), drills SN-0001 and SN-0002.</summary>
-    Private Function FisKaydet(form As DepoForm, Optional yalnizSeri As Boolean = False) As String
+    ''' <summary>A transfer from 000 MERKEZ AMBAR to 002 ANKARA AMBAR: 2 A4 paper and 4 (or boyaMiktari) paint of lot LOT-2026-001 (unless only the serials), drills SN-0001 and SN-0002.</summary>
+    Private Function FisKaydet(form As DepoForm, Optional yalnizSeri As Boolean = False, Optional boyaMiktari As Double = 4) As String
         form.cikisisyr.SelectedIndex = 0
         form.cikisambar_yukleme()
         form.girisisyr.SelectedIndex = 1
         form.girisambar_yukleme()
         If Not yalnizSeri Then
             SatirEkle(form, "8691234500019", 2)
-            SatirEkle(form, "8691234500033", 4, 1)
+            SatirEkle(form, "8691234500033", boyaMiktari, 1)
         End If
         SatirEkle(form, "8691234500040", 2, 2, 3)
         form.yukle()
@@ -210,12 +210,41 @@ Public Class OnayTests
             Cevapla(DialogResult.Yes, Sub() form.SimpleButton8.PerformClick())
             Assert.Equal("2", FisSatiri(id)("ONAY").ToString())
             Assert.Equal("2", form.GridView2.GetRowCellValue(0, "ONAY"))
+            Assert.Empty(Cevapla(DialogResult.Yes, Sub() form.SimpleButton8.PerformClick()))
+            Assert.Equal("2", FisSatiri(id)("ONAY").ToString())
             form.SimpleButton10.PerformClick()
             Tikla(form.GridView2, 0, MouseButtons.Left)
             Assert.False(form.SimpleButton8.Enabled)
             Assert.True(form.SimpleButton9.Enabled)
             Assert.Equal({"Giriş Onayı Verilecek. Devam Etmek İstediğinize Eminmisiniz?", "Kontrol servisine bağlantı yok."}, Cevapla(DialogResult.Yes, Sub() form.SimpleButton9.PerformClick()))
             Assert.Equal("4", FisSatiri(id)("ONAY").ToString())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SeriLotStoguHerSeriLotIcinBirKezDusulur()
+        Using form = OnayAc()
+            Dim id = FisKaydet(form, boyaMiktari:=30)
+            Dim satirlar = Function(view As DevExpress.XtraGrid.Views.Grid.GridView) Enumerable.Range(1, 2).Select(Function(i) String.Join(" ", {"CODE", "TRACKTYPE", "ERR"}.Select(Function(a) view.GetRowCellValue(i, a))))
+            form.TabFormControl1.SelectedPage = form.TabFormPage2
+            Tikla(form.GridView2, 0, MouseButtons.Left)
+            Assert.Equal({"M003 1-1 ", "M004 2-1 "}, satirlar(form.GridView3))
+            Calistir("UPDATE DEPOTRANSFIS SET ONAY=4 WHERE ID=@p0", id)
+            form.TabFormControl1.SelectedPage = form.TabFormPage3
+            form.SimpleButton12.PerformClick()
+            Tikla(form.GridView5, 0, MouseButtons.Left)
+            Assert.Equal({"M003 1-1 ", "M004 2-1 "}, satirlar(form.GridView4))
+
+            ' Another pending row holds the drill's first serial, so that serial is short.
+            Calistir("INSERT INTO DEPOSERILOT (DTRANSREF, SLTRANSREF, SLREF, SERILOT, TIP, MIKTAR, OUTLFISREF, INLFISREF, PLACE) VALUES (0, 2, 3, 'SN-M004-0001', 2, 1, '0', '0', '1')")
+            form.SimpleButton12.PerformClick()
+            Tikla(form.GridView5, 0, MouseButtons.Left)
+            Assert.Equal("2-0", form.GridView4.GetRowCellValue(2, "TRACKTYPE"))
+            Calistir("UPDATE DEPOTRANSFIS SET ONAY=3 WHERE ID=@p0", id)
+            form.TabFormControl1.SelectedPage = form.TabFormPage2
+            form.SimpleButton10.PerformClick()
+            Tikla(form.GridView2, 0, MouseButtons.Left)
+            Assert.Equal("2-0", form.GridView3.GetRowCellValue(2, "TRACKTYPE"))
         End Using
     End Sub
 

@@ -42,6 +42,8 @@ Public Class TransferTests
             form.stokekle(1)
             form.bartex.Text = "0000000000000"
             form.stokekle(1)
+            form.bartex.Text = ""
+            form.stokekle(1)
             Assert.Equal(1, form.GridView1.RowCount)
             malzemesecimref = "3"
             form.stokekle(2)
