@@ -382,18 +382,11 @@ Partial Public Class DepoForm
         Loop
         rs.Close()
         rcmd.Parameters.Clear()
-        ' On this path the slip still ends with DRM '0' and LFREF '0' after the error is shown.
-        ' Both outcomes leave it ready to be posted again.
+        ' Only after the service accepts the take-back does the slip go back to DRM '0' with its
+        ' reference cleared; a refused take-back leaves it posted.
         If Not rc.LogoObjectControl(CType(10, ControlClass.LogoObjectControlType), CType(16, ControlClass.ObjectDataObjectType), Encoding.UTF8.GetBytes(Lfref)) Then
             XtraMessageBox.Show(rc.ErrorString, "Hata", MessageBoxButtons.OK, MessageBoxIcon.Error)
             logofispanel.Visible = False
-            rcmd.Connection = rcon
-            rcmd.CommandText = "UPDATE KMKFIS SET DRM='0',LFREF='0' WHERE ID=@ID"
-            rcmd.Parameters.Clear()
-            rcmd.Parameters.AddWithValue("@ID", If(id, ""))
-            rcmd.ExecuteNonQuery()
-            rcmd.Parameters.Clear()
-            GridView6.SetRowCellValue(GridView6.FocusedRowHandle, "DRM", "0")
             Exit Sub
         Else
             rcmd.Connection = rcon

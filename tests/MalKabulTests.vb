@@ -196,11 +196,13 @@ Public Class MalKabulTests
                 Assert.Equal("0", form.GridView6.GetRowCellValue(form.GridView6.FocusedRowHandle, "DRM"))
 
                 mesajlar.Calistir(Sub() form.malkabulonaymenu.PerformClick())
-                File.Delete(Directory.GetFiles(veri, "*.16.xml").Single())
+                Dim kayit = Directory.GetFiles(veri, "*.16.xml").Single()
+                File.Delete(kayit)
                 mesajlar.Calistir(Sub() form.malkabulfisgerialmenu.PerformClick())
                 Assert.Single(mesajlar.Mesajlar, Function(m) m.StartsWith("Geri alınacak kayıt bulunamadı"))
                 fis = Oku("SELECT DRM, LFREF FROM KMKFIS WHERE ID=" & id).Rows(0)
-                Assert.Equal({"0", "0"}, {fis("DRM").ToString, fis("LFREF").ToString})
+                Assert.Equal({"1", Path.GetFileName(kayit).Split("."c)(0)}, {fis("DRM").ToString, fis("LFREF").ToString})
+                Assert.Equal("1", form.GridView6.GetRowCellValue(form.GridView6.FocusedRowHandle, "DRM"))
             Finally
                 File.Delete(ini)
                 File.Delete(Path.Combine(Application.StartupPath, "LogoirsaliyeXml.xml"))
