@@ -532,11 +532,11 @@ Module Module1
             ' When onoff is "1", the local KUR table on rcon is read instead, and that query
             ' ignores the date.
             If onoff <> "1" Then
+                maincmd.Parameters.Clear()
+                maincmd.Parameters.AddWithValue("@EDATE", tarih.Date)
                 If doviztablosecimi = "0" Then
                     maincmd.Connection = con
-                    ' The date is written into the SQL text with the current culture's date
-                    ' format.
-                    maincmd.CommandText = "SELECT * FROM L_DAILYEXCHANGES WHERE CRTYPE='" & sqltirnak(dovizturno) & "' AND EDATE='" & tarih.Date & "'"
+                    maincmd.CommandText = "SELECT * FROM L_DAILYEXCHANGES WHERE CRTYPE='" & sqltirnak(dovizturno) & "' AND EDATE=@EDATE"
                     mainrs = maincmd.ExecuteReader
                     Do While mainrs.Read
 
@@ -549,7 +549,7 @@ Module Module1
                 ElseIf doviztablosecimi = "1" Then
                     maincmd.Connection = con
                     ' The firm number is padded to three digits, so firm 5 reads LG_EXCHANGE_005.
-                    maincmd.CommandText = "SELECT * FROM LG_EXCHANGE_" & firmasec.ToString("000") & " WHERE CRTYPE='" & sqltirnak(dovizturno) & "' AND EDATE='" & tarih.Date & "'"
+                    maincmd.CommandText = "SELECT * FROM LG_EXCHANGE_" & firmasec.ToString("000") & " WHERE CRTYPE='" & sqltirnak(dovizturno) & "' AND EDATE=@EDATE"
                     mainrs = maincmd.ExecuteReader
                     Do While mainrs.Read
 

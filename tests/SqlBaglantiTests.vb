@@ -158,5 +158,16 @@ Public Class SqlBaglantiTests
         doviztablosecimi = "1"
         Assert.True(dovizkurual(gun, "20") > 0)
         doviztablosecimi = "0"
+        ' a day-first culture whose calendar counts other years
+        Dim kultur = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("th-TH")
+        Try
+            Assert.Equal(gunluk, dovizkurual(gun, "1"))
+            doviztablosecimi = "1"
+            Assert.True(dovizkurual(gun, "20") > 0)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = kultur
+            doviztablosecimi = "0"
+        End Try
     End Sub
 End Class
