@@ -94,6 +94,25 @@ Public Class MalKabulTests
     End Sub
 
     <Fact>
+    Public Sub SiparisBaskaIsyerininAmbarlariylaGelir()
+        alimsiparisref = "1"
+        Dim mesajlar As New MesajKutulari
+        Dim secilen As String() = Nothing
+        mesajlar.Calistir(Sub()
+                              Using form As New malfisi With {.Tag = ""}
+                                  form.Show()
+                                  form.girisisyr.SelectedIndex = 1
+                                  form.girisambar_yukleme()
+                                  form.girisambar.SelectedIndex = 0
+                                  form.siparisekle()
+                                  secilen = {form.girisisyr.Text, form.girisambar.Text}
+                              End Using
+                          End Sub)
+        Assert.Empty(mesajlar.Mesajlar)
+        Assert.Equal({"000, MERKEZ", "000, MERKEZ AMBAR"}, secilen)
+    End Sub
+
+    <Fact>
     Public Sub DegistirIncelerSiler()
         Dim id = FisKaydet()
         Using form = Pencere()
