@@ -222,6 +222,8 @@ Partial Public Class DepoForm
         If secimform.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim form As New proseskaliteformkayitlar(secimform.SelectedRow.ID, CInt(GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "ID")))
             form.ShowDialog()
+            form.Dispose()
         End If
+        secimform.Dispose()
     End Sub
 End Class

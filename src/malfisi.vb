@@ -620,6 +620,12 @@ Public Class malfisi
         Dim SipTutar As Double = 0
         If data3.Rows.Count > 0 Then
             rcmd.Connection = rcon
+            rcmd.CommandText = "DELETE FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF IN (SELECT ID FROM KMKTRANS WHERE SESREF=@SESREF AND FISREF=@FISREF)"
+            rcmd.Parameters.Clear()
+            rcmd.Parameters.AddWithValue("@SESREF", sesref)
+            rcmd.Parameters.AddWithValue("@FISREF", degistirref)
+            rcmd.ExecuteNonQuery()
+            rcmd.Parameters.Clear()
             rcmd.CommandText = "DELETE FROM KMKTRANS WHERE SESREF='" & sesref & "' AND FISREF='" & degistirref & "'"
             rcmd.ExecuteNonQuery()
         End If
