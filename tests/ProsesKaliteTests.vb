@@ -19,6 +19,24 @@ Public Class ProsesKaliteTests
         sql.UretimAyarla(rst)
         Dim mesajlar As New MesajKutulari
         mesajlar.Calistir(Sub() SqlBaglan())
+        ' Logged in as a second user, as the login leaves it: girisyapankullaniciref is the user's LOGICALREF.
+        Using komut As New SqlCommand("INSERT INTO DEPOUSER (KUL, SIFRE, YETKI, AYETKI, CISAMB, GISAMB, TLCIKGY, TLGIRGY, TLCIKOY, TLGIROY) VALUES ('KALITE', '1', '', '', '', '', '', '', '', ''); SELECT SCOPE_IDENTITY()", rcon)
+            girisyapankullaniciref = Convert.ToString(komut.ExecuteScalar())
+        End Using
+    End Sub
+
+    Private Sub Calistir(sorgu As String)
+        Using komut As New SqlCommand(sorgu, rcon)
+            komut.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>Types text into a box key by key, as the keyboard does.</summary>
+    Private Shared Sub Yaz(kutu As Control, metin As String)
+        Dim wndProc = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each c In metin
+            wndProc.Invoke(kutu, {Message.Create(kutu.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+        Next
     End Sub
 
     Private Function Oku(sorgu As String) As DataTable
@@ -182,6 +200,43 @@ Public Class ProsesKaliteTests
     End Sub
 
     <Fact>
+    Public Sub VirgulluSayiVarsayilaniKesirliYazilir()
+        Baglan()
+        Using alanlar As New proseskaliteformalankayit(OrnekForm().ID)
+            alanlar.Show()
+            Dim kutu = HucreAc(alanlar.GridView1, 2, "VARSAYILANDEGER").Controls.OfType(Of NumericUpDown).Single().Controls.OfType(Of TextBox).Single()
+            kutu.Focus()
+            kutu.SelectAll()
+            Yaz(kutu, "2,5")
+            alanlar.GridControl1.Focus()
+            alanlar.GridView1.CloseEditor()
+            alanlar.btnOk.PerformClick()
+        End Using
+        Assert.Equal(2.5D, CDec(Oku("SELECT VARSAYILANDEGER FROM PROSESKALITEFORMALAN WHERE ACK = 'Ağırlık'").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub AlanlarHatadanSonraYenidenKaydedilir()
+        Baglan()
+        Dim form As New PROSESKALITEFORM With {.ACK = "Giriş Kontrol", .AKTIF = True}
+        Veritabani.UretimEngine.Insert(form)
+        Dim mesajlar As New MesajKutulari
+        Using alanlar As New proseskaliteformalankayit(form.ID)
+            alanlar.Show()
+            HucreYaz(alanlar.GridView1, YeniSatir, "ACK", "Not")
+            HucreYaz(alanlar.GridView1, YeniSatir, "ACK", "Adet")
+            Calistir("ALTER TABLE PROSESKALITEFORM DROP COLUMN OZELLIKLERIGORUNTULE")
+            mesajlar.Calistir(Sub() alanlar.btnOk.PerformClick())
+            Assert.Contains(mesajlar.Mesajlar, Function(m) m.Contains("OZELLIKLERIGORUNTULE"))
+            Assert.Equal(0, Oku("SELECT * FROM PROSESKALITEFORMALAN").Rows.Count)
+            Calistir("ALTER TABLE PROSESKALITEFORM ADD OZELLIKLERIGORUNTULE bit NOT NULL DEFAULT 0")
+            alanlar.btnOk.PerformClick()
+            Assert.Equal(DialogResult.OK, alanlar.DialogResult)
+        End Using
+        Assert.Equal({"Not", "Adet"}, Oku("SELECT ACK FROM PROSESKALITEFORMALAN ORDER BY SIRA").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+    End Sub
+
+    <Fact>
     Public Sub AlanlarHerTurleTanimlanirSiralanirVeKaydedilir()
         Baglan()
         Dim form As New PROSESKALITEFORM With {.ACK = "Giriş Kontrol", .AKTIF = True}
@@ -322,6 +377,8 @@ Public Class ProsesKaliteTests
                                                                           End Sub, Sub() liste.btnDuzenle.PerformClick()))
             Assert.Equal("ilk", gorulen)
             Assert.NotNull(CType(liste.GridView1.GetFocusedRow(), ProsesKaliteFormKaydiViewModel).DUZENLEME_TARIHI)
+            Dim kullanicilar = Oku("SELECT KAYIT_KULID, DUZENLEME_KULID FROM PROSESKALITEFORMKAYDI WHERE URETIMID = " & uretim).Rows(0)
+            Assert.Equal({CInt(girisyapankullaniciref), CInt(girisyapankullaniciref)}, {CInt(kullanicilar(0)), CInt(kullanicilar(1))})
             Assert.Equal("ikinci", Oku("SELECT DEGER FROM PROSESKALITEFORMDEGER JOIN PROSESKALITEFORMALAN ON PROSESKALITEFORMALAN.ID = FORMALANID WHERE ACK = 'Not'").Rows.Cast(Of DataRow).Single()(0))
             mesajlar.Calistir(Sub() liste.btnSil.PerformClick())
             Assert.Equal(0, liste.GridView1.DataRowCount)
@@ -330,7 +387,7 @@ Public Class ProsesKaliteTests
     End Sub
 
     <Fact>
-    Public Sub KayitKaydiHatadaGeriAlinirHicbirSeyKalmaz()
+    Public Sub KayitKaydiHatadaGeriAlinirYenidenKaydedilir()
         Baglan()
         Dim form = OrnekForm()
         Dim uretim = UretimEkle("U1")
@@ -345,11 +402,17 @@ Public Class ProsesKaliteTests
             End Using
             mesajlar.Calistir(Sub() giris.btnOk.PerformClick())
             Assert.False(giris.KaydedildiMi)
+            Assert.Contains(mesajlar.Mesajlar, Function(m) m.Contains("ISIM"))
+            Assert.Equal(0, Oku("SELECT * FROM PROSESKALITEFORMKAYDI").Rows.Count)
+            Assert.Equal(0, Oku("SELECT * FROM PROSESKALITEFORMDEGER").Rows.Count)
+            Calistir("ALTER TABLE PROSESKALITEFORMFOTOGRAF ADD ISIM nvarchar(250) NULL")
+            mesajlar.Calistir(Sub() giris.btnOk.PerformClick())
+            Assert.True(giris.KaydedildiMi)
         End Using
         File.Delete(foto)
-        Assert.Contains(mesajlar.Mesajlar, Function(m) m.Contains("ISIM"))
-        Assert.Equal(0, Oku("SELECT * FROM PROSESKALITEFORMKAYDI").Rows.Count)
-        Assert.Equal(0, Oku("SELECT * FROM PROSESKALITEFORMDEGER").Rows.Count)
+        Assert.Equal(1, Oku("SELECT * FROM PROSESKALITEFORMKAYDI").Rows.Count)
+        Assert.Equal(9, Oku("SELECT * FROM PROSESKALITEFORMDEGER").Rows.Count)
+        Assert.Equal(1, Oku("SELECT * FROM PROSESKALITEFORMFOTOGRAF").Rows.Count)
     End Sub
 
     <Fact>

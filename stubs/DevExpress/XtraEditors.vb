@@ -479,6 +479,10 @@ Namespace DevExpress.XtraEditors
             Kutu.DecimalPlaces = ozellik.Mask.Basamak
             AddHandler Kutu.ValueChanged, Sub(s, e) DegerDegisti()
             YaziyiTut(Kutu)
+            ' A mask without decimals, such as "f00", refuses the decimal separator, as in the suite.
+            For Each yazi In Kutu.Controls.OfType(Of TextBox)()
+                AddHandler yazi.KeyPress, Sub(s, e) e.Handled = e.Handled OrElse (Not ozellik.Mask.Ondalikli AndAlso e.KeyChar.ToString() = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+            Next
         End Sub
         ''' <summary>A typed number counts once the box is left, or on Return or Tab, as in the suite.</summary>
         Friend Shared Sub YaziyiTut(kutu As NumericUpDown)
