@@ -5,9 +5,8 @@ Public Class goruntugosterform
     Public Sub New(ByVal name As String, ByVal data As Byte())
         InitializeComponent()
         Text = name + " - " + Text
-        Using ms = New IO.MemoryStream(data)
-            PictureEdit1.Image = Image.FromStream(ms)
-        End Using
+        ' The image reads its stream for its whole life, so the stream is left open with it.
+        PictureEdit1.Image = Image.FromStream(New IO.MemoryStream(data))
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click

@@ -32,6 +32,7 @@ Public Class proseskaliteformalankayit
 
     Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click
         Dim x As BindingList(Of PROSESKALITEFORMALAN) = GridControl1.DataSource
+        Dim yeniler = x.Where(Function(i) i.ID = 0).ToList
         Using tr = Veritabani.UretimEngine.BeginTransaction
             Try
                 ' ID 0 marks a row that has not been stored yet, so it is inserted. Any other row
@@ -49,11 +50,13 @@ Public Class proseskaliteformalankayit
                 _form.OZELLIKLERIGORUNTULE = ceOzellikGoruntule.Checked
                 Veritabani.UretimEngine.Update(_form)
                 ' Nothing is stored until this commit. On any exception everything rolls back and
-                ' the dialog stays open with the edits still in the grid.
+                ' the dialog stays open with the edits still in the grid; rows inserted by this save
+                ' get ID 0 back, so the next save inserts them again.
                 tr.Commit()
                 DialogResult = Windows.Forms.DialogResult.OK
             Catch ex As Exception
                 tr.Rollback()
+                yeniler.ForEach(Sub(i) i.ID = 0)
                 XtraMessageBox.Show(ex.Message, "Hata", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End Using
@@ -151,7 +154,7 @@ Public Class proseskaliteformalankayit
                     Case ProsesKaliteFormAlanTur.VirgulluSayi
                         Dim edit As New RepositoryItemSpinEdit
                         edit.Mask.UseMaskAsDisplayFormat = True
-                        edit.Mask.EditMask = "f00"
+                        edit.Mask.EditMask = "f"
                         e.RepositoryItem = edit
                     Case ProsesKaliteFormAlanTur.Tarih
                         Dim edit As New RepositoryItemDateEdit

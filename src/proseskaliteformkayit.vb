@@ -108,6 +108,7 @@ Public Class proseskaliteformkayit
                 row.OZELLIKLERIGORUNTULE = form.OZELLIKLERIGORUNTULE
             End If
         End If
+        frm.Dispose()
     End Sub
 
     ''' <summary>

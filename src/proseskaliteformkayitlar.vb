@@ -29,13 +29,14 @@ Public Class proseskaliteformkayitlar
         item.FORMID = _formId
         item.URETIMID = _uretimId
         item.KAYIT_TARIHI = DateTime.Now
-        item.KAYIT_KULID = 1
+        item.KAYIT_KULID = girisyapankullaniciref
         Try
             Dim frm = New proseskalitegirisform(_formId, _uretimId, item)
             frm.ShowDialog()
             ' A new record refreshes the grid when the entry form's KaydedildiMi is set, while an
             ' edit refreshes on DialogResult.OK.
             If frm.KaydedildiMi Then Init()
+            frm.Dispose()
         Catch ex As Exception
             XtraMessageBox.Show(ex.Message, "Hata", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -52,6 +53,7 @@ Public Class proseskaliteformkayitlar
         Try
             Dim frm = New proseskalitegirisform(_formId, _uretimId, item)
             If frm.ShowDialog() = DialogResult.OK Then Init()
+            frm.Dispose()
         Catch ex As Exception
             XtraMessageBox.Show(ex.Message, "Hata", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -66,7 +66,7 @@ Public Class proseskalitegirisform
             ' One value row is expected per field. If a field has several, the builders take the
             ' first one found.
             _degerler = Veritabani.UretimEngine.ProsesKaliteFormDeger.Where(Function(x) x.KAYITID = _kayit.ID).ToList
-            _degerler.ForEach(Sub(x) x.KULID = 1)
+            _degerler.ForEach(Sub(x) x.KULID = girisyapankullaniciref)
         Else
             _degerler = New List(Of PROSESKALITEFORMDEGER)
         End If
@@ -142,7 +142,7 @@ Public Class proseskalitegirisform
         lbl.Font = _font
         lbl.Text = alan.ACK
         lbl.Top = _sonYukseklikKonumu
-        lbl.CreateGraphics().MeasureString(lbl.Text, lbl.Font)
+        Using g = lbl.CreateGraphics() : g.MeasureString(lbl.Text, lbl.Font) : End Using
         _maksimumGenislik = Math.Max(_maksimumGenislik, lbl.Width + _labelMarginRight)
         ' TextEdit oluştur
         Dim control As New DevExpress.XtraEditors.TextEdit
@@ -200,7 +200,7 @@ Public Class proseskalitegirisform
         lbl.Font = _font
         lbl.Text = alan.ACK
         lbl.Top = _sonYukseklikKonumu
-        lbl.CreateGraphics().MeasureString(lbl.Text, lbl.Font)
+        Using g = lbl.CreateGraphics() : g.MeasureString(lbl.Text, lbl.Font) : End Using
         _maksimumGenislik = Math.Max(_maksimumGenislik, lbl.Width + _labelMarginRight)
         ' Checked oluştur
         Dim control As New DevExpress.XtraEditors.CheckEdit
@@ -244,7 +244,7 @@ Public Class proseskalitegirisform
         lbl.Font = _font
         lbl.Text = alan.ACK
         lbl.Top = _sonYukseklikKonumu
-        lbl.CreateGraphics().MeasureString(lbl.Text, lbl.Font)
+        Using g = lbl.CreateGraphics() : g.MeasureString(lbl.Text, lbl.Font) : End Using
         _maksimumGenislik = Math.Max(_maksimumGenislik, lbl.Width + _labelMarginRight)
         ' DateEdit oluştur
         Dim control As New DevExpress.XtraEditors.DateEdit
@@ -288,7 +288,7 @@ Public Class proseskalitegirisform
         lbl.Font = _font
         lbl.Text = alan.ACK
         lbl.Top = _sonYukseklikKonumu
-        lbl.CreateGraphics().MeasureString(lbl.Text, lbl.Font)
+        Using g = lbl.CreateGraphics() : g.MeasureString(lbl.Text, lbl.Font) : End Using
         _maksimumGenislik = Math.Max(_maksimumGenislik, lbl.Width + _labelMarginRight)
         ' ComboBoxEdit oluştur
         Dim control As New DevExpress.XtraEditors.ComboBoxEdit
@@ -335,7 +335,7 @@ Public Class proseskalitegirisform
         lbl.Font = _font
         lbl.Text = alan.ACK
         lbl.Top = _sonYukseklikKonumu
-        lbl.CreateGraphics().MeasureString(lbl.Text, lbl.Font)
+        Using g = lbl.CreateGraphics() : g.MeasureString(lbl.Text, lbl.Font) : End Using
         _maksimumGenislik = Math.Max(_maksimumGenislik, lbl.Width + _labelMarginRight)
         ' Görüntü ekle butonunu oluştur
         Dim btnEkle As New DevExpress.XtraEditors.SimpleButton
@@ -429,6 +429,7 @@ Public Class proseskalitegirisform
                                              ' The item is hidden rather than removed, so indexes
                                              ' of later items still line up with Fotograflar.
                                              Item.Visible = False
+                                             Item.Checked = False
 
                                              Dim itemKonum = group.Items.IndexOf(Item)
                                              ' Gallery items and Fotograflar are appended in the
@@ -456,7 +457,7 @@ Public Class proseskalitegirisform
         lbl.Font = New Font(_font.FontFamily, _font.Size + 2, FontStyle.Bold)
         lbl.Text = alan.ACK
         lbl.Top = _sonYukseklikKonumu
-        lbl.CreateGraphics().MeasureString(lbl.Text, lbl.Font)
+        Using g = lbl.CreateGraphics() : g.MeasureString(lbl.Text, lbl.Font) : End Using
         Container1.Controls.Add(lbl)
         ' Değer oluştur
         Dim deger = _degerler.FirstOrDefault(Function(x) x.FORMALANID = alan.ID)
@@ -486,7 +487,7 @@ Public Class proseskalitegirisform
         lbl.Font = _font
         lbl.Text = alan.ACK
         lbl.Top = _sonYukseklikKonumu
-        lbl.CreateGraphics().MeasureString(lbl.Text, lbl.Font)
+        Using g = lbl.CreateGraphics() : g.MeasureString(lbl.Text, lbl.Font) : End Using
         Container1.Controls.Add(lbl)
 
         _sonYukseklikKonumu = lbl.Top + lbl.Height
@@ -503,11 +504,10 @@ Public Class proseskalitegirisform
         control.Properties.SizeMode = DevExpress.XtraEditors.Controls.PictureSizeMode.Zoom
 
         ' DefaultValue base64 Stringi olarak saklanıyor
-        Using memory As New MemoryStream(Convert.FromBase64String(alan.VARSAYILANDEGER))
-            ' VARSAYILANDEGER must be valid base64 of an image. Otherwise this throws out of Init
-            ' and the form fails to open.
-            control.Image = Image.FromStream(memory)
-        End Using
+        ' VARSAYILANDEGER must be valid base64 of an image. Otherwise this throws out of Init
+        ' and the form fails to open. The image reads its stream for its whole life, so the stream
+        ' is left open with it.
+        control.Image = Image.FromStream(New MemoryStream(Convert.FromBase64String(alan.VARSAYILANDEGER)))
 
         Dim btnGoster As New DevExpress.XtraEditors.SimpleButton
         btnGoster.Text = "Göster"
@@ -547,13 +547,13 @@ Public Class proseskalitegirisform
 
 
     Private Sub GaleriyeFotografEkle(ByVal gallery As DevExpress.XtraBars.Ribbon.GalleryControl, ByVal data() As [Byte], ByVal name As String)
-        Dim image As System.Drawing.Image = Nothing
-        Using ms As New MemoryStream(data)
-            image = System.Drawing.Image.FromStream(ms)
-        End Using
+        ' The stream stays open while the full image is drawn into the thumbnail; the full image
+        ' is then disposed.
+        Dim image As System.Drawing.Image = System.Drawing.Image.FromStream(New MemoryStream(data))
         ' The gallery shows a 32x32 thumbnail. Value keeps the full file bytes for the viewer
         ' opened on double-click.
         Dim bmp As New Bitmap(image, New Size(32, 32))
+        image.Dispose()
         Dim item As New GalleryItem() With {
             .Image = bmp
             }
@@ -565,17 +565,20 @@ Public Class proseskalitegirisform
     End Sub
 
     Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click
+        Dim yeniKayit = _kayit.ID = 0
+        Dim yeniDegerler = _liste.Select(Function(x) x.Deger).Where(Function(x) x.ID = 0).ToList
+        Dim yeniFotograflar = _liste.SelectMany(Function(x) x.Fotograflar).Where(Function(x) x.ID = 0).ToList
         Using tx As Transaction = Veritabani.UretimEngine.BeginTransaction
             Try
                 ' ID 0 means a new record. The constructor accepts it, and Init then loads no
                 ' earlier values.
                 If _kayit.ID = 0 Then
                     _kayit.KAYIT_TARIHI = DateTime.Now
-                    _kayit.KAYIT_KULID = 1
+                    _kayit.KAYIT_KULID = girisyapankullaniciref
                     Veritabani.UretimEngine.Insert(Of PROSESKALITEFORMKAYDI)(_kayit)
                 Else
                     _kayit.DUZENLEME_TARIHI = DateTime.Now
-                    _kayit.DUZENLEME_KULID = 1
+                    _kayit.DUZENLEME_KULID = girisyapankullaniciref
                     Veritabani.UretimEngine.Update(Of PROSESKALITEFORMKAYDI)(_kayit)
                 End If
 
@@ -612,19 +615,23 @@ Public Class proseskalitegirisform
                                                                 Veritabani.UretimEngine.Insert(Of PROSESKALITEFORMFOTOGRAF)(x)
                                                             End If
                                                         End Sub)
-                        ' Silinecek görseller var mı?
-                        it.SilinenFotograflar.ForEach(Sub(x) Veritabani.UretimEngine.Delete(Of PROSESKALITEFORMFOTOGRAF)(x))
+                        ' Silinecek görseller var mı? Never-saved photos (ID 0) have no row to delete.
+                        it.SilinenFotograflar.Where(Function(x) x.ID <> 0).ToList.ForEach(Sub(x) Veritabani.UretimEngine.Delete(Of PROSESKALITEFORMFOTOGRAF)(x))
                     End If
                 Next
 
                 ' Nothing is committed until every value and photo is written. An exception
-                ' anywhere rolls all of it back, and KaydedildiMi stays False.
+                ' anywhere rolls all of it back, KaydedildiMi stays False, and what this save
+                ' inserted gets ID 0 back, so the next save inserts it again.
                 tx.Commit()
                 KaydedildiMi = True
                 DevExpress.XtraEditors.XtraMessageBox.Show("Bilgiler başarı ile kaydedildi")
                 DialogResult = DialogResult.OK
             Catch ex As Exception
                 tx.Rollback()
+                If yeniKayit Then _kayit.ID = 0
+                yeniDegerler.ForEach(Sub(x) x.ID = 0)
+                yeniFotograflar.ForEach(Sub(x) x.ID = 0)
                 DevExpress.XtraEditors.XtraMessageBox.Show(ex.Message, "Hata", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End Using
