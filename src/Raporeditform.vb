@@ -84,8 +84,8 @@ Partial Public Class raporeditform
     End Sub
     ''' <summary>
     ''' Opens a blank template when yazdirraporidedit is empty, picked by yazdirreptypeedit ("1" or
-    ''' "2"), or otherwise the stored design with that ID. With an empty ID and any other type, no
-    ''' report is opened.
+    ''' "2"), or otherwise the stored design with that ID (an empty design when no row has that
+    ''' ID). With an empty ID and any other type, no report is opened.
     ''' </summary>
     Public Sub raporac()
         Dim veriss As Byte()
@@ -136,10 +136,12 @@ Partial Public Class raporeditform
             ' The reader is closed before the layout is loaded, so the shared command and
             ' connection are not held by it afterwards.
             rrs.Close()
-            ' If no row matched, veriss is still Nothing, and New MemoryStream(Nothing) throws
-            ' ArgumentNullException.
-            Dim str1 As New MemoryStream(veriss)
-            xtrep.LoadLayout(str1)
+            ' If no row matched (e.g. the design was deleted), veriss is still Nothing and no layout
+            ' is loaded, so an empty design opens.
+            If veriss IsNot Nothing Then
+                Dim str1 As New MemoryStream(veriss)
+                xtrep.LoadLayout(str1)
+            End If
             ' The stored design's name becomes the tab caption, where a new design shows "Yeni
             ' Tasarım".
             xtrep.DisplayName = REPNAME
@@ -147,10 +149,9 @@ Partial Public Class raporeditform
         End If
 
 
-        ' This relies on one of the branches above having opened a report, so that an active
-        ' document exists. Closing its tab is turned off, so the single design stays open in the
-        ' designer.
-        CType(ReportDesigner1.XtraTabbedMdiManager, DocumentManager).View.ActiveDocument.Properties.AllowClose = DevExpress.Utils.DefaultBoolean.False
+        ' When a branch above opened a report, closing its tab is turned off, so the single design
+        ' stays open in the designer. With no report opened there is no active document.
+        If CType(ReportDesigner1.XtraTabbedMdiManager, DocumentManager).View.ActiveDocument IsNot Nothing Then CType(ReportDesigner1.XtraTabbedMdiManager, DocumentManager).View.ActiveDocument.Properties.AllowClose = DevExpress.Utils.DefaultBoolean.False
 
     End Sub
 

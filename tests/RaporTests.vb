@@ -140,6 +140,17 @@ Public Class RaporTests
     End Sub
 
     <Fact>
+    Public Sub SilinmisTasarimVeBilinmeyenTurTasarimciyiAcar()
+        Baglan()
+        yazdiractipi = "edit"
+        Using liste As New tasarimlisteform
+            liste.Show()
+            FormdaCalis(Of raporeditform)(Sub(f) f.Close(), Sub() liste.tasarimac("999", ""))
+            FormdaCalis(Of raporeditform)(Sub(f) f.Close(), Sub() liste.tasarimac("", "3"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OnSutunluEtiketTasarimiHerSatirdan11EtiketVerir()
         Baglan()
         MalKabulEkle()
