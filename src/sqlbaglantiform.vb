@@ -7,6 +7,7 @@ Public Class sqlbaglantiform
     Dim sqlrs As SqlDataReader
     Private WithEvents rc As New RstConServisControl.ControlClass
     Private Sub sqlbaglantiform_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        sqlcon.Close()
         ' A flag of 0 means the form is closing without a save, since the Save button sets it to 1
         ' just before closing. In that case the whole application shuts down.
         If sqlayardegistir = 0 Then
@@ -88,9 +89,9 @@ Public Class sqlbaglantiform
             sqlservermodul.SQLliteconnect.Close()
         Catch ex As Exception
             MsgBox(Err.Description)
+            Exit Sub
         End Try
-        ' This is set even when the SQLite update above threw. Closing afterwards then still
-        ' counts as a save and does not exit the application.
+        ' Reached only when the SQLite update above succeeded, so closing counts as a save.
         sqlayardegistir = 1
         WriteINI("controlserver", "ip", objip.Text, Application.StartupPath + "\DepoSetting.ini")
         WriteINI("controlserver", "port", objport.Text, Application.StartupPath + "\DepoSetting.ini")
@@ -194,10 +195,11 @@ Public Class sqlbaglantiform
     End Sub
 
     ''' <summary>
-    ''' Runs whenever the firm popup closes, so the periods follow the chosen firm.
+    ''' Runs whenever the firm popup closes while the connection is open, so the periods follow
+    ''' the chosen firm.
     ''' </summary>
     Private Sub frm_Closed(sender As Object, e As DevExpress.XtraEditors.Controls.ClosedEventArgs) Handles frm.Closed
-        donemyukle()
+        If sqlcon.State = ConnectionState.Open Then donemyukle()
     End Sub
     Sub donemyukle()
         dnm.Properties.Items.Clear()

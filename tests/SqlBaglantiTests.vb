@@ -146,6 +146,18 @@ Public Class SqlBaglantiTests
     End Sub
 
     <Fact>
+    Public Sub FirmaListesiBaglanmadanKapanincaHataVermez()
+        uretimdencalistir = 0
+        Dim form As New sqlbaglantiform
+        form.Show()
+        Dim kutu = form.frm.Controls.OfType(Of ComboBox).Single()
+        GetType(ComboBox).GetMethod("OnDropDownClosed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(kutu, {EventArgs.Empty})
+        Assert.Equal(0, form.dnm.Properties.Items.Count)
+        sqlayardegistir = 1
+        form.Close()
+    End Sub
+
+    <Fact>
     Public Sub DovizKuruTariheGoreOkunur()
         sql.UretimAyarla(YeniVeritabani())
         Dim mesajlar As New MesajKutulari
