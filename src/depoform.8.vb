@@ -450,16 +450,18 @@ Partial Public Class DepoForm
         rcmd.Parameters.AddWithValue("@ID", If(yazdirraporid, ""))
         rrs = rcmd.ExecuteReader
         Do While rrs.Read
-            ' A REPORTDESIGN row must exist for yazdirraporid. If none is found, bytes stays
-            ' Nothing when the layout is loaded.
+            ' If no REPORTDESIGN row has yazdirraporid (e.g. the design was deleted), bytes stays
+            ' Nothing and no layout is loaded.
             bytes = rrs.Item("REPDATA")
         Loop
         rrs.Close()
         rcmd.Parameters.Clear()
 
 
-        Dim ms As New System.IO.MemoryStream(bytes)
-        raports.LoadLayout(ms)
+        If bytes IsNot Nothing Then
+            Dim ms As New System.IO.MemoryStream(bytes)
+            raports.LoadLayout(ms)
+        End If
 
 
         Dim row As DataRow

@@ -79,12 +79,14 @@ Public Class MalKabulTests
                                         f.girisisyr.SelectedIndex = 0
                                         f.girisambar_yukleme()
                                         f.girisambar.SelectedIndex = 0
+                                        f.stokekle(1)
                                         f.bartex.Text = "8691234500019"
                                         f.stokekle(1)
                                         f.bno.Text = "E-9"
                                         f.SimpleButton1.PerformClick()
                                     End Sub, Sub() form.SimpleButton16.PerformClick())
             Assert.Equal(1, form.GridView6.RowCount)
+            Assert.Single(Oku("SELECT * FROM KMKTRANS").Rows)
             Assert.Equal({"0", "000, MERKEZ AMBAR", "0"}, {form.GridView6.GetRowCellValue(0, "DRM"), form.GridView6.GetRowCellValue(0, "AMBAR"), form.GridView6.GetRowCellValue(0, "LFREF")})
             Assert.StartsWith("KMK", form.GridView6.GetRowCellValue(0, "FISNO").ToString)
             FisKaydet(False)
