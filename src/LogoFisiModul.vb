@@ -153,6 +153,7 @@ Module LogoFisiModul
 
         cmd.Connection = con
         cmd.CommandText = stinserttyeec
+        cmd.Transaction = con.BeginTransaction
         Try
             rs = cmd.ExecuteReader
             Do While rs.Read
@@ -163,6 +164,7 @@ Module LogoFisiModul
             rs.Close()
             sonuc(0) = "error"
             sonuc(1) = "5: " & Err.Description
+            cmd.Transaction.Rollback()
             Return sonuc
         End Try
 
@@ -170,6 +172,7 @@ Module LogoFisiModul
         If spfisno = "" Then
             sonuc(0) = "error"
             sonuc(1) = "6: Fiş İşlenmedi"
+            cmd.Transaction.Rollback()
             Return sonuc
         End If
 
@@ -200,6 +203,7 @@ Module LogoFisiModul
         Dim outtransstyprd As String = ""
 
         Dim kmcksadedlprdodr As New List(Of String)
+        Dim lotmiktarlar As New List(Of Double)
 
         For itmsktrn = 0 To itemss.Rows.Count - 1
             stlmiktmo = 1
@@ -271,12 +275,14 @@ Module LogoFisiModul
                 rs.Close()
                 sonuc(0) = "error"
                 sonuc(1) = "7: " & Err.Description
+                cmd.Transaction.Rollback()
                 Return sonuc
             End Try
 
             If st_k1 = "" Then
                 sonuc(0) = "error"
                 sonuc(1) = "8: Fiş İşlenmedi"
+                cmd.Transaction.Rollback()
                 Return sonuc
             End If
 
@@ -316,24 +322,28 @@ Module LogoFisiModul
                 rs.Close()
                 sonuc(0) = "error"
                 sonuc(1) = "9: " & Err.Description
+                cmd.Transaction.Rollback()
                 Return sonuc
             End Try
 
             If st_k2 = "" Then
                 sonuc(0) = "error"
                 sonuc(1) = "10: Fiş İşlenmedi"
+                cmd.Transaction.Rollback()
                 Return sonuc
             End If
 
             '=========================================================================
 
             kmcksadedlprdodr.Clear()
+            lotmiktarlar.Clear()
             kalem = 0
             rcmd.Connection = rcon
             rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itemss.Rows(itmsktrn)("ID") & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 kmcksadedlprdodr.Add(rs("SLTRANSREF"))
+                lotmiktarlar.Add(rs("MIKTAR"))
             Loop
             rs.Close()
 
@@ -366,9 +376,9 @@ Module LogoFisiModul
                 rs.Close()
 
                 If in_sltyprf = "1" Then
-                    smtlminsert1 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                    smtlminsert2 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                    smtlminsert3 = itemss.Rows(itmsktrn)("MIKTAR")
+                    smtlminsert1 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
+                    smtlminsert2 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
+                    smtlminsert3 = lotmiktarlar(i)
                     smtlminsert4 = 0
                     smtlminsert5 = 0
                     smtlminsert6 = itemss.Rows(itmsktrn)("MIKTAR")
@@ -429,12 +439,14 @@ Module LogoFisiModul
                     rs.Close()
                     sonuc(0) = "error"
                     sonuc(1) = "11: " & Err.Description
+                    cmd.Transaction.Rollback()
                     Return sonuc
                 End Try
 
                 If outtransstyprd = "" Then
                     sonuc(0) = "error"
                     sonuc(1) = "12: Serilot İşlenmedi"
+                    cmd.Transaction.Rollback()
                     Return sonuc
                 End If
 
@@ -460,11 +472,11 @@ Module LogoFisiModul
                 rs.Close()
 
                 If in_sltyprf = "1" Then
-                    smtlminsert1 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                    smtlminsert2 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                    smtlminsert3 = itemss.Rows(itmsktrn)("MIKTAR")
-                    smtlminsert4 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                    smtlminsert5 = itemss.Rows(itmsktrn)("MIKTAR")
+                    smtlminsert1 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
+                    smtlminsert2 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
+                    smtlminsert3 = lotmiktarlar(i)
+                    smtlminsert4 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
+                    smtlminsert5 = lotmiktarlar(i)
                     smtlminsert6 = itemss.Rows(itmsktrn)("MIKTAR")
                     smtlminsert7 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
                 ElseIf in_sltyprf = "2" Then
@@ -523,12 +535,14 @@ Module LogoFisiModul
                     rs.Close()
                     sonuc(0) = "error"
                     sonuc(1) = "13: " & Err.Description
+                    cmd.Transaction.Rollback()
                     Return sonuc
                 End Try
 
                 If outtransstyprd = "" Then
                     sonuc(0) = "error"
                     sonuc(1) = "14: Serilot İşlenmedi"
+                    cmd.Transaction.Rollback()
                     Return sonuc
                 End If
 
@@ -537,6 +551,7 @@ Module LogoFisiModul
             Next
         Next
 
+        cmd.Transaction.Commit()
         sonuc(0) = "ok"
         sonuc(2) = spfisno
         Return sonuc
@@ -783,6 +798,7 @@ Module LogoFisiModul
             Dim in_refin As String = ""
             Dim dzngdri As DateTime = "21-12-" & Now.Year
             Dim logicalrefs As New List(Of String)
+            Dim lotmiktarlar As New List(Of Double)
 
             writer.WriteStartElement("TRANSACTIONS")
             For ksmlclr = 0 To itemss.Rows.Count - 1
@@ -836,12 +852,14 @@ Module LogoFisiModul
 
                 '===========================================================================
                 logicalrefs.Clear()
+                lotmiktarlar.Clear()
                 seritrans = 0
                 rcmd.Connection = rcon
                 rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itemss.Rows(ksmlclr)("ID") & "'"
                 rs = rcmd.ExecuteReader
                 Do While rs.Read
                     logicalrefs.Add(rs("SLTRANSREF"))
+                    lotmiktarlar.Add(rs("MIKTAR"))
                 Loop
                 rs.Close()
                 If logicalrefs.Count > 0 Then
@@ -873,9 +891,9 @@ Module LogoFisiModul
                         rs.Close()
 
                         If in_sltyprf = "1" Then
-                            mkzlmiktar = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) / stlmikt1n * stlmikt2n
-                            ksrimktar = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) / stlmikt1n * stlmikt2n
-                            kirlvmktar = itemss.Rows(ksmlclr)("MIKTAR")
+                            mkzlmiktar = lotmiktarlar(seriloop) / stlmikt1n * stlmikt2n
+                            ksrimktar = lotmiktarlar(seriloop) / stlmikt1n * stlmikt2n
+                            kirlvmktar = lotmiktarlar(seriloop)
                             kslmiktar = 0
                             srlslmal = 0
                             srlttl = itemss.Rows(ksmlclr)("MIKTAR")

@@ -60,6 +60,11 @@ Public Class OnayTests
         Return sql.Oku(rst, "SELECT MAX(ID) AS ID FROM DEPOTRANSFIS").Rows(0)("ID").ToString()
     End Function
 
+    ''' <summary>Splits the paint line's 4 into 3 of lot LOT-2026-001 and 1 of LOT-2026-002.</summary>
+    Private Sub IkiLot()
+        Calistir("INSERT INTO DEPOSERILOT (DTRANSREF, SLTRANSREF, SLREF, SERILOT, TIP, MIKTAR, OUTLFISREF, INLFISREF, PLACE, EXPDATE) SELECT DTRANSREF, 4, 2, 'LOT-2026-002', TIP, 1, '0', '0', PLACE, EXPDATE FROM DEPOSERILOT WHERE SLTRANSREF=1; UPDATE DEPOSERILOT SET MIKTAR=3 WHERE SLTRANSREF=1")
+    End Sub
+
     Private Function FisSatiri(id As String) As DataRow
         Return sql.Oku(rst, "SELECT * FROM DEPOTRANSFIS WHERE ID=" & id).Rows(0)
     End Function
@@ -225,6 +230,7 @@ Public Class OnayTests
         Try
             Using form = OnayAc(), program = ServisBaslat(form)
                 Dim id = FisKaydet(form)
+                IkiLot()
                 Assert.Empty(IkiOnay(form))
                 Dim fis = FisSatiri(id)
                 Assert.Equal("5", fis("ONAY").ToString())
@@ -234,7 +240,7 @@ Public Class OnayTests
                 Dim slip = xml.Root.Element("SLIP")
                 Assert.Equal({"25", "0", "2"}, {"TYPE", "SOURCE_WH", "DEST_WH"}.Select(Function(a) slip.Element(a).Value))
                 Assert.Equal({"M001 2", "M003 4", "M004 2"}, slip.Descendants("TRANSACTION").Select(Function(t) t.Element("ITEM_CODE").Value & " " & t.Element("QUANTITY").Value))
-                Assert.Equal({"LOT-2026-001 4", "SN-M004-0001 1", "SN-M004-0002 1"}, slip.Descendants("SERIAL_LOT_TRN").Select(Function(t) t.Element("SL_CODE").Value & " " & t.Element("QUANTITY").Value))
+                Assert.Equal({"LOT-2026-001 3 3", "LOT-2026-002 1 1", "SN-M004-0001 1 1", "SN-M004-0002 1 1"}, slip.Descendants("SERIAL_LOT_TRN").Select(Function(t) String.Join(" ", {"SL_CODE", "QUANTITY", "MU_QUANTITY"}.Select(Function(a) t.Element(a).Value))))
 
                 Tikla(form.GridView2, 0, MouseButtons.Right)
                 Assert.True(form.fisgerialmenu.Enabled)
@@ -293,6 +299,7 @@ Public Class OnayTests
                 Dim id = FisKaydet(form)
                 Dim fisno = FisSatiri(id)("FISNO").ToString()
                 Calistir("UPDATE DEPOTRANS SET MIKTAR=2.5 WHERE ITEMREF=1")
+                IkiLot()
                 Assert.Empty(IkiOnay(form))
                 Dim fis = FisSatiri(id)
                 Assert.Equal({"5", "-1"}, {fis("ONAY").ToString(), fis("LFREF").ToString()})
@@ -302,9 +309,33 @@ Public Class OnayTests
                 Assert.Equal({"1 3 0 2,5", "1 2 2 2,5", "3 3 0 4", "3 2 2 4", "4 3 0 2", "4 2 2 2"},
                              satirlar.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r("STOCKREF"), r("IOCODE"), r("SOURCEINDEX"), r("AMOUNT"))))
                 Dim sl = sql.Oku("LOGODB", "SELECT * FROM LG_001_01_SLTRANS WHERE STFICHEREF=" & st("LOGICALREF").ToString() & " ORDER BY LOGICALREF")
-                Assert.Equal({"1 3 0 4", "1 2 2 4", "3 3 0 1", "3 2 2 1", "4 3 0 1", "4 2 2 1"},
-                             sl.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r("SLREF"), r("IOCODE"), r("INVENNO"), r("AMOUNT"))))
+                Assert.Equal({"1 3 0 3 3 0", "1 2 2 3 3 3", "2 3 0 1 1 0", "2 2 2 1 1 1", "3 3 0 1 1 0", "3 2 2 1 1 1", "4 3 0 1 1 0", "4 2 2 1 1 1"},
+                             sl.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r("SLREF"), r("IOCODE"), r("INVENNO"), r("AMOUNT"), r("INSLAMOUNT"), r("REMAMOUNT"))))
                 Assert.All(sql.Oku(rst, "SELECT OUTLFISREF FROM DEPOSERILOT").Rows.Cast(Of DataRow), Sub(r) Assert.Equal("1", r(0).ToString()))
+            End Using
+        Finally
+            GeriKoy(onceki)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DogrudanIslemeYarimKalirsaErpteFisKalmaz()
+        Dim onceki = Ayarla("0")
+        Try
+            Using form = OnayAc(), program = ServisBaslat(form)
+                Dim id = FisKaydet(form)
+                Dim fisler = "SELECT * FROM LG_001_01_STFICHE WHERE FICHENO='" & FisSatiri(id)("FISNO").ToString() & "'"
+                sql.Oku("LOGODB", "ALTER TABLE LG_001_01_STLINE RENAME TO STLINE_YOK")
+                Try
+                    Assert.StartsWith("7: ", IkiOnay(form).Single())
+                Finally
+                    sql.Oku("LOGODB", "ALTER TABLE STLINE_YOK RENAME TO LG_001_01_STLINE")
+                End Try
+                Assert.Equal("4", FisSatiri(id)("ONAY").ToString())
+                Assert.Empty(sql.Oku("LOGODB", fisler).Rows)
+                Assert.Empty(Cevapla(DialogResult.OK, Sub() form.fisislemenu.PerformClick()))
+                Assert.Equal("5", FisSatiri(id)("ONAY").ToString())
+                Assert.Single(sql.Oku("LOGODB", fisler).Rows)
             End Using
         Finally
             GeriKoy(onceki)

@@ -68,7 +68,8 @@ Namespace SqlServerStandIn
             If f Is Nothing Then Return False
             If Cn IsNot Nothing Then Cn.Dispose()
             Attached.Clear() : Tran = 0
-            Cn = New SqliteConnection("Data Source=" & f & ";Default Timeout=15")
+            ' Write-ahead log: what one session's transaction has read blocks no other session's writes, as on SQL Server
+            Cn = New SqliteConnection("Data Source=" & f & ";Default Timeout=15;Journal Mode=Wal")
             Cn.Open()
             DbName = If(sys, IO.Path.GetFileNameWithoutExtension(f))
             Return True
