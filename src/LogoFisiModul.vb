@@ -264,6 +264,7 @@ Module LogoFisiModul
 
             cmd.Connection = con
             cmd.CommandText = linetyeec
+            st_k1 = ""
 
             Try
                 rs = cmd.ExecuteReader
@@ -311,6 +312,7 @@ Module LogoFisiModul
 
             cmd.Connection = con
             cmd.CommandText = linetyeec
+            st_k2 = ""
 
             Try
                 rs = cmd.ExecuteReader
@@ -427,7 +429,7 @@ Module LogoFisiModul
 
                 cmd.Connection = con
                 cmd.CommandText = qqqsipissqqq
-                outtransstyprd = "0"
+                outtransstyprd = ""
 
                 Try
                     rs = cmd.ExecuteReader
@@ -523,7 +525,7 @@ Module LogoFisiModul
 
                 cmd.Connection = con
                 cmd.CommandText = qqqsipissqqq
-                outtransstyprd = "0"
+                outtransstyprd = ""
 
                 Try
                     rs = cmd.ExecuteReader
@@ -761,7 +763,7 @@ Module LogoFisiModul
             writer.WriteElementString("DEST_WH", CInt(Split(xsglmtll, ",")(0)))
             writer.WriteElementString("DEST_COST_GRP", CInt(Split(xsglmtll, ",")(0)))
             writer.WriteElementString("DEST_DIVISION_NR", CInt(Split(xsynrrfc, ",")(0)))
-            writer.WriteElementString("FOOTNOTE1", sqltirnak(Mid(std_bknm, 1, 50)))
+            writer.WriteElementString("FOOTNOTE1", Mid(std_bknm, 1, 50))
             writer.WriteElementString("FOOTNOTE2", Mid(std_acklm, 1, 50))
             writer.WriteElementString("FOOTNOTE3", Mid(std_crkln, 1, 50))
             writer.WriteElementString("FOOTNOTE4", "")
@@ -944,6 +946,7 @@ Module LogoFisiModul
 
 
         Catch ex As Exception
+            rs.Close()
             Return "Object Yazılırken Hata Oluştu."
         End Try
 
@@ -1143,7 +1146,7 @@ Module LogoFisiModul
             writer.WriteElementString("SOURCE_COST_GRP", CInt(Split(xsglmtll, ",")(0)))
             writer.WriteElementString("DIVISION", CInt(Split(xsynrrfc, ",")(0)))
 
-            writer.WriteElementString("NOTES1", sqltirnak(Mid(std_bknm, 1, 50)))
+            writer.WriteElementString("NOTES1", Mid(std_bknm, 1, 50))
             writer.WriteElementString("CREATED_BY", "1")
             writer.WriteElementString("DATE_CREATED", Format(Now.Day, "00") & "." & Format(Now.Month, "00") & "." & Now.Year)
             writer.WriteElementString("HOUR_CREATED", Format(Now.Hour, "00"))
@@ -1263,6 +1266,7 @@ Module LogoFisiModul
             writer.WriteEndDocument()
 
         Catch ex As Exception
+            rs.Close()
             Return "Object Yazılırken Hata Oluştu."
         End Try
 
