@@ -153,6 +153,7 @@ Module LogoFisiModul
 
         cmd.Connection = con
         cmd.CommandText = stinserttyeec
+        cmd.Transaction = con.BeginTransaction
         Try
             rs = cmd.ExecuteReader
             Do While rs.Read
@@ -163,6 +164,7 @@ Module LogoFisiModul
             rs.Close()
             sonuc(0) = "error"
             sonuc(1) = "5: " & Err.Description
+            cmd.Transaction.Rollback()
             Return sonuc
         End Try
 
@@ -170,6 +172,7 @@ Module LogoFisiModul
         If spfisno = "" Then
             sonuc(0) = "error"
             sonuc(1) = "6: Fiş İşlenmedi"
+            cmd.Transaction.Rollback()
             Return sonuc
         End If
 
@@ -200,6 +203,7 @@ Module LogoFisiModul
         Dim outtransstyprd As String = ""
 
         Dim kmcksadedlprdodr As New List(Of String)
+        Dim lotmiktarlar As New List(Of Double)
 
         For itmsktrn = 0 To itemss.Rows.Count - 1
             stlmiktmo = 1
@@ -260,6 +264,7 @@ Module LogoFisiModul
 
             cmd.Connection = con
             cmd.CommandText = linetyeec
+            st_k1 = ""
 
             Try
                 rs = cmd.ExecuteReader
@@ -271,12 +276,14 @@ Module LogoFisiModul
                 rs.Close()
                 sonuc(0) = "error"
                 sonuc(1) = "7: " & Err.Description
+                cmd.Transaction.Rollback()
                 Return sonuc
             End Try
 
             If st_k1 = "" Then
                 sonuc(0) = "error"
                 sonuc(1) = "8: Fiş İşlenmedi"
+                cmd.Transaction.Rollback()
                 Return sonuc
             End If
 
@@ -305,6 +312,7 @@ Module LogoFisiModul
 
             cmd.Connection = con
             cmd.CommandText = linetyeec
+            st_k2 = ""
 
             Try
                 rs = cmd.ExecuteReader
@@ -316,24 +324,28 @@ Module LogoFisiModul
                 rs.Close()
                 sonuc(0) = "error"
                 sonuc(1) = "9: " & Err.Description
+                cmd.Transaction.Rollback()
                 Return sonuc
             End Try
 
             If st_k2 = "" Then
                 sonuc(0) = "error"
                 sonuc(1) = "10: Fiş İşlenmedi"
+                cmd.Transaction.Rollback()
                 Return sonuc
             End If
 
             '=========================================================================
 
             kmcksadedlprdodr.Clear()
+            lotmiktarlar.Clear()
             kalem = 0
             rcmd.Connection = rcon
             rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itemss.Rows(itmsktrn)("ID") & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 kmcksadedlprdodr.Add(rs("SLTRANSREF"))
+                lotmiktarlar.Add(rs("MIKTAR"))
             Loop
             rs.Close()
 
@@ -366,9 +378,9 @@ Module LogoFisiModul
                 rs.Close()
 
                 If in_sltyprf = "1" Then
-                    smtlminsert1 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                    smtlminsert2 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                    smtlminsert3 = itemss.Rows(itmsktrn)("MIKTAR")
+                    smtlminsert1 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
+                    smtlminsert2 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
+                    smtlminsert3 = lotmiktarlar(i)
                     smtlminsert4 = 0
                     smtlminsert5 = 0
                     smtlminsert6 = itemss.Rows(itmsktrn)("MIKTAR")
@@ -417,7 +429,7 @@ Module LogoFisiModul
 
                 cmd.Connection = con
                 cmd.CommandText = qqqsipissqqq
-                outtransstyprd = "0"
+                outtransstyprd = ""
 
                 Try
                     rs = cmd.ExecuteReader
@@ -429,12 +441,14 @@ Module LogoFisiModul
                     rs.Close()
                     sonuc(0) = "error"
                     sonuc(1) = "11: " & Err.Description
+                    cmd.Transaction.Rollback()
                     Return sonuc
                 End Try
 
                 If outtransstyprd = "" Then
                     sonuc(0) = "error"
                     sonuc(1) = "12: Serilot İşlenmedi"
+                    cmd.Transaction.Rollback()
                     Return sonuc
                 End If
 
@@ -460,11 +474,11 @@ Module LogoFisiModul
                 rs.Close()
 
                 If in_sltyprf = "1" Then
-                    smtlminsert1 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                    smtlminsert2 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                    smtlminsert3 = itemss.Rows(itmsktrn)("MIKTAR")
-                    smtlminsert4 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                    smtlminsert5 = itemss.Rows(itmsktrn)("MIKTAR")
+                    smtlminsert1 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
+                    smtlminsert2 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
+                    smtlminsert3 = lotmiktarlar(i)
+                    smtlminsert4 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
+                    smtlminsert5 = lotmiktarlar(i)
                     smtlminsert6 = itemss.Rows(itmsktrn)("MIKTAR")
                     smtlminsert7 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
                 ElseIf in_sltyprf = "2" Then
@@ -511,7 +525,7 @@ Module LogoFisiModul
 
                 cmd.Connection = con
                 cmd.CommandText = qqqsipissqqq
-                outtransstyprd = "0"
+                outtransstyprd = ""
 
                 Try
                     rs = cmd.ExecuteReader
@@ -523,12 +537,14 @@ Module LogoFisiModul
                     rs.Close()
                     sonuc(0) = "error"
                     sonuc(1) = "13: " & Err.Description
+                    cmd.Transaction.Rollback()
                     Return sonuc
                 End Try
 
                 If outtransstyprd = "" Then
                     sonuc(0) = "error"
                     sonuc(1) = "14: Serilot İşlenmedi"
+                    cmd.Transaction.Rollback()
                     Return sonuc
                 End If
 
@@ -537,6 +553,7 @@ Module LogoFisiModul
             Next
         Next
 
+        cmd.Transaction.Commit()
         sonuc(0) = "ok"
         sonuc(2) = spfisno
         Return sonuc
@@ -746,7 +763,7 @@ Module LogoFisiModul
             writer.WriteElementString("DEST_WH", CInt(Split(xsglmtll, ",")(0)))
             writer.WriteElementString("DEST_COST_GRP", CInt(Split(xsglmtll, ",")(0)))
             writer.WriteElementString("DEST_DIVISION_NR", CInt(Split(xsynrrfc, ",")(0)))
-            writer.WriteElementString("FOOTNOTE1", sqltirnak(Mid(std_bknm, 1, 50)))
+            writer.WriteElementString("FOOTNOTE1", Mid(std_bknm, 1, 50))
             writer.WriteElementString("FOOTNOTE2", Mid(std_acklm, 1, 50))
             writer.WriteElementString("FOOTNOTE3", Mid(std_crkln, 1, 50))
             writer.WriteElementString("FOOTNOTE4", "")
@@ -783,6 +800,7 @@ Module LogoFisiModul
             Dim in_refin As String = ""
             Dim dzngdri As DateTime = "21-12-" & Now.Year
             Dim logicalrefs As New List(Of String)
+            Dim lotmiktarlar As New List(Of Double)
 
             writer.WriteStartElement("TRANSACTIONS")
             For ksmlclr = 0 To itemss.Rows.Count - 1
@@ -836,12 +854,14 @@ Module LogoFisiModul
 
                 '===========================================================================
                 logicalrefs.Clear()
+                lotmiktarlar.Clear()
                 seritrans = 0
                 rcmd.Connection = rcon
                 rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itemss.Rows(ksmlclr)("ID") & "'"
                 rs = rcmd.ExecuteReader
                 Do While rs.Read
                     logicalrefs.Add(rs("SLTRANSREF"))
+                    lotmiktarlar.Add(rs("MIKTAR"))
                 Loop
                 rs.Close()
                 If logicalrefs.Count > 0 Then
@@ -873,9 +893,9 @@ Module LogoFisiModul
                         rs.Close()
 
                         If in_sltyprf = "1" Then
-                            mkzlmiktar = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) / stlmikt1n * stlmikt2n
-                            ksrimktar = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) / stlmikt1n * stlmikt2n
-                            kirlvmktar = itemss.Rows(ksmlclr)("MIKTAR")
+                            mkzlmiktar = lotmiktarlar(seriloop) / stlmikt1n * stlmikt2n
+                            ksrimktar = lotmiktarlar(seriloop) / stlmikt1n * stlmikt2n
+                            kirlvmktar = lotmiktarlar(seriloop)
                             kslmiktar = 0
                             srlslmal = 0
                             srlttl = itemss.Rows(ksmlclr)("MIKTAR")
@@ -926,6 +946,7 @@ Module LogoFisiModul
 
 
         Catch ex As Exception
+            rs.Close()
             Return "Object Yazılırken Hata Oluştu."
         End Try
 
@@ -1125,7 +1146,7 @@ Module LogoFisiModul
             writer.WriteElementString("SOURCE_COST_GRP", CInt(Split(xsglmtll, ",")(0)))
             writer.WriteElementString("DIVISION", CInt(Split(xsynrrfc, ",")(0)))
 
-            writer.WriteElementString("NOTES1", sqltirnak(Mid(std_bknm, 1, 50)))
+            writer.WriteElementString("NOTES1", Mid(std_bknm, 1, 50))
             writer.WriteElementString("CREATED_BY", "1")
             writer.WriteElementString("DATE_CREATED", Format(Now.Day, "00") & "." & Format(Now.Month, "00") & "." & Now.Year)
             writer.WriteElementString("HOUR_CREATED", Format(Now.Hour, "00"))
@@ -1245,6 +1266,7 @@ Module LogoFisiModul
             writer.WriteEndDocument()
 
         Catch ex As Exception
+            rs.Close()
             Return "Object Yazılırken Hata Oluştu."
         End Try
 
