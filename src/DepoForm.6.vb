@@ -218,7 +218,7 @@ Partial Public Class DepoForm
         End While
         rrs.Close()
         TabFormPage2.Text = "Onay Bekleyenler" & " (" & listedata.Tables(0).Rows.Count & ")"
-        Dim i As Integer, sdrmiktar As Double, tracktype As String, logmiktarr As Double, slrefr As String = "0"
+        Dim i As Integer, sdrmiktar As Double, tracktype As String, slrefr As String = "0"
         For i = 0 To listedata.Tables(0).Rows.Count - 1
             rcmd.Connection = rcon
             rcmd.Parameters.Clear()
@@ -278,11 +278,9 @@ Partial Public Class DepoForm
         Next
         sdrmiktar = 0
         tracktype = 0
-        logmiktarr = 0
         slrefr = "0"
 
         For o As Integer = 0 To listedata.Tables(1).Rows.Count - 1
-            logmiktarr = 0
             slrefr = ""
             sdrmiktar = 0
             rcmd.Connection = rcon
@@ -296,7 +294,6 @@ Partial Public Class DepoForm
             serilotlar.Load(rrs)
             rrs.Close()
             For Each serilot As DataRow In serilotlar.Rows
-                logmiktarr = serilot("MIKTAR")
                 slrefr = serilot("SLTRANSREF")
                 sdrmiktar = 0
 

@@ -329,10 +329,8 @@ Partial Public Class DepoForm
         Next
         MIKTARKAYNAK = 0
         SLTRANSREF = 0
-        Dim GERMIKTAR As Double = 0
         Dim GEREF As String = "0"
         For i = 0 To listedata2.Tables(1).Rows.Count - 1
-            GERMIKTAR = 0
 
             GEREF = ""
             MIKTARKAYNAK = 0
@@ -345,7 +343,6 @@ Partial Public Class DepoForm
             serilotlar.Load(rrs)
             rrs.Close()
             For Each serilot As DataRow In serilotlar.Rows
-                GERMIKTAR = serilot("MIKTAR")
                 GEREF = serilot("SLTRANSREF")
                 MIKTARKAYNAK = 0
                 SLTRANSREF = "0"
