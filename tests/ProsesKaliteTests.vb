@@ -397,9 +397,7 @@ Public Class ProsesKaliteTests
         Using giris As New proseskalitegirisform(form.ID, uretim, New PROSESKALITEFORMKAYDI With {.FORMID = form.ID, .URETIMID = uretim})
             giris.Show()
             DosyaSec(Sub() Dugme(giris, "Görüntü Yükle").PerformClick(), foto)
-            Using komut As New SqlCommand("ALTER TABLE PROSESKALITEFORMFOTOGRAF DROP COLUMN ISIM", rcon)
-                komut.ExecuteNonQuery()
-            End Using
+            Calistir("ALTER TABLE PROSESKALITEFORMFOTOGRAF DROP COLUMN ISIM")
             mesajlar.Calistir(Sub() giris.btnOk.PerformClick())
             Assert.False(giris.KaydedildiMi)
             Assert.Contains(mesajlar.Mesajlar, Function(m) m.Contains("ISIM"))
