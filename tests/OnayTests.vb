@@ -130,7 +130,7 @@ Public Class OnayTests
         Return program
     End Function
 
-    Private Shared Function OnayAc() As DepoForm
+    Private Shared Function AnaPencereAc() As DepoForm
         Dim form As New DepoForm
         form.Show()
         Return form
@@ -148,7 +148,7 @@ Public Class OnayTests
 
     <Fact>
     Public Sub KaydedilenFisOnayListesindeSatirlariylaGorunur()
-        Using form = OnayAc()
+        Using form = AnaPencereAc()
             Dim id = FisKaydet(form)
             Calistir("DELETE FROM DEPOSERILOT WHERE SLTRANSREF=3")
             form.TabFormControl1.SelectedPage = form.TabFormPage2
@@ -174,7 +174,7 @@ Public Class OnayTests
 
     <Fact>
     Public Sub SatirinSeriLotlariFisinAmbarindanGirilir()
-        Using form = OnayAc()
+        Using form = AnaPencereAc()
             FisKaydet(form)
             Calistir("DELETE FROM DEPOSERILOT WHERE SLTRANSREF=3")
             form.TabFormControl1.SelectedPage = form.TabFormPage2
@@ -204,7 +204,7 @@ Public Class OnayTests
 
     <Fact>
     Public Sub OnayAdimlariVeritabanindaVeListedeIlerler()
-        Using form = OnayAc()
+        Using form = AnaPencereAc()
             Dim id = FisKaydet(form)
             form.TabFormControl1.SelectedPage = form.TabFormPage2
             form.GridView2.FocusedRowHandle = 0
@@ -228,7 +228,7 @@ Public Class OnayTests
 
     <Fact>
     Public Sub SeriLotStoguHerSeriLotIcinBirKezDusulur()
-        Using form = OnayAc()
+        Using form = AnaPencereAc()
             Dim id = FisKaydet(form, boyaMiktari:=30)
             Dim satirlar = Function(view As DevExpress.XtraGrid.Views.Grid.GridView) Enumerable.Range(1, 2).Select(Function(i) String.Join(" ", {"CODE", "TRACKTYPE", "ERR"}.Select(Function(a) view.GetRowCellValue(i, a))))
             form.TabFormControl1.SelectedPage = form.TabFormPage2
@@ -257,7 +257,7 @@ Public Class OnayTests
     Public Sub ObjeIleIslenirGeriAlinir()
         Dim onceki = Ayarla("1")
         Try
-            Using form = OnayAc(), program = ServisBaslat(form)
+            Using form = AnaPencereAc(), program = ServisBaslat(form)
                 Dim id = FisKaydet(form)
                 IkiLot()
                 Assert.Empty(IkiOnay(form))
@@ -287,7 +287,7 @@ Public Class OnayTests
     Public Sub YalnizSeriliFisObjeIleIslenir()
         Dim onceki = Ayarla("1")
         Try
-            Using form = OnayAc(), program = ServisBaslat(form)
+            Using form = AnaPencereAc(), program = ServisBaslat(form)
                 Dim id = FisKaydet(form, True)
                 Assert.Empty(IkiOnay(form))
                 Assert.Equal("5", FisSatiri(id)("ONAY").ToString())
@@ -301,7 +301,7 @@ Public Class OnayTests
     Public Sub LotlariYetmeyenFisReddedilirOnay4Kalir()
         Dim onceki = Ayarla("1")
         Try
-            Using form = OnayAc(), program = ServisBaslat(form)
+            Using form = AnaPencereAc(), program = ServisBaslat(form)
                 Dim id = FisKaydet(form)
                 Calistir("UPDATE DEPOSERILOT SET MIKTAR=3 WHERE SLTRANSREF=1")
                 Assert.Equal({"Seri/Lot numaralarında eksikler var. İşlem Durduruldu."}, IkiOnay(form))
@@ -324,7 +324,7 @@ Public Class OnayTests
     Public Sub DogrudanErpTablolarinaIslenir()
         Dim onceki = Ayarla("0")
         Try
-            Using form = OnayAc(), program = ServisBaslat(form)
+            Using form = AnaPencereAc(), program = ServisBaslat(form)
                 Dim id = FisKaydet(form)
                 Dim fisno = FisSatiri(id)("FISNO").ToString()
                 Calistir("UPDATE DEPOTRANS SET MIKTAR=2.5 WHERE ITEMREF=1")
@@ -351,7 +351,7 @@ Public Class OnayTests
     Public Sub DogrudanIslemeYarimKalirsaErpteFisKalmaz()
         Dim onceki = Ayarla("0")
         Try
-            Using form = OnayAc(), program = ServisBaslat(form)
+            Using form = AnaPencereAc(), program = ServisBaslat(form)
                 Dim id = FisKaydet(form)
                 Dim fisler = "SELECT * FROM LG_001_01_STFICHE WHERE FICHENO='" & FisSatiri(id)("FISNO").ToString() & "'"
                 sql.Oku("LOGODB", "ALTER TABLE LG_001_01_STLINE RENAME TO STLINE_YOK")
@@ -375,7 +375,7 @@ Public Class OnayTests
     Public Sub TransferListesiIslenenFisleriGosterir()
         Dim onceki = Ayarla("0")
         Try
-            Using form = OnayAc(), program = ServisBaslat(form)
+            Using form = AnaPencereAc(), program = ServisBaslat(form)
                 FisKaydet(form)
                 FisKaydet(form)
                 form.TabFormControl1.SelectedPage = form.TabFormPage3
