@@ -1,6 +1,6 @@
 Imports System.Text
 
-''' <summary>The helpers of Module1, Extensions and BakodLibraryClass that the jobs rest on.</summary>
+''' <summary>The helpers of Module1, Extensions and BakodLibraryClass that the program rests on.</summary>
 Public Class ModulTests
     <Fact>
     Public Sub IniYazilirOkunur()
