@@ -2,7 +2,7 @@
 ' WritePrivateProfileString), which cannot be had here. Same behaviour as their Windows
 ' counterparts for what the callers use: section and key looked up case-insensitively, the
 ' default when missing, the result cut to the buffer size, the file and section created on
-'' write, an existing key replaced. A backslash in the path works, and the path's case is ignored.
+' write, an existing key replaced. A backslash in the path works, and the path's case is ignored.
 Imports System.Text
 
 Namespace Kernel32
