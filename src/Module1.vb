@@ -476,16 +476,16 @@ Module Module1
         ' unreadable.
         strKey = "ENCRYPTION_KEY_PLACEHOLDER"
 
-        With zyzt
-            .EncryptionAlgorithm = zyzt.Algorithm.Rijndael
-            .Encoding = zyzt.EncodingType.BASE_64
+        With sifreleme
+            .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
+            .Encoding = sifreleme.EncodingType.BASE_64
             .Key = strKey
             If .EncryptString(strContent) = True Then
                 sifrele = .Content
             Else
                 sifrele = ""
             End If
-            ' Clear resets the shared zyzt state, so the next call does not start with leftover
+            ' Clear resets the shared sifreleme state, so the next call does not start with leftover
             ' content or key.
             .Clear()
         End With
@@ -502,9 +502,9 @@ Module Module1
         Dim strKey As String = String.Empty
         Dim EncAlgo As String = String.Empty
         strKey = "ENCRYPTION_KEY_PLACEHOLDER"
-        With zyzt
-            .EncryptionAlgorithm = zyzt.Algorithm.Rijndael
-            .Encoding = zyzt.EncodingType.BASE_64
+        With sifreleme
+            .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
+            .Encoding = sifreleme.EncodingType.BASE_64
             .Key = strKey
             .Content = tex
             If .DecryptString() = True Then
@@ -618,9 +618,9 @@ Module Module1
             strContent = tex
 
 
-            With zyzt
-                .EncryptionAlgorithm = zyzt.Algorithm.Rijndael
-                .Encoding = zyzt.EncodingType.HEX
+            With sifreleme
+                .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
+                .Encoding = sifreleme.EncodingType.HEX
                 .Key = key
 
                 If .EncryptString(strContent) = True Then
@@ -639,9 +639,9 @@ Module Module1
             Dim strContent As String = String.Empty
             Dim strKey As String = String.Empty
 
-            With zyzt
-                .EncryptionAlgorithm = zyzt.Algorithm.Rijndael
-                .Encoding = zyzt.EncodingType.HEX
+            With sifreleme
+                .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
+                .Encoding = sifreleme.EncodingType.HEX
                 .Key = key
                 .Content = tex
                 If .DecryptString() = True Then
@@ -664,9 +664,9 @@ Module Module1
         Dim strContent As String = String.Empty
         Dim strKey As String = String.Empty
         strContent = tex
-        With zyzt
-            .EncryptionAlgorithm = zyzt.Algorithm.Rijndael
-            .Encoding = zyzt.EncodingType.BASE_64
+        With sifreleme
+            .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
+            .Encoding = sifreleme.EncodingType.BASE_64
             ' The fixed suffix is part of the key. decryptkey appends the same suffix, and
             ' changing it on one side breaks the other.
             .Key = key & "KEY_SUFFIX_PLACEHOLDER"
@@ -686,9 +686,9 @@ Module Module1
         Dim strContent As String = String.Empty
         Dim strKey As String = String.Empty
 
-        With zyzt
-            .EncryptionAlgorithm = zyzt.Algorithm.Rijndael
-            .Encoding = zyzt.EncodingType.BASE_64
+        With sifreleme
+            .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
+            .Encoding = sifreleme.EncodingType.BASE_64
             .Key = key & "KEY_SUFFIX_PLACEHOLDER"
             .Content = tex
             If .DecryptString() = True Then

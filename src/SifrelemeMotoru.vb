@@ -2,7 +2,7 @@ Imports System.Security.Cryptography
 Imports System.Text
 
 ''' <summary>
-''' The crypto helper that Module1 uses through "With zyzt": Rijndael (AES) keyed from the Key
+''' The crypto helper that Module1 uses through "With sifreleme": Rijndael (AES) keyed from the Key
 ''' text, with the result as Base64 or hex text. A random IV leads the encrypted bytes.
 ''' </summary>
 Public Class SifrelemeMotoru
@@ -77,5 +77,5 @@ Public Class SifrelemeMotoru
 End Class
 
 Public Module SifrelemeModulu
-    Public zyzt As New SifrelemeMotoru
+    Public sifreleme As New SifrelemeMotoru
 End Module
