@@ -613,7 +613,6 @@ Module Module1
     Public Function cryptkey(tex As String, key As String) As String
         Try
             Dim strContent As String = String.Empty
-            Dim strKey As String = String.Empty
 
             strContent = tex
 
@@ -636,9 +635,6 @@ Module Module1
     End Function
     Public Function decrypkey(tex As String, key As String) As String
         Try
-            Dim strContent As String = String.Empty
-            Dim strKey As String = String.Empty
-
             With sifreleme
                 .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
                 .Encoding = sifreleme.EncodingType.HEX
@@ -662,7 +658,6 @@ Module Module1
     ''' </summary>
     Public Function cryptkey(ByVal tex, ByVal key) As String
         Dim strContent As String = String.Empty
-        Dim strKey As String = String.Empty
         strContent = tex
         With sifreleme
             .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
@@ -683,9 +678,6 @@ Module Module1
     ''' compare against that text.
     ''' </summary>
     Public Function decryptkey(ByVal tex, ByVal key) As String
-        Dim strContent As String = String.Empty
-        Dim strKey As String = String.Empty
-
         With sifreleme
             .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
             .Encoding = sifreleme.EncodingType.BASE_64
