@@ -7,10 +7,10 @@ Imports System.IO
 Public Class proseskalitegirisform
 
     ' Alan Deger çiftlerini oluşturduktan sonra oluşan yeni değeri 
-    ' Dolaştırmak için bir Foo nesnesi ve 
+    ' Dolaştırmak için bir AlanDeger nesnesi ve 
     ' Uzaktan yeni değeri güncellemek için Control referansı
     ' Gerekiyor.
-    Private Class Foo
+    Private Class AlanDeger
         ''' <summary>
         ''' Left at Nothing for fields that have no single input, so Init skips them when
         ''' realigning.
@@ -29,7 +29,7 @@ Public Class proseskalitegirisform
     Private _kayit As PROSESKALITEFORMKAYDI
     Private _alanlar As List(Of PROSESKALITEFORMALAN)
     Private _degerler As List(Of PROSESKALITEFORMDEGER)
-    Private _liste As List(Of Foo)
+    Private _liste As List(Of AlanDeger)
     Private _sonYukseklikKonumu As Int32
     ''' <summary>
     ''' Inputs never start left of 100 px, even when all labels are narrower.
@@ -71,7 +71,7 @@ Public Class proseskalitegirisform
             _degerler = New List(Of PROSESKALITEFORMDEGER)
         End If
 
-        _liste = New List(Of Foo)
+        _liste = New List(Of AlanDeger)
 
         ' Kontrol formunun tüm alanlarını görüntüye dök (maket)
         For i As Int32 = 0 To _alanlar.Count - 1
@@ -180,16 +180,16 @@ Public Class proseskalitegirisform
             control.Text = deger.DEGER
         End If
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = control
-        foo.Deger = deger
-        foo.DegerYenile =
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = control
+        alanDeger.Deger = deger
+        alanDeger.DegerYenile =
             Sub()
                 deger.DEGER = control.Text
             End Sub
 
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
         _sonYukseklikKonumu = control.Top + control.Height
     End Sub
 
@@ -224,16 +224,16 @@ Public Class proseskalitegirisform
         ' or default text shows as unchecked.
         control.Checked = deger.DEGER = Boolean.TrueString
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = control
-        foo.Deger = deger
-        foo.DegerYenile =
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = control
+        alanDeger.Deger = deger
+        alanDeger.DegerYenile =
             Sub()
                 deger.DEGER = control.Checked.ToString
             End Sub
 
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
         _sonYukseklikKonumu = lbl.Top + lbl.Height
     End Sub
 
@@ -266,16 +266,16 @@ Public Class proseskalitegirisform
             control.Text = deger.DEGER
         End If
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = control
-        foo.Deger = deger
-        foo.DegerYenile =
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = control
+        alanDeger.Deger = deger
+        alanDeger.DegerYenile =
             Sub()
                 deger.DEGER = control.Text
             End Sub
 
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
         _sonYukseklikKonumu = lbl.Top + lbl.Height
     End Sub
 
@@ -313,16 +313,16 @@ Public Class proseskalitegirisform
             control.Text = deger.DEGER
         End If
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = control
-        foo.Deger = deger
-        foo.DegerYenile =
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = control
+        alanDeger.Deger = deger
+        alanDeger.DegerYenile =
             Sub()
                 deger.DEGER = control.Text
             End Sub
 
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
         _sonYukseklikKonumu = control.Top + control.Height
     End Sub
 
@@ -384,17 +384,17 @@ Public Class proseskalitegirisform
             deger.FORMALANID = alan.ID
         End If
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = Nothing
-        foo.Deger = deger
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = Nothing
+        alanDeger.Deger = deger
         If deger IsNot Nothing Then
             ' Loads the photos already stored for this value, in the order they come back. That
             ' order is the one the delete button relies on.
-            foo.Fotograflar = Veritabani.UretimEngine.ProsesKaliteFormForograf.Where(Function(x) x.DEGERREF = foo.Deger.ID).ToList
-            foo.Fotograflar.ForEach(Sub(x) GaleriyeFotografEkle(gallery, x.DATA, x.ISIM))
+            alanDeger.Fotograflar = Veritabani.UretimEngine.ProsesKaliteFormForograf.Where(Function(x) x.DEGERREF = alanDeger.Deger.ID).ToList
+            alanDeger.Fotograflar.ForEach(Sub(x) GaleriyeFotografEkle(gallery, x.DATA, x.ISIM))
         End If
-        foo.DegerYenile = Sub()
+        alanDeger.DegerYenile = Sub()
                               'Hic bir şey yapma :)
                           End Sub
 
@@ -412,7 +412,7 @@ Public Class proseskalitegirisform
                                           Dim fotograf As New PROSESKALITEFORMFOTOGRAF
                                           fotograf.ISIM = name
                                           fotograf.DATA = data
-                                          foo.Fotograflar.Add(fotograf)
+                                          alanDeger.Fotograflar.Add(fotograf)
                                           GaleriyeFotografEkle(gallery, data, name)
                                       End If
                                   End Sub
@@ -437,13 +437,13 @@ Public Class proseskalitegirisform
                                              ' That lets the item's index pick the matching photo.
                                              ' Anything that reorders or removes gallery items
                                              ' breaks this mapping.
-                                             Dim silinecekFotograf = foo.Fotograflar(itemKonum)
-                                             foo.SilinenFotograflar.Add(silinecekFotograf)
+                                             Dim silinecekFotograf = alanDeger.Fotograflar(itemKonum)
+                                             alanDeger.SilinenFotograflar.Add(silinecekFotograf)
                                          End If
                                      End If
                                  End Sub
 
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
 
         _sonYukseklikKonumu = gallery.Top + gallery.Height
     End Sub
@@ -469,14 +469,14 @@ Public Class proseskalitegirisform
         ' Headings carry no answer, but still get a value row saved with empty content.
         deger.DEGER = String.Empty
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = Nothing
-        foo.Deger = deger
-        foo.DegerYenile = Sub()
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = Nothing
+        alanDeger.Deger = deger
+        alanDeger.DegerYenile = Sub()
                               'Hic bir şey yapma :)
                           End Sub
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
         _sonYukseklikKonumu = lbl.Top + lbl.Height
     End Sub
 
@@ -492,7 +492,7 @@ Public Class proseskalitegirisform
 
         _sonYukseklikKonumu = lbl.Top + lbl.Height
 
-        ' Without a stored picture only the label is shown. No Foo is added, so no value row is
+        ' Without a stored picture only the label is shown. No AlanDeger is added, so no value row is
         ' saved for this field.
         If alan.VARSAYILANDEGER = String.Empty Then Return
 
@@ -533,16 +533,16 @@ Public Class proseskalitegirisform
         ' Fixed pictures store no answer. Their row is saved with empty content.
         deger.DEGER = String.Empty
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = Nothing
-        foo.Deger = deger
-        foo.DegerYenile = Sub()
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = Nothing
+        alanDeger.Deger = deger
+        alanDeger.DegerYenile = Sub()
                               'Hic bir şey yapma :)
                           End Sub
         Container1.Controls.Add(control)
         Container1.Controls.Add(btnGoster)
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
     End Sub
 
 
