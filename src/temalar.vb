@@ -16,7 +16,7 @@ Public Class temalar
     Private Sub temalar_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         temayukle()
         imagessifirla()
-        imagesbul()
+        aktiftemabul()
     End Sub
     Sub temayukle()
         l1.Items.Clear()
@@ -33,7 +33,7 @@ Public Class temalar
             l1.Items(n).ImageIndex = 1
         Next
     End Sub
-    Sub imagesbul()
+    Sub aktiftemabul()
         For n As Integer = 0 To l1.ItemCount - 1
             ' Each item's value is its skin name. If the current skin is one of the skipped
             ' entries, nothing is marked or selected.
