@@ -88,8 +88,8 @@ Partial Public Class raporeditform
     ''' ID). With an empty ID and any other type, no report is opened.
     ''' </summary>
     Public Sub raporac()
-        Dim veriss As Byte()
-        veriss = Nothing
+        Dim tasarimverisi As Byte()
+        tasarimverisi = Nothing
 
         ' Both the blank and the stored paths load into this one report object, so the data source
         ' set here applies to both.
@@ -131,15 +131,15 @@ Partial Public Class raporeditform
             Do While rrs.Read
                 REPNAME = rrs("REPNAME").ToString
                 REPTYPE = rrs("REPTYPE").ToString
-                veriss = rrs("REPDATA")
+                tasarimverisi = rrs("REPDATA")
             Loop
             ' The reader is closed before the layout is loaded, so the shared command and
             ' connection are not held by it afterwards.
             rrs.Close()
-            ' If no row matched (e.g. the design was deleted), veriss is still Nothing and no layout
+            ' If no row matched (e.g. the design was deleted), tasarimverisi is still Nothing and no layout
             ' is loaded, so an empty design opens.
-            If veriss IsNot Nothing Then
-                Dim str1 As New MemoryStream(veriss)
+            If tasarimverisi IsNot Nothing Then
+                Dim str1 As New MemoryStream(tasarimverisi)
                 xtrep.LoadLayout(str1)
             End If
             ' The stored design's name becomes the tab caption, where a new design shows "Yeni
