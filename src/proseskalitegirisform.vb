@@ -77,17 +77,17 @@ Public Class proseskalitegirisform
         For i As Int32 = 0 To _alanlar.Count - 1
             ' TUR 3 is yes/no, 4 date, 5 choice, 6 photo upload, 7 heading and 8 fixed picture.
             ' Any other TUR, including 1 and 2, becomes a text field.
-            If _alanlar(i).TUR = 3 Then
+            If _alanlar(i).TUR = ProsesKaliteFormAlanTur.EvetHayir Then
                 EvetHayirAlaniOlustur(_alanlar(i), i)
-            ElseIf _alanlar(i).TUR = 4 Then
+            ElseIf _alanlar(i).TUR = ProsesKaliteFormAlanTur.Tarih Then
                 TarihAlaniOlustur(_alanlar(i), i)
-            ElseIf _alanlar(i).TUR = 5 Then
+            ElseIf _alanlar(i).TUR = ProsesKaliteFormAlanTur.Secenek Then
                 SecenekAlaniOlustur(_alanlar(i), i)
-            ElseIf _alanlar(i).TUR = 6 Then
+            ElseIf _alanlar(i).TUR = ProsesKaliteFormAlanTur.EklenebilirGoruntu Then
                 GoruntuAlaniOlustur(_alanlar(i), i)
-            ElseIf _alanlar(i).TUR = 7 Then
+            ElseIf _alanlar(i).TUR = ProsesKaliteFormAlanTur.Baslik Then
                 BaslikAlaniOlustur(_alanlar(i), i)
-            ElseIf _alanlar(i).TUR = 8 Then
+            ElseIf _alanlar(i).TUR = ProsesKaliteFormAlanTur.SabitGoruntu Then
                 SabitGoruntuAlaniOlustur(_alanlar(i), i)
             Else
                 YaziAlaniOlustur(_alanlar(i), i)
@@ -151,14 +151,14 @@ Public Class proseskalitegirisform
         control.Top = lbl.Top
         control.Width = 150
         ' Metinsel bir sayı giriliyorsa; ayrıca sayı da maskeleme yapılabilir.
-        If alan.TUR = 1 Then
+        If alan.TUR = ProsesKaliteFormAlanTur.TamSayi Then
             ' TUR 1 and 2 get numeric masks with different formats, right-aligned. Other text
             ' fields accept free text.
             control.Properties.Mask.UseMaskAsDisplayFormat = True
             control.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.Numeric
             control.Properties.Mask.EditMask = "f00"
             control.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-        ElseIf alan.TUR = 2 Then
+        ElseIf alan.TUR = ProsesKaliteFormAlanTur.VirgulluSayi Then
             control.Properties.Mask.UseMaskAsDisplayFormat = True
             control.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.Numeric
             control.Properties.Mask.EditMask = "f"
@@ -604,7 +604,7 @@ Public Class proseskalitegirisform
                     End If
 
                     ' Bu bir resim alanı ise kaydedilecek yada silinecek görseller var mı ona bak
-                    If it.Alan.TUR = 6 Then
+                    If it.Alan.TUR = ProsesKaliteFormAlanTur.EklenebilirGoruntu Then
                         ' Kaydedilecek görseller var mı?
                         Dim kaydedilecekFotograflar = it.Fotograflar.Where(Function(x) Not it.SilinenFotograflar.Any(Function(y) y.Equals(x))).ToList
                         ' Photos marked for deletion are left out here. Only photos with ID 0 are
