@@ -40,7 +40,7 @@ Public Class Engine
     End Property
 
     Public Sub New()
-        MyBase.New(CStr(Veritabani.UretimConnectionString))
+        MyBase.New(Veritabani.UretimConnectionString)
     End Sub
 
 End Class
