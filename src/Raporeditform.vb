@@ -157,7 +157,7 @@ Partial Public Class raporeditform
 
 
     Private Sub BarButtonItem2_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem2.ItemClick
-        Me.ReportDesigner1.ActiveDesignPanel.ReportState = CType(0, DevExpress.XtraReports.UserDesigner.ReportState)
+        Me.ReportDesigner1.ActiveDesignPanel.ReportState = DevExpress.XtraReports.UserDesigner.ReportState.None
         ' The panel's report state is set before raporkaydet runs.
         raporkaydet()
 
@@ -199,7 +199,7 @@ Partial Public Class raporeditform
         If Raporfarklikaydetadi = "" Then Exit Sub
         REPNAME = Raporfarklikaydetadi
         yazdirraporidedit = ""
-        Me.ReportDesigner1.ActiveDesignPanel.ReportState = CType(0, DevExpress.XtraReports.UserDesigner.ReportState)
+        Me.ReportDesigner1.ActiveDesignPanel.ReportState = DevExpress.XtraReports.UserDesigner.ReportState.None
         raporkaydet()
     End Sub
 
