@@ -476,16 +476,16 @@ Module Module1
         ' unreadable.
         strKey = "ENCRYPTION_KEY_PLACEHOLDER"
 
-        With zyzt
-            .EncryptionAlgorithm = zyzt.Algorithm.Rijndael
-            .Encoding = zyzt.EncodingType.BASE_64
+        With sifreleme
+            .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
+            .Encoding = sifreleme.EncodingType.BASE_64
             .Key = strKey
             If .EncryptString(strContent) = True Then
                 sifrele = .Content
             Else
                 sifrele = ""
             End If
-            ' Clear resets the shared zyzt state, so the next call does not start with leftover
+            ' Clear resets the shared sifreleme state, so the next call does not start with leftover
             ' content or key.
             .Clear()
         End With
@@ -502,9 +502,9 @@ Module Module1
         Dim strKey As String = String.Empty
         Dim EncAlgo As String = String.Empty
         strKey = "ENCRYPTION_KEY_PLACEHOLDER"
-        With zyzt
-            .EncryptionAlgorithm = zyzt.Algorithm.Rijndael
-            .Encoding = zyzt.EncodingType.BASE_64
+        With sifreleme
+            .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
+            .Encoding = sifreleme.EncodingType.BASE_64
             .Key = strKey
             .Content = tex
             If .DecryptString() = True Then
@@ -613,14 +613,13 @@ Module Module1
     Public Function cryptkey(tex As String, key As String) As String
         Try
             Dim strContent As String = String.Empty
-            Dim strKey As String = String.Empty
 
             strContent = tex
 
 
-            With zyzt
-                .EncryptionAlgorithm = zyzt.Algorithm.Rijndael
-                .Encoding = zyzt.EncodingType.HEX
+            With sifreleme
+                .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
+                .Encoding = sifreleme.EncodingType.HEX
                 .Key = key
 
                 If .EncryptString(strContent) = True Then
@@ -636,12 +635,9 @@ Module Module1
     End Function
     Public Function decrypkey(tex As String, key As String) As String
         Try
-            Dim strContent As String = String.Empty
-            Dim strKey As String = String.Empty
-
-            With zyzt
-                .EncryptionAlgorithm = zyzt.Algorithm.Rijndael
-                .Encoding = zyzt.EncodingType.HEX
+            With sifreleme
+                .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
+                .Encoding = sifreleme.EncodingType.HEX
                 .Key = key
                 .Content = tex
                 If .DecryptString() = True Then
@@ -662,11 +658,10 @@ Module Module1
     ''' </summary>
     Public Function cryptkey(ByVal tex, ByVal key) As String
         Dim strContent As String = String.Empty
-        Dim strKey As String = String.Empty
         strContent = tex
-        With zyzt
-            .EncryptionAlgorithm = zyzt.Algorithm.Rijndael
-            .Encoding = zyzt.EncodingType.BASE_64
+        With sifreleme
+            .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
+            .Encoding = sifreleme.EncodingType.BASE_64
             ' The fixed suffix is part of the key. decryptkey appends the same suffix, and
             ' changing it on one side breaks the other.
             .Key = key & "KEY_SUFFIX_PLACEHOLDER"
@@ -683,12 +678,9 @@ Module Module1
     ''' compare against that text.
     ''' </summary>
     Public Function decryptkey(ByVal tex, ByVal key) As String
-        Dim strContent As String = String.Empty
-        Dim strKey As String = String.Empty
-
-        With zyzt
-            .EncryptionAlgorithm = zyzt.Algorithm.Rijndael
-            .Encoding = zyzt.EncodingType.BASE_64
+        With sifreleme
+            .EncryptionAlgorithm = sifreleme.Algorithm.Rijndael
+            .Encoding = sifreleme.EncodingType.BASE_64
             .Key = key & "KEY_SUFFIX_PLACEHOLDER"
             .Content = tex
             If .DecryptString() = True Then

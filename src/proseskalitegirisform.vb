@@ -7,10 +7,10 @@ Imports System.IO
 Public Class proseskalitegirisform
 
     ' Alan Deger çiftlerini oluşturduktan sonra oluşan yeni değeri 
-    ' Dolaştırmak için bir Foo nesnesi ve 
+    ' Dolaştırmak için bir AlanDeger nesnesi ve 
     ' Uzaktan yeni değeri güncellemek için Control referansı
     ' Gerekiyor.
-    Private Class Foo
+    Private Class AlanDeger
         ''' <summary>
         ''' Left at Nothing for fields that have no single input, so Init skips them when
         ''' realigning.
@@ -29,7 +29,7 @@ Public Class proseskalitegirisform
     Private _kayit As PROSESKALITEFORMKAYDI
     Private _alanlar As List(Of PROSESKALITEFORMALAN)
     Private _degerler As List(Of PROSESKALITEFORMDEGER)
-    Private _liste As List(Of Foo)
+    Private _liste As List(Of AlanDeger)
     Private _sonYukseklikKonumu As Int32
     ''' <summary>
     ''' Inputs never start left of 100 px, even when all labels are narrower.
@@ -71,23 +71,23 @@ Public Class proseskalitegirisform
             _degerler = New List(Of PROSESKALITEFORMDEGER)
         End If
 
-        _liste = New List(Of Foo)
+        _liste = New List(Of AlanDeger)
 
         ' Kontrol formunun tüm alanlarını görüntüye dök (maket)
         For i As Int32 = 0 To _alanlar.Count - 1
             ' TUR 3 is yes/no, 4 date, 5 choice, 6 photo upload, 7 heading and 8 fixed picture.
             ' Any other TUR, including 1 and 2, becomes a text field.
-            If _alanlar(i).TUR = 3 Then
+            If _alanlar(i).TUR = ProsesKaliteFormAlanTur.EvetHayir Then
                 EvetHayirAlaniOlustur(_alanlar(i), i)
-            ElseIf _alanlar(i).TUR = 4 Then
+            ElseIf _alanlar(i).TUR = ProsesKaliteFormAlanTur.Tarih Then
                 TarihAlaniOlustur(_alanlar(i), i)
-            ElseIf _alanlar(i).TUR = 5 Then
+            ElseIf _alanlar(i).TUR = ProsesKaliteFormAlanTur.Secenek Then
                 SecenekAlaniOlustur(_alanlar(i), i)
-            ElseIf _alanlar(i).TUR = 6 Then
+            ElseIf _alanlar(i).TUR = ProsesKaliteFormAlanTur.EklenebilirGoruntu Then
                 GoruntuAlaniOlustur(_alanlar(i), i)
-            ElseIf _alanlar(i).TUR = 7 Then
+            ElseIf _alanlar(i).TUR = ProsesKaliteFormAlanTur.Baslik Then
                 BaslikAlaniOlustur(_alanlar(i), i)
-            ElseIf _alanlar(i).TUR = 8 Then
+            ElseIf _alanlar(i).TUR = ProsesKaliteFormAlanTur.SabitGoruntu Then
                 SabitGoruntuAlaniOlustur(_alanlar(i), i)
             Else
                 YaziAlaniOlustur(_alanlar(i), i)
@@ -151,14 +151,14 @@ Public Class proseskalitegirisform
         control.Top = lbl.Top
         control.Width = 150
         ' Metinsel bir sayı giriliyorsa; ayrıca sayı da maskeleme yapılabilir.
-        If alan.TUR = 1 Then
+        If alan.TUR = ProsesKaliteFormAlanTur.TamSayi Then
             ' TUR 1 and 2 get numeric masks with different formats, right-aligned. Other text
             ' fields accept free text.
             control.Properties.Mask.UseMaskAsDisplayFormat = True
             control.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.Numeric
             control.Properties.Mask.EditMask = "f00"
             control.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-        ElseIf alan.TUR = 2 Then
+        ElseIf alan.TUR = ProsesKaliteFormAlanTur.VirgulluSayi Then
             control.Properties.Mask.UseMaskAsDisplayFormat = True
             control.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.Numeric
             control.Properties.Mask.EditMask = "f"
@@ -180,16 +180,16 @@ Public Class proseskalitegirisform
             control.Text = deger.DEGER
         End If
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = control
-        foo.Deger = deger
-        foo.DegerYenile =
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = control
+        alanDeger.Deger = deger
+        alanDeger.DegerYenile =
             Sub()
                 deger.DEGER = control.Text
             End Sub
 
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
         _sonYukseklikKonumu = control.Top + control.Height
     End Sub
 
@@ -224,16 +224,16 @@ Public Class proseskalitegirisform
         ' or default text shows as unchecked.
         control.Checked = deger.DEGER = Boolean.TrueString
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = control
-        foo.Deger = deger
-        foo.DegerYenile =
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = control
+        alanDeger.Deger = deger
+        alanDeger.DegerYenile =
             Sub()
                 deger.DEGER = control.Checked.ToString
             End Sub
 
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
         _sonYukseklikKonumu = lbl.Top + lbl.Height
     End Sub
 
@@ -266,16 +266,16 @@ Public Class proseskalitegirisform
             control.Text = deger.DEGER
         End If
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = control
-        foo.Deger = deger
-        foo.DegerYenile =
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = control
+        alanDeger.Deger = deger
+        alanDeger.DegerYenile =
             Sub()
                 deger.DEGER = control.Text
             End Sub
 
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
         _sonYukseklikKonumu = lbl.Top + lbl.Height
     End Sub
 
@@ -313,16 +313,16 @@ Public Class proseskalitegirisform
             control.Text = deger.DEGER
         End If
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = control
-        foo.Deger = deger
-        foo.DegerYenile =
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = control
+        alanDeger.Deger = deger
+        alanDeger.DegerYenile =
             Sub()
                 deger.DEGER = control.Text
             End Sub
 
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
         _sonYukseklikKonumu = control.Top + control.Height
     End Sub
 
@@ -384,17 +384,17 @@ Public Class proseskalitegirisform
             deger.FORMALANID = alan.ID
         End If
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = Nothing
-        foo.Deger = deger
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = Nothing
+        alanDeger.Deger = deger
         If deger IsNot Nothing Then
             ' Loads the photos already stored for this value, in the order they come back. That
             ' order is the one the delete button relies on.
-            foo.Fotograflar = Veritabani.UretimEngine.ProsesKaliteFormForograf.Where(Function(x) x.DEGERREF = foo.Deger.ID).ToList
-            foo.Fotograflar.ForEach(Sub(x) GaleriyeFotografEkle(gallery, x.DATA, x.ISIM))
+            alanDeger.Fotograflar = Veritabani.UretimEngine.ProsesKaliteFormForograf.Where(Function(x) x.DEGERREF = alanDeger.Deger.ID).ToList
+            alanDeger.Fotograflar.ForEach(Sub(x) GaleriyeFotografEkle(gallery, x.DATA, x.ISIM))
         End If
-        foo.DegerYenile = Sub()
+        alanDeger.DegerYenile = Sub()
                               'Hic bir şey yapma :)
                           End Sub
 
@@ -412,7 +412,7 @@ Public Class proseskalitegirisform
                                           Dim fotograf As New PROSESKALITEFORMFOTOGRAF
                                           fotograf.ISIM = name
                                           fotograf.DATA = data
-                                          foo.Fotograflar.Add(fotograf)
+                                          alanDeger.Fotograflar.Add(fotograf)
                                           GaleriyeFotografEkle(gallery, data, name)
                                       End If
                                   End Sub
@@ -437,13 +437,13 @@ Public Class proseskalitegirisform
                                              ' That lets the item's index pick the matching photo.
                                              ' Anything that reorders or removes gallery items
                                              ' breaks this mapping.
-                                             Dim silinecekFotograf = foo.Fotograflar(itemKonum)
-                                             foo.SilinenFotograflar.Add(silinecekFotograf)
+                                             Dim silinecekFotograf = alanDeger.Fotograflar(itemKonum)
+                                             alanDeger.SilinenFotograflar.Add(silinecekFotograf)
                                          End If
                                      End If
                                  End Sub
 
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
 
         _sonYukseklikKonumu = gallery.Top + gallery.Height
     End Sub
@@ -469,14 +469,14 @@ Public Class proseskalitegirisform
         ' Headings carry no answer, but still get a value row saved with empty content.
         deger.DEGER = String.Empty
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = Nothing
-        foo.Deger = deger
-        foo.DegerYenile = Sub()
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = Nothing
+        alanDeger.Deger = deger
+        alanDeger.DegerYenile = Sub()
                               'Hic bir şey yapma :)
                           End Sub
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
         _sonYukseklikKonumu = lbl.Top + lbl.Height
     End Sub
 
@@ -492,7 +492,7 @@ Public Class proseskalitegirisform
 
         _sonYukseklikKonumu = lbl.Top + lbl.Height
 
-        ' Without a stored picture only the label is shown. No Foo is added, so no value row is
+        ' Without a stored picture only the label is shown. No AlanDeger is added, so no value row is
         ' saved for this field.
         If alan.VARSAYILANDEGER = String.Empty Then Return
 
@@ -533,16 +533,16 @@ Public Class proseskalitegirisform
         ' Fixed pictures store no answer. Their row is saved with empty content.
         deger.DEGER = String.Empty
 
-        Dim foo As New Foo
-        foo.Alan = alan
-        foo.Control = Nothing
-        foo.Deger = deger
-        foo.DegerYenile = Sub()
+        Dim alanDeger As New AlanDeger
+        alanDeger.Alan = alan
+        alanDeger.Control = Nothing
+        alanDeger.Deger = deger
+        alanDeger.DegerYenile = Sub()
                               'Hic bir şey yapma :)
                           End Sub
         Container1.Controls.Add(control)
         Container1.Controls.Add(btnGoster)
-        _liste.Add(foo)
+        _liste.Add(alanDeger)
     End Sub
 
 
@@ -604,7 +604,7 @@ Public Class proseskalitegirisform
                     End If
 
                     ' Bu bir resim alanı ise kaydedilecek yada silinecek görseller var mı ona bak
-                    If it.Alan.TUR = 6 Then
+                    If it.Alan.TUR = ProsesKaliteFormAlanTur.EklenebilirGoruntu Then
                         ' Kaydedilecek görseller var mı?
                         Dim kaydedilecekFotograflar = it.Fotograflar.Where(Function(x) Not it.SilinenFotograflar.Any(Function(y) y.Equals(x))).ToList
                         ' Photos marked for deletion are left out here. Only photos with ID 0 are
