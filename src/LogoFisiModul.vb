@@ -9,7 +9,6 @@ Module LogoFisiModul
 
     Function LogoNormalFisisle(id As String) As String()
         Dim sonuc(2) As String
-        Dim logocevirdimi As New List(Of String)
         Dim tarih As DateTime = Now
         Dim cikisambar As String = ""
         Dim kalem As Integer = 0
@@ -57,7 +56,6 @@ Module LogoFisiModul
         itemss.Load(rs)
         rs.Close()
         Dim sevkno As String = ""
-        Dim st_bndno As Integer = 0
         Dim ssnytt As String = ""
         Dim smtlbb As String = ""
         Dim sgsynrr As String = ""
@@ -109,7 +107,6 @@ Module LogoFisiModul
 
         Dim qqqsipissqqq As String
         Dim stinserttyeec As String
-        Dim stinsertstokspec As String
         Dim spfisno As String = ""
 
         Dim htkkPspr111 As String = "1"
@@ -185,7 +182,6 @@ Module LogoFisiModul
 
         Dim spmiktar As Double = 0
         Dim uinfoc1 As Double = 0
-        Dim uinfoc2 As Double = 0
 
         Dim smtlminsert1 As Double = 0
         Dim smtlminsert2 As Double = 0
@@ -208,7 +204,6 @@ Module LogoFisiModul
         For itmsktrn = 0 To itemss.Rows.Count - 1
             stlmiktmo = 1
             stlmikt2n = 1
-            uinfoc2 = 0
             '=========================================================================
             cmd.Connection = con
             cmd.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2 " & _
@@ -727,11 +722,6 @@ Module LogoFisiModul
 
 
         '==========================================
-        Dim transtyper As String = ""
-        Dim dtailtyer As String = ""
-        Dim dtailnotr As String = ""
-        Dim sekksovnt As String = ""
-        Dim prdordlgdr As String = ""
         Dim spriteet As String = ""
 
         spriteet = "AT" & Mid(Now.Year, 3, 2) & Format(Now.Month, "00") & Format(Now.Day, "00") & Format(Now.Hour, "00") & Format(Now.Minute, "00") & Format(Now.Second, "00") & Mid(Now.Millisecond, 1, 1)
@@ -780,13 +770,10 @@ Module LogoFisiModul
 
             Dim strkttl As Double = 0
             Dim srlttl As Double = 0
-            Dim srlslmal As Double = 0
 
             Dim stlmikt1n As Double = 1
             Dim stlmikt2n As Double = 1
-            Dim stlmiktr As Double = 0
 
-            Dim kslmiktar As Double = 0
             Dim mkzlmiktar As Double = 0
             Dim ssmktar As Double = 0
             Dim srspmktar As Double = 0
@@ -806,7 +793,6 @@ Module LogoFisiModul
             For ksmlclr = 0 To itemss.Rows.Count - 1
                 stlmikt1n = 1
                 stlmikt2n = 1
-                stlmiktr = 0
 
                 cmd.Connection = con
                 cmd.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2 " & _
@@ -874,8 +860,6 @@ Module LogoFisiModul
                         mkzlmiktar = 0
                         ksrimktar = 0
                         kirlvmktar = 0
-                        kslmiktar = 0
-                        srlslmal = 0
                         srlttl = 0
                         strkttl = 0
 
@@ -896,16 +880,12 @@ Module LogoFisiModul
                             mkzlmiktar = lotmiktarlar(seriloop) / stlmikt1n * stlmikt2n
                             ksrimktar = lotmiktarlar(seriloop) / stlmikt1n * stlmikt2n
                             kirlvmktar = lotmiktarlar(seriloop)
-                            kslmiktar = 0
-                            srlslmal = 0
                             srlttl = itemss.Rows(ksmlclr)("MIKTAR")
                             strkttl = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) / stlmikt1n * stlmikt2n
                         ElseIf in_sltyprf = "2" Then
                             mkzlmiktar = 1
                             ksrimktar = 1
                             kirlvmktar = 1
-                            kslmiktar = 0
-                            srlslmal = 0
                             srlttl = 1
                             strkttl = 1
                         End If
@@ -1022,7 +1002,6 @@ Module LogoFisiModul
         Dim satisseritoplam As Double = 0
         Dim itmrfds As New List(Of String)
         Dim pridsrfcld As New List(Of String)
-        Dim slstkmkt As Double = 0
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR,ITEMREF FROM KMKTRANS WHERE TRACKTYPE IN(1,2) AND FISREF='" & id & "'"
         rs = rcmd.ExecuteReader
@@ -1118,11 +1097,6 @@ Module LogoFisiModul
         End If
 
         '==========================================
-        Dim transtyper As String = ""
-        Dim dtailtyer As String = ""
-        Dim dtailnotr As String = ""
-        Dim sekksovnt As String = ""
-        Dim prdordlgdr As String = ""
 
         Dim sw As New StringWriter(New StringBuilder())
         Dim writer As New XmlTextWriter(sw)
@@ -1157,27 +1131,14 @@ Module LogoFisiModul
             Dim sktralgy As Integer = 0
             Dim seritrans As Integer = 0
 
-            Dim strkttl As String = ""
-            Dim srlttl As String = ""
-
             Dim stlmikt1n As Double = 1
             Dim stlmikt2n As Double = 1
-            Dim stlmiktr As Double = 0
-            Dim mikrand1 As Double = 1
-            Dim uinfosit As Double = 0
-            Dim uinfoc2 As Double = 0
 
-            Dim kslmiktar As Double = 0
-            Dim mkzlmiktar As Double = 0
             Dim ssmktar As Double = 0
             Dim srspmktar As Double = 0
             Dim srpmiktar As Double = 0
 
 
-            Dim slspyeert As String = ""
-            Dim in_sismr As String = ""
-            Dim in_sltyprf As String = ""
-            Dim in_refin As String = ""
             Dim dzngdri As DateTime = "21-12-" & Now.Year
             Dim logicalrefs As New List(Of String)
 
@@ -1185,7 +1146,6 @@ Module LogoFisiModul
             For ksmlclr = 0 To itemss.Rows.Count - 1
                 stlmikt1n = 1
                 stlmikt2n = 1
-                stlmiktr = 0
 
                 cmd.Connection = con
                 cmd.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2 " & _
