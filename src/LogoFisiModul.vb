@@ -56,18 +56,18 @@ Module LogoFisiModul
         itemss.Load(rs)
         rs.Close()
         Dim sevkno As String = ""
-        Dim ssnytt As String = ""
-        Dim smtlbb As String = ""
-        Dim sgsynrr As String = ""
-        Dim sglmtll As String = ""
-        Dim scklms As String = ""
-        Dim srcnm As String = ""
-        Dim scrknm As String = ""
-        Dim std_acklm As String = ""
-        Dim std_crkln As String = ""
+        Dim cikisisyeri As String = ""
+        Dim aciklama As String = ""
+        Dim girisisyeri As String = ""
+        Dim girisambar As String = ""
+        Dim fiscarikodunvan As String = ""
+        Dim fiscarikodu As String = ""
+        Dim fiscariref As String = ""
+        Dim teslimeden As String = ""
+        Dim teslimalan As String = ""
         Dim st_trh As Date
-        Dim st_k1 As String = ""
-        Dim st_k2 As String = ""
+        Dim cikissatirref As String = ""
+        Dim girissatirref As String = ""
         Dim st_onay As String = ""
 
         Try
@@ -76,19 +76,19 @@ Module LogoFisiModul
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 sevkno = rs("FISNO").ToString
-                ssnytt = rs("CISYERI").ToString
+                cikisisyeri = rs("CISYERI").ToString
                 cikisambar = rs("CAMBAR").ToString
-                sgsynrr = rs("GISYERI").ToString
-                sglmtll = rs("GAMBAR").ToString
+                girisisyeri = rs("GISYERI").ToString
+                girisambar = rs("GAMBAR").ToString
 
-                scrknm = rs("CARIREF").ToString
-                srcnm = rs("CRKOD").ToString
-                scklms = rs("CRKOD").ToString & "-" & rs("CARI").ToString
+                fiscariref = rs("CARIREF").ToString
+                fiscarikodu = rs("CRKOD").ToString
+                fiscarikodunvan = rs("CRKOD").ToString & "-" & rs("CARI").ToString
 
-                std_acklm = rs("TED").ToString
-                std_crkln = rs("TAL").ToString
+                teslimeden = rs("TED").ToString
+                teslimalan = rs("TAL").ToString
 
-                smtlbb = rs("ACK").ToString
+                aciklama = rs("ACK").ToString
                 st_trh = rs("TARIH").ToString
                 st_onay = rs("ONAY").ToString
             Loop
@@ -105,56 +105,56 @@ Module LogoFisiModul
             Return sonuc
         End If
 
-        Dim qqqsipissqqq As String
-        Dim stinserttyeec As String
-        Dim spfisno As String = ""
+        Dim serilotinsertsql As String
+        Dim fisinsertsql As String
+        Dim stokfisref As String = ""
 
-        Dim htkkPspr111 As String = "1"
+        Dim teslimedenkodu As String = "1"
         Try
-            htkkPspr111 = Split(std_acklm, "-")(0)
+            teslimedenkodu = Split(teslimeden, "-")(0)
         Catch ex As Exception
-            htkkPspr111 = "1"
+            teslimedenkodu = "1"
         End Try
 
 
 
-        stinserttyeec = My.Resources.AMBARFIS.ToString
-        stinserttyeec = Replace(stinserttyeec, "<VERITABANI>", Sqldatabase)
-        stinserttyeec = Replace(stinserttyeec, "<sorgufirmalıdonemlı>", sorgufirmalıdonemlı)
+        fisinsertsql = My.Resources.AMBARFIS.ToString
+        fisinsertsql = Replace(fisinsertsql, "<VERITABANI>", Sqldatabase)
+        fisinsertsql = Replace(fisinsertsql, "<sorgufirmalıdonemlı>", sorgufirmalıdonemlı)
 
-        stinserttyeec = Replace(stinserttyeec, "<FISNO>", sevkno)
-        stinserttyeec = Replace(stinserttyeec, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
-        stinserttyeec = Replace(stinserttyeec, "<SAAT>", saathesaplama(Now))
-        stinserttyeec = Replace(stinserttyeec, "<BELGENO>", sevkno)
-        stinserttyeec = Replace(stinserttyeec, "<OZELKOD>", "")
-        stinserttyeec = Replace(stinserttyeec, "<DOKIZNO>", sevkno)
-        stinserttyeec = Replace(stinserttyeec, "<CIKISAMBARNO>", CInt(Split(cikisambar, ",")(0)))
-        stinserttyeec = Replace(stinserttyeec, "<CIKISISYERI>", CInt(Split(ssnytt, ",")(0)))
-        stinserttyeec = Replace(stinserttyeec, "<CIKISFABRIKANO>", "0")
-        stinserttyeec = Replace(stinserttyeec, "<GIRISAMBARNO>", CInt(Split(sglmtll, ",")(0)))
-        stinserttyeec = Replace(stinserttyeec, "<GIRISISYERI>", CInt(Split(sgsynrr, ",")(0)))
-        stinserttyeec = Replace(stinserttyeec, "<GIRISFABRIKA>", "0")
+        fisinsertsql = Replace(fisinsertsql, "<FISNO>", sevkno)
+        fisinsertsql = Replace(fisinsertsql, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
+        fisinsertsql = Replace(fisinsertsql, "<SAAT>", saathesaplama(Now))
+        fisinsertsql = Replace(fisinsertsql, "<BELGENO>", sevkno)
+        fisinsertsql = Replace(fisinsertsql, "<OZELKOD>", "")
+        fisinsertsql = Replace(fisinsertsql, "<DOKIZNO>", sevkno)
+        fisinsertsql = Replace(fisinsertsql, "<CIKISAMBARNO>", CInt(Split(cikisambar, ",")(0)))
+        fisinsertsql = Replace(fisinsertsql, "<CIKISISYERI>", CInt(Split(cikisisyeri, ",")(0)))
+        fisinsertsql = Replace(fisinsertsql, "<CIKISFABRIKANO>", "0")
+        fisinsertsql = Replace(fisinsertsql, "<GIRISAMBARNO>", CInt(Split(girisambar, ",")(0)))
+        fisinsertsql = Replace(fisinsertsql, "<GIRISISYERI>", CInt(Split(girisisyeri, ",")(0)))
+        fisinsertsql = Replace(fisinsertsql, "<GIRISFABRIKA>", "0")
 
-        stinserttyeec = Replace(stinserttyeec, "<KULLANICI>", "1")
+        fisinsertsql = Replace(fisinsertsql, "<KULLANICI>", "1")
 
-        stinserttyeec = Replace(stinserttyeec, "<ACIKLAMA1>", sqltirnak(Mid(smtlbb, 1, 50)))
+        fisinsertsql = Replace(fisinsertsql, "<ACIKLAMA1>", sqltirnak(Mid(aciklama, 1, 50)))
 
-        stinserttyeec = Replace(stinserttyeec, "<ACIKLAMA2>", sqltirnak(Mid(std_acklm, 1, 50)))
-        stinserttyeec = Replace(stinserttyeec, "<ACIKLAMA3>", sqltirnak(Mid(std_crkln, 1, 50)))
-        stinserttyeec = Replace(stinserttyeec, "<ACIKLAMA4>", "")
-        stinserttyeec = Replace(stinserttyeec, "<CARIREF>", sqltirnak(scrknm))
-        stinserttyeec = Replace(stinserttyeec, "<SATELREF>", "0")
-        stinserttyeec = Replace(stinserttyeec, "<GENEXCTYP>", "3")
-        stinserttyeec = Replace(stinserttyeec, "<LINEEXCTYP>", "0")
-        stinserttyeec = Replace(stinserttyeec, "<GUID>", Guid.NewGuid.ToString)
+        fisinsertsql = Replace(fisinsertsql, "<ACIKLAMA2>", sqltirnak(Mid(teslimeden, 1, 50)))
+        fisinsertsql = Replace(fisinsertsql, "<ACIKLAMA3>", sqltirnak(Mid(teslimalan, 1, 50)))
+        fisinsertsql = Replace(fisinsertsql, "<ACIKLAMA4>", "")
+        fisinsertsql = Replace(fisinsertsql, "<CARIREF>", sqltirnak(fiscariref))
+        fisinsertsql = Replace(fisinsertsql, "<SATELREF>", "0")
+        fisinsertsql = Replace(fisinsertsql, "<GENEXCTYP>", "3")
+        fisinsertsql = Replace(fisinsertsql, "<LINEEXCTYP>", "0")
+        fisinsertsql = Replace(fisinsertsql, "<GUID>", Guid.NewGuid.ToString)
 
         cmd.Connection = con
-        cmd.CommandText = stinserttyeec
+        cmd.CommandText = fisinsertsql
         cmd.Transaction = con.BeginTransaction
         Try
             rs = cmd.ExecuteReader
             Do While rs.Read
-                spfisno = rs("SCOPE_ID_COLUMN")
+                stokfisref = rs("SCOPE_ID_COLUMN")
             Loop
             rs.Close()
         Catch ex As Exception
@@ -166,105 +166,105 @@ Module LogoFisiModul
         End Try
 
 
-        If spfisno = "" Then
+        If stokfisref = "" Then
             sonuc(0) = "error"
             sonuc(1) = "6: Fiş İşlenmedi"
             cmd.Transaction.Rollback()
             Return sonuc
         End If
 
-        Dim lincountt As Integer = 0
-        Dim linetyeec As String = ""
+        Dim satirsirano As Integer = 0
+        Dim satirinsertsql As String = ""
 
-        Dim stlmiktmo As Double = 1
-        Dim stlmikt2n As Double = 1
-        Dim stlmikt1n As Double = 1
+        Dim birimkatsayi1 As Double = 1
+        Dim birimkatsayi2 As Double = 1
+        Dim satirmiktar As Double = 1
 
-        Dim spmiktar As Double = 0
-        Dim uinfoc1 As Double = 0
+        Dim birimcevrim1 As Double = 0
+        Dim birimcevrim2 As Double = 0
 
-        Dim smtlminsert1 As Double = 0
-        Dim smtlminsert2 As Double = 0
-        Dim smtlminsert3 As Double = 0
-        Dim smtlminsert4 As Double = 0
-        Dim smtlminsert5 As Double = 0
-        Dim smtlminsert6 As Double = 0
-        Dim smtlminsert7 As Double = 0
+        Dim kaynakmiktar As Double = 0
+        Dim anabirimmiktar As Double = 0
+        Dim serilotmiktar As Double = 0
+        Dim kalanmiktar As Double = 0
+        Dim kalanbirimmiktar As Double = 0
+        Dim serilotcevrim1 As Double = 0
+        Dim serilotcevrim2 As Double = 0
 
-        Dim slspyeert As String = ""
-        Dim in_sismr As String = ""
-        Dim in_sltyprf As String = ""
-        Dim in_refin As String = ""
-        Dim in_sontt As Date = "21-12-" & Now.Year
-        Dim outtransstyprd As String = ""
+        Dim kaynaktransref As String = ""
+        Dim kaynakserilotref As String = ""
+        Dim serilottipi As String = ""
+        Dim serilotref As String = ""
+        Dim sonkullanmatarihi As Date = "21-12-" & Now.Year
+        Dim sltransref As String = ""
 
-        Dim kmcksadedlprdodr As New List(Of String)
+        Dim sltransrefler As New List(Of String)
         Dim lotmiktarlar As New List(Of Double)
 
-        For itmsktrn = 0 To itemss.Rows.Count - 1
-            stlmiktmo = 1
-            stlmikt2n = 1
+        For satir = 0 To itemss.Rows.Count - 1
+            birimkatsayi1 = 1
+            birimkatsayi2 = 1
             '=========================================================================
             cmd.Connection = con
             cmd.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2 " & _
                               " FROM " & sorgufirmalı & "_UNITSETL UNIT WITH(NOLOCK) " & _
-                              " LEFT OUTER JOIN " & sorgufirmalı & "_ITMUNITA ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & itemss.Rows(itmsktrn)("LOGICALREF") & "')" & _
-                              " WHERE UNIT.LOGICALREF='" & itemss.Rows(itmsktrn)("BIRIMREF") & "'"
+                              " LEFT OUTER JOIN " & sorgufirmalı & "_ITMUNITA ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & itemss.Rows(satir)("LOGICALREF") & "')" & _
+                              " WHERE UNIT.LOGICALREF='" & itemss.Rows(satir)("BIRIMREF") & "'"
             rs = cmd.ExecuteReader
             Do While rs.Read
-                stlmiktmo = rs("ITMUCONVFACT1")
-                stlmikt2n = rs("ITMUCONVFACT2")
+                birimkatsayi1 = rs("ITMUCONVFACT1")
+                birimkatsayi2 = rs("ITMUCONVFACT2")
             Loop
             rs.Close()
 
 
             '1:standart , 2:sabit , Miktar2 'den giriliyor 
-            If itemss.Rows(itmsktrn)("TRACKTYPE") = "1" Then
-                stlmikt1n = itemss.Rows(itmsktrn)("MIKTAR")
-                spmiktar = itemss.Rows(itmsktrn)("MIKTAR")
-                uinfoc1 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-            ElseIf itemss.Rows(itmsktrn)("TRACKTYPE") = "2" Then
-                stlmikt1n = (CDbl(itemss.Rows(itmsktrn)("MIKTAR")) * stlmiktmo / stlmikt2n)
-                spmiktar = stlmiktmo
-                uinfoc1 = stlmikt2n
+            If itemss.Rows(satir)("TRACKTYPE") = "1" Then
+                satirmiktar = itemss.Rows(satir)("MIKTAR")
+                birimcevrim1 = itemss.Rows(satir)("MIKTAR")
+                birimcevrim2 = CDbl(itemss.Rows(satir)("MIKTAR")) / birimkatsayi1 * birimkatsayi2
+            ElseIf itemss.Rows(satir)("TRACKTYPE") = "2" Then
+                satirmiktar = (CDbl(itemss.Rows(satir)("MIKTAR")) * birimkatsayi1 / birimkatsayi2)
+                birimcevrim1 = birimkatsayi1
+                birimcevrim2 = birimkatsayi2
             Else
-                stlmikt1n = itemss.Rows(itmsktrn)("MIKTAR")
-                spmiktar = stlmiktmo
-                uinfoc1 = stlmikt2n
+                satirmiktar = itemss.Rows(satir)("MIKTAR")
+                birimcevrim1 = birimkatsayi1
+                birimcevrim2 = birimkatsayi2
             End If
 
-            lincountt += 1
-            linetyeec = My.Resources.AMBARLINE.ToString
-            linetyeec = Replace(linetyeec, "<VERITABANI>", Sqldatabase)
-            linetyeec = Replace(linetyeec, "<sorgufirmalıdonemlı>", sorgufirmalıdonemlı)
-            linetyeec = Replace(linetyeec, "<STOKREF>", itemss.Rows(itmsktrn)("LOGICALREF"))
-            linetyeec = Replace(linetyeec, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
-            linetyeec = Replace(linetyeec, "<SAAT>", saathesaplama(Now))
-            linetyeec = Replace(linetyeec, "<IOCODE>", "3")
-            linetyeec = Replace(linetyeec, "<CIKISAMBAR>", CInt(Split(cikisambar, ",")(0)))
-            linetyeec = Replace(linetyeec, "<GIRISAMBAR>", CInt(Split(sglmtll, ",")(0)))
-            linetyeec = Replace(linetyeec, "<CIKISFABRIKANO>", "0")
-            linetyeec = Replace(linetyeec, "<STOKFISREF>", spfisno)
-            linetyeec = Replace(linetyeec, "<MIKTAR>", rakamvn(stlmikt1n))
-            linetyeec = Replace(linetyeec, "<BIRIMREF>", itemss.Rows(itmsktrn)("BIRIMREF"))
-            linetyeec = Replace(linetyeec, "<BIRIMSETREF>", itemss.Rows(itmsktrn)("UNITSETREF"))
-            linetyeec = Replace(linetyeec, "<UINFO1>", rakamvn(spmiktar))
-            linetyeec = Replace(linetyeec, "<UINFO2>", rakamvn(uinfoc1))
-            linetyeec = Replace(linetyeec, "<CARIREF>", sqltirnak(scrknm))
-            linetyeec = Replace(linetyeec, "<AY>", tarih.Month)
-            linetyeec = Replace(linetyeec, "<YIL>", tarih.Year)
-            linetyeec = Replace(linetyeec, "<SIRANO>", lincountt)
-            linetyeec = Replace(linetyeec, "<GUID>", Guid.NewGuid.ToString)
+            satirsirano += 1
+            satirinsertsql = My.Resources.AMBARLINE.ToString
+            satirinsertsql = Replace(satirinsertsql, "<VERITABANI>", Sqldatabase)
+            satirinsertsql = Replace(satirinsertsql, "<sorgufirmalıdonemlı>", sorgufirmalıdonemlı)
+            satirinsertsql = Replace(satirinsertsql, "<STOKREF>", itemss.Rows(satir)("LOGICALREF"))
+            satirinsertsql = Replace(satirinsertsql, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
+            satirinsertsql = Replace(satirinsertsql, "<SAAT>", saathesaplama(Now))
+            satirinsertsql = Replace(satirinsertsql, "<IOCODE>", "3")
+            satirinsertsql = Replace(satirinsertsql, "<CIKISAMBAR>", CInt(Split(cikisambar, ",")(0)))
+            satirinsertsql = Replace(satirinsertsql, "<GIRISAMBAR>", CInt(Split(girisambar, ",")(0)))
+            satirinsertsql = Replace(satirinsertsql, "<CIKISFABRIKANO>", "0")
+            satirinsertsql = Replace(satirinsertsql, "<STOKFISREF>", stokfisref)
+            satirinsertsql = Replace(satirinsertsql, "<MIKTAR>", rakamvn(satirmiktar))
+            satirinsertsql = Replace(satirinsertsql, "<BIRIMREF>", itemss.Rows(satir)("BIRIMREF"))
+            satirinsertsql = Replace(satirinsertsql, "<BIRIMSETREF>", itemss.Rows(satir)("UNITSETREF"))
+            satirinsertsql = Replace(satirinsertsql, "<UINFO1>", rakamvn(birimcevrim1))
+            satirinsertsql = Replace(satirinsertsql, "<UINFO2>", rakamvn(birimcevrim2))
+            satirinsertsql = Replace(satirinsertsql, "<CARIREF>", sqltirnak(fiscariref))
+            satirinsertsql = Replace(satirinsertsql, "<AY>", tarih.Month)
+            satirinsertsql = Replace(satirinsertsql, "<YIL>", tarih.Year)
+            satirinsertsql = Replace(satirinsertsql, "<SIRANO>", satirsirano)
+            satirinsertsql = Replace(satirinsertsql, "<GUID>", Guid.NewGuid.ToString)
 
 
             cmd.Connection = con
-            cmd.CommandText = linetyeec
-            st_k1 = ""
+            cmd.CommandText = satirinsertsql
+            cikissatirref = ""
 
             Try
                 rs = cmd.ExecuteReader
                 Do While rs.Read
-                    st_k1 = rs("SCOPE_ID_COLUMN")
+                    cikissatirref = rs("SCOPE_ID_COLUMN")
                 Loop
                 rs.Close()
             Catch ex As Exception
@@ -275,44 +275,44 @@ Module LogoFisiModul
                 Return sonuc
             End Try
 
-            If st_k1 = "" Then
+            If cikissatirref = "" Then
                 sonuc(0) = "error"
                 sonuc(1) = "8: Fiş İşlenmedi"
                 cmd.Transaction.Rollback()
                 Return sonuc
             End If
 
-            linetyeec = My.Resources.AMBARLINE.ToString
-            linetyeec = Replace(linetyeec, "<VERITABANI>", Sqldatabase)
-            linetyeec = Replace(linetyeec, "<sorgufirmalıdonemlı>", sorgufirmalıdonemlı)
-            linetyeec = Replace(linetyeec, "<STOKREF>", itemss.Rows(itmsktrn)("LOGICALREF"))
-            linetyeec = Replace(linetyeec, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
-            linetyeec = Replace(linetyeec, "<SAAT>", saathesaplama(Now))
-            linetyeec = Replace(linetyeec, "<IOCODE>", "2")
-            linetyeec = Replace(linetyeec, "<CIKISAMBAR>", CInt(Split(sglmtll, ",")(0)))
-            linetyeec = Replace(linetyeec, "<GIRISAMBAR>", CInt(Split(cikisambar, ",")(0)))
-            linetyeec = Replace(linetyeec, "<CIKISFABRIKANO>", "0")
-            linetyeec = Replace(linetyeec, "<STOKFISREF>", spfisno)
-            linetyeec = Replace(linetyeec, "<MIKTAR>", rakamvn(stlmikt1n))
-            linetyeec = Replace(linetyeec, "<BIRIMREF>", itemss.Rows(itmsktrn)("BIRIMREF"))
-            linetyeec = Replace(linetyeec, "<BIRIMSETREF>", itemss.Rows(itmsktrn)("UNITSETREF"))
-            linetyeec = Replace(linetyeec, "<UINFO1>", rakamvn(spmiktar))
-            linetyeec = Replace(linetyeec, "<UINFO2>", rakamvn(uinfoc1))
-            linetyeec = Replace(linetyeec, "<CARIREF>", sqltirnak(scrknm))
-            linetyeec = Replace(linetyeec, "<AY>", tarih.Month)
-            linetyeec = Replace(linetyeec, "<YIL>", tarih.Year)
-            linetyeec = Replace(linetyeec, "<SIRANO>", lincountt)
-            linetyeec = Replace(linetyeec, "<GUID>", Guid.NewGuid.ToString)
+            satirinsertsql = My.Resources.AMBARLINE.ToString
+            satirinsertsql = Replace(satirinsertsql, "<VERITABANI>", Sqldatabase)
+            satirinsertsql = Replace(satirinsertsql, "<sorgufirmalıdonemlı>", sorgufirmalıdonemlı)
+            satirinsertsql = Replace(satirinsertsql, "<STOKREF>", itemss.Rows(satir)("LOGICALREF"))
+            satirinsertsql = Replace(satirinsertsql, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
+            satirinsertsql = Replace(satirinsertsql, "<SAAT>", saathesaplama(Now))
+            satirinsertsql = Replace(satirinsertsql, "<IOCODE>", "2")
+            satirinsertsql = Replace(satirinsertsql, "<CIKISAMBAR>", CInt(Split(girisambar, ",")(0)))
+            satirinsertsql = Replace(satirinsertsql, "<GIRISAMBAR>", CInt(Split(cikisambar, ",")(0)))
+            satirinsertsql = Replace(satirinsertsql, "<CIKISFABRIKANO>", "0")
+            satirinsertsql = Replace(satirinsertsql, "<STOKFISREF>", stokfisref)
+            satirinsertsql = Replace(satirinsertsql, "<MIKTAR>", rakamvn(satirmiktar))
+            satirinsertsql = Replace(satirinsertsql, "<BIRIMREF>", itemss.Rows(satir)("BIRIMREF"))
+            satirinsertsql = Replace(satirinsertsql, "<BIRIMSETREF>", itemss.Rows(satir)("UNITSETREF"))
+            satirinsertsql = Replace(satirinsertsql, "<UINFO1>", rakamvn(birimcevrim1))
+            satirinsertsql = Replace(satirinsertsql, "<UINFO2>", rakamvn(birimcevrim2))
+            satirinsertsql = Replace(satirinsertsql, "<CARIREF>", sqltirnak(fiscariref))
+            satirinsertsql = Replace(satirinsertsql, "<AY>", tarih.Month)
+            satirinsertsql = Replace(satirinsertsql, "<YIL>", tarih.Year)
+            satirinsertsql = Replace(satirinsertsql, "<SIRANO>", satirsirano)
+            satirinsertsql = Replace(satirinsertsql, "<GUID>", Guid.NewGuid.ToString)
 
 
             cmd.Connection = con
-            cmd.CommandText = linetyeec
-            st_k2 = ""
+            cmd.CommandText = satirinsertsql
+            girissatirref = ""
 
             Try
                 rs = cmd.ExecuteReader
                 Do While rs.Read
-                    st_k2 = rs("SCOPE_ID_COLUMN")
+                    girissatirref = rs("SCOPE_ID_COLUMN")
                 Loop
                 rs.Close()
             Catch ex As Exception
@@ -323,7 +323,7 @@ Module LogoFisiModul
                 Return sonuc
             End Try
 
-            If st_k2 = "" Then
+            If girissatirref = "" Then
                 sonuc(0) = "error"
                 sonuc(1) = "10: Fiş İşlenmedi"
                 cmd.Transaction.Rollback()
@@ -332,104 +332,104 @@ Module LogoFisiModul
 
             '=========================================================================
 
-            kmcksadedlprdodr.Clear()
+            sltransrefler.Clear()
             lotmiktarlar.Clear()
             kalem = 0
             rcmd.Connection = rcon
-            rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itemss.Rows(itmsktrn)("ID") & "'"
+            rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itemss.Rows(satir)("ID") & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
-                kmcksadedlprdodr.Add(rs("SLTRANSREF"))
+                sltransrefler.Add(rs("SLTRANSREF"))
                 lotmiktarlar.Add(rs("MIKTAR"))
             Loop
             rs.Close()
 
-            For i = 0 To kmcksadedlprdodr.Count - 1
+            For i = 0 To sltransrefler.Count - 1
 
-                slspyeert = "0"
-                in_sismr = "0"
-                in_refin = "0"
+                kaynaktransref = "0"
+                kaynakserilotref = "0"
+                serilotref = "0"
 
-                smtlminsert1 = 0
-                smtlminsert2 = 0
-                smtlminsert3 = 0
-                smtlminsert4 = 0
-                smtlminsert5 = 0
-                smtlminsert6 = 0
-                smtlminsert7 = 0
+                kaynakmiktar = 0
+                anabirimmiktar = 0
+                serilotmiktar = 0
+                kalanmiktar = 0
+                kalanbirimmiktar = 0
+                serilotcevrim1 = 0
+                serilotcevrim2 = 0
                 kalem = kalem + 1
 
                 cmd.Connection = con
-                cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & kmcksadedlprdodr(i).ToString & "'"
+                cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & sltransrefler(i).ToString & "'"
                 rs = cmd.ExecuteReader
                 Do While rs.Read
 
-                    slspyeert = rs("STTRANSREF")
-                    in_sismr = rs("LOGICALREF")
-                    in_refin = rs("SLREF")
-                    in_sontt = rs("EXPDATE")
-                    in_sltyprf = rs("SLTYPE")
+                    kaynaktransref = rs("STTRANSREF")
+                    kaynakserilotref = rs("LOGICALREF")
+                    serilotref = rs("SLREF")
+                    sonkullanmatarihi = rs("EXPDATE")
+                    serilottipi = rs("SLTYPE")
                 Loop
                 rs.Close()
 
-                If in_sltyprf = "1" Then
-                    smtlminsert1 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
-                    smtlminsert2 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
-                    smtlminsert3 = lotmiktarlar(i)
-                    smtlminsert4 = 0
-                    smtlminsert5 = 0
-                    smtlminsert6 = itemss.Rows(itmsktrn)("MIKTAR")
-                    smtlminsert7 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                ElseIf in_sltyprf = "2" Then
-                    smtlminsert1 = 1
-                    smtlminsert2 = 1
-                    smtlminsert3 = 1
-                    smtlminsert4 = 0
-                    smtlminsert5 = 0
-                    smtlminsert6 = 1
-                    smtlminsert7 = 1
+                If serilottipi = "1" Then
+                    kaynakmiktar = lotmiktarlar(i) / birimkatsayi1 * birimkatsayi2
+                    anabirimmiktar = lotmiktarlar(i) / birimkatsayi1 * birimkatsayi2
+                    serilotmiktar = lotmiktarlar(i)
+                    kalanmiktar = 0
+                    kalanbirimmiktar = 0
+                    serilotcevrim1 = itemss.Rows(satir)("MIKTAR")
+                    serilotcevrim2 = CDbl(itemss.Rows(satir)("MIKTAR")) / birimkatsayi1 * birimkatsayi2
+                ElseIf serilottipi = "2" Then
+                    kaynakmiktar = 1
+                    anabirimmiktar = 1
+                    serilotmiktar = 1
+                    kalanmiktar = 0
+                    kalanbirimmiktar = 0
+                    serilotcevrim1 = 1
+                    serilotcevrim2 = 1
                 End If
 
-                qqqsipissqqq = My.Resources.SLTRANS
-                qqqsipissqqq = Replace(qqqsipissqqq, "<VERITABANI>", Sqldatabase)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<FIRMADONEM>", sorgufirmalıdonemlı)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<STFISREF>", spfisno)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<STLINEREF>", st_k1)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<INTRANSREF>", slspyeert)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<INSLTRANSREF>", in_sismr)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<INSLAMOUNT>", rakamvn(smtlminsert1))
+                serilotinsertsql = My.Resources.SLTRANS
+                serilotinsertsql = Replace(serilotinsertsql, "<VERITABANI>", Sqldatabase)
+                serilotinsertsql = Replace(serilotinsertsql, "<FIRMADONEM>", sorgufirmalıdonemlı)
+                serilotinsertsql = Replace(serilotinsertsql, "<STFISREF>", stokfisref)
+                serilotinsertsql = Replace(serilotinsertsql, "<STLINEREF>", cikissatirref)
+                serilotinsertsql = Replace(serilotinsertsql, "<INTRANSREF>", kaynaktransref)
+                serilotinsertsql = Replace(serilotinsertsql, "<INSLTRANSREF>", kaynakserilotref)
+                serilotinsertsql = Replace(serilotinsertsql, "<INSLAMOUNT>", rakamvn(kaynakmiktar))
 
 
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SIRANO>", kalem)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<STOKREF>", itemss.Rows(itmsktrn)("LOGICALREF"))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<IOKOD>", "3")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<AMBARNO>", CInt(Split(cikisambar, ",")(0)))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<FISTYPE>", "25")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SLTYPE>", in_sltyprf)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SLREF>", in_refin)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<MAINAMOUNT>", rakamvn(smtlminsert2))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<BIRIMREF>", itemss.Rows(itmsktrn)("BIRIMREF"))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<MIKTAR>", rakamvn(smtlminsert3))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<REMAMOUNT>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<REMLNUNITAMNT>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<UINFO1>", rakamvn(smtlminsert6))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<UINFO2>", rakamvn(smtlminsert7))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SONKULTARIH>", Format(in_sontt.Day, "00") & "-" & Format(in_sontt.Month, "00") & "-" & in_sontt.Year)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOST>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOSTCURR>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOSTUFRS>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOSTCURRUFRS>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<GUID>", Guid.NewGuid.ToString)
+                serilotinsertsql = Replace(serilotinsertsql, "<SIRANO>", kalem)
+                serilotinsertsql = Replace(serilotinsertsql, "<STOKREF>", itemss.Rows(satir)("LOGICALREF"))
+                serilotinsertsql = Replace(serilotinsertsql, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
+                serilotinsertsql = Replace(serilotinsertsql, "<IOKOD>", "3")
+                serilotinsertsql = Replace(serilotinsertsql, "<AMBARNO>", CInt(Split(cikisambar, ",")(0)))
+                serilotinsertsql = Replace(serilotinsertsql, "<FISTYPE>", "25")
+                serilotinsertsql = Replace(serilotinsertsql, "<SLTYPE>", serilottipi)
+                serilotinsertsql = Replace(serilotinsertsql, "<SLREF>", serilotref)
+                serilotinsertsql = Replace(serilotinsertsql, "<MAINAMOUNT>", rakamvn(anabirimmiktar))
+                serilotinsertsql = Replace(serilotinsertsql, "<BIRIMREF>", itemss.Rows(satir)("BIRIMREF"))
+                serilotinsertsql = Replace(serilotinsertsql, "<MIKTAR>", rakamvn(serilotmiktar))
+                serilotinsertsql = Replace(serilotinsertsql, "<REMAMOUNT>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<REMLNUNITAMNT>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<UINFO1>", rakamvn(serilotcevrim1))
+                serilotinsertsql = Replace(serilotinsertsql, "<UINFO2>", rakamvn(serilotcevrim2))
+                serilotinsertsql = Replace(serilotinsertsql, "<SONKULTARIH>", Format(sonkullanmatarihi.Day, "00") & "-" & Format(sonkullanmatarihi.Month, "00") & "-" & sonkullanmatarihi.Year)
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOST>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOSTCURR>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOSTUFRS>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOSTCURRUFRS>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<GUID>", Guid.NewGuid.ToString)
 
                 cmd.Connection = con
-                cmd.CommandText = qqqsipissqqq
-                outtransstyprd = ""
+                cmd.CommandText = serilotinsertsql
+                sltransref = ""
 
                 Try
                     rs = cmd.ExecuteReader
                     Do While rs.Read
-                        outtransstyprd = rs("SCOPE_ID_COLUMN")
+                        sltransref = rs("SCOPE_ID_COLUMN")
                     Loop
                     rs.Close()
                 Catch ex As Exception
@@ -440,7 +440,7 @@ Module LogoFisiModul
                     Return sonuc
                 End Try
 
-                If outtransstyprd = "" Then
+                If sltransref = "" Then
                     sonuc(0) = "error"
                     sonuc(1) = "12: Serilot İşlenmedi"
                     cmd.Transaction.Rollback()
@@ -448,84 +448,84 @@ Module LogoFisiModul
                 End If
 
                 rcmd.Connection = rcon
-                rcmd.CommandText = "UPDATE DEPOSERILOT SET OUTLFISREF='1' WHERE PLACE='1' AND SLTRANSREF='" & kmcksadedlprdodr(i).ToString & "' AND DTRANSREF='" & itemss.Rows(itmsktrn)("ID") & "'"
+                rcmd.CommandText = "UPDATE DEPOSERILOT SET OUTLFISREF='1' WHERE PLACE='1' AND SLTRANSREF='" & sltransrefler(i).ToString & "' AND DTRANSREF='" & itemss.Rows(satir)("ID") & "'"
                 rcmd.ExecuteNonQuery()
-                sltransduzelt(outtransstyprd)
+                sltransduzelt(sltransref)
 
-                slspyeert = "0"
-                in_sismr = "0"
-                in_refin = "0"
+                kaynaktransref = "0"
+                kaynakserilotref = "0"
+                serilotref = "0"
 
                 cmd.Connection = con
-                cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & outtransstyprd & "'"
+                cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & sltransref & "'"
                 rs = cmd.ExecuteReader
                 Do While rs.Read
-                    slspyeert = rs("STTRANSREF")
-                    in_sismr = rs("LOGICALREF")
-                    in_refin = rs("SLREF")
-                    in_sontt = rs("EXPDATE")
-                    in_sltyprf = rs("SLTYPE")
+                    kaynaktransref = rs("STTRANSREF")
+                    kaynakserilotref = rs("LOGICALREF")
+                    serilotref = rs("SLREF")
+                    sonkullanmatarihi = rs("EXPDATE")
+                    serilottipi = rs("SLTYPE")
                 Loop
                 rs.Close()
 
-                If in_sltyprf = "1" Then
-                    smtlminsert1 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
-                    smtlminsert2 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
-                    smtlminsert3 = lotmiktarlar(i)
-                    smtlminsert4 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
-                    smtlminsert5 = lotmiktarlar(i)
-                    smtlminsert6 = itemss.Rows(itmsktrn)("MIKTAR")
-                    smtlminsert7 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                ElseIf in_sltyprf = "2" Then
-                    smtlminsert1 = 1
-                    smtlminsert2 = 1
-                    smtlminsert3 = 1
-                    smtlminsert4 = 1
-                    smtlminsert5 = 1
-                    smtlminsert6 = 1
-                    smtlminsert7 = 1
+                If serilottipi = "1" Then
+                    kaynakmiktar = lotmiktarlar(i) / birimkatsayi1 * birimkatsayi2
+                    anabirimmiktar = lotmiktarlar(i) / birimkatsayi1 * birimkatsayi2
+                    serilotmiktar = lotmiktarlar(i)
+                    kalanmiktar = lotmiktarlar(i) / birimkatsayi1 * birimkatsayi2
+                    kalanbirimmiktar = lotmiktarlar(i)
+                    serilotcevrim1 = itemss.Rows(satir)("MIKTAR")
+                    serilotcevrim2 = CDbl(itemss.Rows(satir)("MIKTAR")) / birimkatsayi1 * birimkatsayi2
+                ElseIf serilottipi = "2" Then
+                    kaynakmiktar = 1
+                    anabirimmiktar = 1
+                    serilotmiktar = 1
+                    kalanmiktar = 1
+                    kalanbirimmiktar = 1
+                    serilotcevrim1 = 1
+                    serilotcevrim2 = 1
                 End If
 
-                qqqsipissqqq = My.Resources.SLTRANS
-                qqqsipissqqq = Replace(qqqsipissqqq, "<VERITABANI>", Sqldatabase)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<FIRMADONEM>", sorgufirmalıdonemlı)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<STFISREF>", spfisno)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<STLINEREF>", st_k2)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<INTRANSREF>", slspyeert)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<INSLTRANSREF>", in_sismr)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<INSLAMOUNT>", rakamvn(smtlminsert1))
+                serilotinsertsql = My.Resources.SLTRANS
+                serilotinsertsql = Replace(serilotinsertsql, "<VERITABANI>", Sqldatabase)
+                serilotinsertsql = Replace(serilotinsertsql, "<FIRMADONEM>", sorgufirmalıdonemlı)
+                serilotinsertsql = Replace(serilotinsertsql, "<STFISREF>", stokfisref)
+                serilotinsertsql = Replace(serilotinsertsql, "<STLINEREF>", girissatirref)
+                serilotinsertsql = Replace(serilotinsertsql, "<INTRANSREF>", kaynaktransref)
+                serilotinsertsql = Replace(serilotinsertsql, "<INSLTRANSREF>", kaynakserilotref)
+                serilotinsertsql = Replace(serilotinsertsql, "<INSLAMOUNT>", rakamvn(kaynakmiktar))
 
 
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SIRANO>", kalem)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<STOKREF>", itemss.Rows(itmsktrn)("LOGICALREF"))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<IOKOD>", "2")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<AMBARNO>", CInt(Split(sglmtll, ",")(0)))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<FISTYPE>", "25")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SLTYPE>", in_sltyprf)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SLREF>", in_refin)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<MAINAMOUNT>", rakamvn(smtlminsert2))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<BIRIMREF>", itemss.Rows(itmsktrn)("BIRIMREF"))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<MIKTAR>", rakamvn(smtlminsert3))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<REMAMOUNT>", rakamvn(smtlminsert4))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<REMLNUNITAMNT>", rakamvn(smtlminsert5))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<UINFO1>", rakamvn(smtlminsert6))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<UINFO2>", rakamvn(smtlminsert7))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SONKULTARIH>", Format(in_sontt.Day, "00") & "-" & Format(in_sontt.Month, "00") & "-" & in_sontt.Year)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOST>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOSTCURR>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOSTUFRS>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOSTCURRUFRS>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<GUID>", Guid.NewGuid.ToString)
+                serilotinsertsql = Replace(serilotinsertsql, "<SIRANO>", kalem)
+                serilotinsertsql = Replace(serilotinsertsql, "<STOKREF>", itemss.Rows(satir)("LOGICALREF"))
+                serilotinsertsql = Replace(serilotinsertsql, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
+                serilotinsertsql = Replace(serilotinsertsql, "<IOKOD>", "2")
+                serilotinsertsql = Replace(serilotinsertsql, "<AMBARNO>", CInt(Split(girisambar, ",")(0)))
+                serilotinsertsql = Replace(serilotinsertsql, "<FISTYPE>", "25")
+                serilotinsertsql = Replace(serilotinsertsql, "<SLTYPE>", serilottipi)
+                serilotinsertsql = Replace(serilotinsertsql, "<SLREF>", serilotref)
+                serilotinsertsql = Replace(serilotinsertsql, "<MAINAMOUNT>", rakamvn(anabirimmiktar))
+                serilotinsertsql = Replace(serilotinsertsql, "<BIRIMREF>", itemss.Rows(satir)("BIRIMREF"))
+                serilotinsertsql = Replace(serilotinsertsql, "<MIKTAR>", rakamvn(serilotmiktar))
+                serilotinsertsql = Replace(serilotinsertsql, "<REMAMOUNT>", rakamvn(kalanmiktar))
+                serilotinsertsql = Replace(serilotinsertsql, "<REMLNUNITAMNT>", rakamvn(kalanbirimmiktar))
+                serilotinsertsql = Replace(serilotinsertsql, "<UINFO1>", rakamvn(serilotcevrim1))
+                serilotinsertsql = Replace(serilotinsertsql, "<UINFO2>", rakamvn(serilotcevrim2))
+                serilotinsertsql = Replace(serilotinsertsql, "<SONKULTARIH>", Format(sonkullanmatarihi.Day, "00") & "-" & Format(sonkullanmatarihi.Month, "00") & "-" & sonkullanmatarihi.Year)
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOST>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOSTCURR>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOSTUFRS>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOSTCURRUFRS>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<GUID>", Guid.NewGuid.ToString)
 
                 cmd.Connection = con
-                cmd.CommandText = qqqsipissqqq
-                outtransstyprd = ""
+                cmd.CommandText = serilotinsertsql
+                sltransref = ""
 
                 Try
                     rs = cmd.ExecuteReader
                     Do While rs.Read
-                        outtransstyprd = rs("SCOPE_ID_COLUMN")
+                        sltransref = rs("SCOPE_ID_COLUMN")
                     Loop
                     rs.Close()
                 Catch ex As Exception
@@ -536,21 +536,21 @@ Module LogoFisiModul
                     Return sonuc
                 End Try
 
-                If outtransstyprd = "" Then
+                If sltransref = "" Then
                     sonuc(0) = "error"
                     sonuc(1) = "14: Serilot İşlenmedi"
                     cmd.Transaction.Rollback()
                     Return sonuc
                 End If
 
-                sltransduzelt(outtransstyprd)
+                sltransduzelt(sltransref)
 
             Next
         Next
 
         cmd.Transaction.Commit()
         sonuc(0) = "ok"
-        sonuc(2) = spfisno
+        sonuc(2) = stokfisref
         Return sonuc
     End Function
 
