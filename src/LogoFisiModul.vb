@@ -605,56 +605,56 @@ Module LogoFisiModul
         End If
 
         Dim seritoplam As Integer = 0
-        Dim tplmmktr As Double = 0
+        Dim toplammiktar As Double = 0
         Dim satisseritoplam As Double = 0
-        Dim itmrfds As New List(Of String)
-        Dim pridsrfcld As New List(Of String)
-        Dim slstkmkt As Double = 0
+        Dim satiridler As New List(Of String)
+        Dim malzemerefler As New List(Of String)
+        Dim logoserilotmiktar As Double = 0
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR,ITEMREF FROM DEPOTRANS WHERE TRACKTYPE IN(1,2) AND FISREF='" & id & "'"
         rs = rcmd.ExecuteReader
         Do While rs.Read
-            tplmmktr += rs("MIKTAR")
-            itmrfds.Add(rs("ID"))
-            pridsrfcld.Add(rs("ITEMREF"))
+            toplammiktar += rs("MIKTAR")
+            satiridler.Add(rs("ID"))
+            malzemerefler.Add(rs("ITEMREF"))
             seritoplam = 1
         Loop
         rs.Close()
 
-        Dim dayttimess As DateTime = Now.ToShortDateString
+        Dim fistarihi As DateTime = Now.ToShortDateString
 
-        Dim xsystitm As String = ""
-        Dim xsynrrfc As String = ""
-        Dim xsglmtll As String = ""
-        Dim xscyrm As String = ""
-        Dim std_acklm As String = ""
-        Dim std_crkln As String = ""
-        Dim std_stcknm As String = ""
-        Dim std_crcinm As String = ""
-        Dim std_bknm As String = ""
+        Dim cikisisyeri As String = ""
+        Dim girisisyeri As String = ""
+        Dim girisambar As String = ""
+        Dim cikisambar As String = ""
+        Dim teslimeden As String = ""
+        Dim teslimalan As String = ""
+        Dim fiscarikodu As String = ""
+        Dim fiscariref As String = ""
+        Dim aciklama As String = ""
 
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT * FROM DEPOTRANSFIS WHERE ID='" & id & "'"
         rs = rcmd.ExecuteReader
         Do While rs.Read
-            dayttimess = rs("TARIH")
-            xsynrrfc = rs("GISYERI")
-            xsglmtll = rs("GAMBAR")
-            xsystitm = rs("CISYERI")
-            xscyrm = rs("CAMBAR")
+            fistarihi = rs("TARIH")
+            girisisyeri = rs("GISYERI")
+            girisambar = rs("GAMBAR")
+            cikisisyeri = rs("CISYERI")
+            cikisambar = rs("CAMBAR")
 
-            std_stcknm = rs("CRKOD")
-            std_crcinm = rs("CARIREF")
+            fiscarikodu = rs("CRKOD")
+            fiscariref = rs("CARIREF")
 
-            std_acklm = rs("TED")
-            std_crkln = rs("TAL")
-            std_bknm = rs("ACK")
+            teslimeden = rs("TED")
+            teslimalan = rs("TAL")
+            aciklama = rs("ACK")
         Loop
         rs.Close()
 
-        For satysts = 0 To itmrfds.Count - 1
+        For serisatir = 0 To satiridler.Count - 1
             rcmd.Connection = rcon
-            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itmrfds(satysts).ToString & "'"
+            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & satiridler(serisatir).ToString & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 satisseritoplam += rs("MIKTAR")
@@ -664,30 +664,30 @@ Module LogoFisiModul
             '{Logoda Irsaliye Satır Bazında İşleniyordu Esasında Oda İşlenmesi Lazım}
             'Logo Kendi Yaptığın Satılan Kalemleri Stok Düşmüş Şekle Çevriyor
             cmd.Connection = con
-            cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR FROM " & sorgufirmalıdonemlı & "_SLTRANS TRANS With(NOLOCK) WHERE (TRANS.ITEMREF = '" & pridsrfcld(satysts).ToString & "') " & _
+            cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR FROM " & sorgufirmalıdonemlı & "_SLTRANS TRANS With(NOLOCK) WHERE (TRANS.ITEMREF = '" & malzemerefler(serisatir).ToString & "') " & _
                               "AND (TRANS.SLTYPE IN (1,2)) AND (TRANS.CANCELLED = 0) AND (TRANS.LPRODSTAT = 0) " & _
-                              "AND (TRANS.INVENNO = '" & CInt(Split(xscyrm, ",")(0)) & "') " & _
+                              "AND (TRANS.INVENNO = '" & CInt(Split(cikisambar, ",")(0)) & "') " & _
                               "AND (TRANS.EXIMFCTYPE IN ( 0 , 4 , 7 )) AND (TRANS.STATUS = 0) " & _
                               "AND (TRANS.DATE_ <= '" & System.DateTime.Now.Date & "') AND (TRANS.IOCODE IN (1,2))"
             rs = cmd.ExecuteReader
             Do While rs.Read
-                slstkmkt += rs("KMIKTAR")
+                logoserilotmiktar += rs("KMIKTAR")
             Loop
             rs.Close()
         Next
 
-        If seritoplam = 1 And satisseritoplam > slstkmkt Then
+        If seritoplam = 1 And satisseritoplam > logoserilotmiktar Then
             Return "Logo Seri/Lot Miktarlarında eksikler var. İşlem Durduruldu."
         End If
 
-        If seritoplam = 1 And Not satisseritoplam = tplmmktr Then
+        If seritoplam = 1 And Not satisseritoplam = toplammiktar Then
             Return "Seri/Lot numaralarında eksikler var. İşlem Durduruldu."
         End If
 
         If seritoplam = 1 And satisseritoplam <= 0 Then
             Return "Seri/Lot numaralarında eksikler var. İşlem Durduruldu."
         End If
-        If seritoplam = 1 And tplmmktr <= 0 Then
+        If seritoplam = 1 And toplammiktar <= 0 Then
             Return "Seri/Lot numaralarında eksikler var. İşlem Durduruldu."
         End If
 
@@ -722,9 +722,9 @@ Module LogoFisiModul
 
 
         '==========================================
-        Dim spriteet As String = ""
+        Dim fisno As String = ""
 
-        spriteet = "AT" & Mid(Now.Year, 3, 2) & Format(Now.Month, "00") & Format(Now.Day, "00") & Format(Now.Hour, "00") & Format(Now.Minute, "00") & Format(Now.Second, "00") & Mid(Now.Millisecond, 1, 1)
+        fisno = "AT" & Mid(Now.Year, 3, 2) & Format(Now.Month, "00") & Format(Now.Day, "00") & Format(Now.Hour, "00") & Format(Now.Minute, "00") & Format(Now.Second, "00") & Mid(Now.Millisecond, 1, 1)
 
         Dim sw As New StringWriter(New StringBuilder())
         Dim writer As New XmlTextWriter(sw)
@@ -739,23 +739,23 @@ Module LogoFisiModul
             writer.WriteAttributeString("DBOP", "INS")
             writer.WriteElementString("GROUP", "3")
             writer.WriteElementString("TYPE", "25")
-            writer.WriteElementString("NUMBER", spriteet)
-            writer.WriteElementString("DATE", Format(dayttimess.Day, "00") & "." & Format(dayttimess.Month, "00") & "." & dayttimess.Year)
+            writer.WriteElementString("NUMBER", fisno)
+            writer.WriteElementString("DATE", Format(fistarihi.Day, "00") & "." & Format(fistarihi.Month, "00") & "." & fistarihi.Year)
             writer.WriteElementString("TIME", saathesaplama(Now))
-            writer.WriteElementString("DOC_NUMBER", spriteet)
-            writer.WriteElementString("DOC_TRACK_NR", spriteet)
+            writer.WriteElementString("DOC_NUMBER", fisno)
+            writer.WriteElementString("DOC_TRACK_NR", fisno)
             writer.WriteElementString("AUXIL_CODE", "")
             writer.WriteElementString("AUTH_CODE", "")
-            writer.WriteElementString("ARP_CODE", std_stcknm)
-            writer.WriteElementString("SOURCE_WH", CInt(Split(xscyrm, ",")(0)))
-            writer.WriteElementString("SOURCE_COST_GRP", CInt(Split(xscyrm, ",")(0)))
-            writer.WriteElementString("SOURCE_DIVISION_NR", CInt(Split(xsystitm, ",")(0)))
-            writer.WriteElementString("DEST_WH", CInt(Split(xsglmtll, ",")(0)))
-            writer.WriteElementString("DEST_COST_GRP", CInt(Split(xsglmtll, ",")(0)))
-            writer.WriteElementString("DEST_DIVISION_NR", CInt(Split(xsynrrfc, ",")(0)))
-            writer.WriteElementString("FOOTNOTE1", Mid(std_bknm, 1, 50))
-            writer.WriteElementString("FOOTNOTE2", Mid(std_acklm, 1, 50))
-            writer.WriteElementString("FOOTNOTE3", Mid(std_crkln, 1, 50))
+            writer.WriteElementString("ARP_CODE", fiscarikodu)
+            writer.WriteElementString("SOURCE_WH", CInt(Split(cikisambar, ",")(0)))
+            writer.WriteElementString("SOURCE_COST_GRP", CInt(Split(cikisambar, ",")(0)))
+            writer.WriteElementString("SOURCE_DIVISION_NR", CInt(Split(cikisisyeri, ",")(0)))
+            writer.WriteElementString("DEST_WH", CInt(Split(girisambar, ",")(0)))
+            writer.WriteElementString("DEST_COST_GRP", CInt(Split(girisambar, ",")(0)))
+            writer.WriteElementString("DEST_DIVISION_NR", CInt(Split(girisisyeri, ",")(0)))
+            writer.WriteElementString("FOOTNOTE1", Mid(aciklama, 1, 50))
+            writer.WriteElementString("FOOTNOTE2", Mid(teslimeden, 1, 50))
+            writer.WriteElementString("FOOTNOTE3", Mid(teslimalan, 1, 50))
             writer.WriteElementString("FOOTNOTE4", "")
             writer.WriteElementString("CREATED_BY", "1")
             writer.WriteElementString("DATE_CREATED", Format(Now.Day, "00") & "." & Format(Now.Month, "00") & "." & Now.Year)
@@ -765,76 +765,76 @@ Module LogoFisiModul
             writer.WriteElementString("CURRSEL_TOTALS", "1")
             writer.WriteElementString("RC_RATE", "0")
 
-            Dim sktralgy As Integer = 0
+            Dim satirsirano As Integer = 0
             Dim seritrans As Integer = 0
 
-            Dim strkttl As Double = 0
-            Dim srlttl As Double = 0
+            Dim serilotcevrim2 As Double = 0
+            Dim serilotcevrim1 As Double = 0
 
-            Dim stlmikt1n As Double = 1
-            Dim stlmikt2n As Double = 1
+            Dim birimkatsayi1 As Double = 1
+            Dim birimkatsayi2 As Double = 1
 
-            Dim mkzlmiktar As Double = 0
-            Dim ssmktar As Double = 0
-            Dim srspmktar As Double = 0
-            Dim srpmiktar As Double = 0
-            Dim ksrimktar As Double = 0
-            Dim kirlvmktar As Double = 0
+            Dim anabirimmiktar As Double = 0
+            Dim satirmiktar As Double = 0
+            Dim birimcevrim1 As Double = 0
+            Dim birimcevrim2 As Double = 0
+            Dim kaynakmiktar As Double = 0
+            Dim serilotmiktar As Double = 0
 
-            Dim slspyeert As String = ""
-            Dim in_sismr As String = ""
-            Dim in_sltyprf As String = ""
-            Dim in_refin As String = ""
-            Dim dzngdri As DateTime = "21-12-" & Now.Year
+            Dim kaynaktransref As String = ""
+            Dim kaynakserilotref As String = ""
+            Dim serilottipi As String = ""
+            Dim serilotref As String = ""
+            Dim sonkullanmatarihi As DateTime = "21-12-" & Now.Year
             Dim logicalrefs As New List(Of String)
             Dim lotmiktarlar As New List(Of Double)
 
             writer.WriteStartElement("TRANSACTIONS")
-            For ksmlclr = 0 To itemss.Rows.Count - 1
-                stlmikt1n = 1
-                stlmikt2n = 1
+            For satir = 0 To itemss.Rows.Count - 1
+                birimkatsayi1 = 1
+                birimkatsayi2 = 1
 
                 cmd.Connection = con
                 cmd.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2 " & _
                           " FROM " & sorgufirmalı & "_UNITSETL UNIT WITH(NOLOCK) " & _
-                          " LEFT OUTER JOIN " & sorgufirmalı & "_ITMUNITA ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & itemss.Rows(ksmlclr)("LOGICALREF") & "')" & _
-                          " WHERE UNIT.LOGICALREF='" & itemss.Rows(ksmlclr)("BIRIMREF") & "'"
+                          " LEFT OUTER JOIN " & sorgufirmalı & "_ITMUNITA ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & itemss.Rows(satir)("LOGICALREF") & "')" & _
+                          " WHERE UNIT.LOGICALREF='" & itemss.Rows(satir)("BIRIMREF") & "'"
                 rs = cmd.ExecuteReader
                 Do While rs.Read
-                    stlmikt1n = rs("ITMUCONVFACT1")
-                    stlmikt2n = rs("ITMUCONVFACT2")
+                    birimkatsayi1 = rs("ITMUCONVFACT1")
+                    birimkatsayi2 = rs("ITMUCONVFACT2")
                 Loop
                 rs.Close()
 
                 '1:standart , 2:sabit , Miktar2 'den giriliyor 
-                If itemss.Rows(ksmlclr)("TRACKTYPE") = "1" Then
-                    ssmktar = itemss.Rows(ksmlclr)("MIKTAR")
-                    srspmktar = itemss.Rows(ksmlclr)("MIKTAR")
-                    srpmiktar = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) / stlmikt1n * stlmikt2n
-                ElseIf itemss.Rows(ksmlclr)("TRACKTYPE") = "2" Then
-                    ssmktar = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) * stlmikt1n / stlmikt2n
-                    srspmktar = stlmikt1n
-                    srpmiktar = stlmikt2n
+                If itemss.Rows(satir)("TRACKTYPE") = "1" Then
+                    satirmiktar = itemss.Rows(satir)("MIKTAR")
+                    birimcevrim1 = itemss.Rows(satir)("MIKTAR")
+                    birimcevrim2 = CDbl(itemss.Rows(satir)("MIKTAR")) / birimkatsayi1 * birimkatsayi2
+                ElseIf itemss.Rows(satir)("TRACKTYPE") = "2" Then
+                    satirmiktar = CDbl(itemss.Rows(satir)("MIKTAR")) * birimkatsayi1 / birimkatsayi2
+                    birimcevrim1 = birimkatsayi1
+                    birimcevrim2 = birimkatsayi2
                 Else
-                    ssmktar = itemss.Rows(ksmlclr)("MIKTAR")
-                    srspmktar = stlmikt1n
-                    srpmiktar = stlmikt2n
+                    satirmiktar = itemss.Rows(satir)("MIKTAR")
+                    birimcevrim1 = birimkatsayi1
+                    birimcevrim2 = birimkatsayi2
                 End If
-                sktralgy += 1
+                satirsirano += 1
 
                 writer.WriteStartElement("TRANSACTION")
-                writer.WriteElementString("ITEM_CODE", itemss.Rows(ksmlclr)("CODE"))
+                writer.WriteElementString("ITEM_CODE", itemss.Rows(satir)("CODE"))
                 writer.WriteElementString("LINE_TYPE", "0")
-                writer.WriteElementString("SOURCEINDEX", CInt(Split(xscyrm, ",")(0)))
-                writer.WriteElementString("SOURCECOSTGRP", CInt(Split(xscyrm, ",")(0)))
-                writer.WriteElementString("DESTINDEX", CInt(Split(xsglmtll, ",")(0)))
-                writer.WriteElementString("DESTCOSTGRP", CInt(Split(xsglmtll, ",")(0)))
-                writer.WriteElementString("LINE_NUMBER", sktralgy)
-                writer.WriteElementString("QUANTITY", rakamvn(ssmktar))
+                writer.WriteElementString("SOURCEINDEX", CInt(Split(cikisambar, ",")(0)))
+                writer.WriteElementString("SOURCECOSTGRP", CInt(Split(cikisambar, ",")(0)))
+                writer.WriteElementString("DESTINDEX", CInt(Split(girisambar, ",")(0)))
+                writer.WriteElementString("DESTCOSTGRP", CInt(Split(girisambar, ",")(0)))
+                writer.WriteElementString("LINE_NUMBER", satirsirano)
+                writer.WriteElementString("QUANTITY", rakamvn(satirmiktar))
                 writer.WriteElementString("RC_XRATE", "1")
-                writer.WriteElementString("UNIT_CODE", itemss.Rows(ksmlclr)("BIRIM"))
-                writer.WriteElementString("UNIT_CONV1", rakamvn(srspmktar))
-                writer.WriteElementString("UNIT_CONV2", rakamvn(srpmiktar))
+                writer.WriteElementString("UNIT_CODE", itemss.Rows(satir)("BIRIM"))
+                writer.WriteElementString("UNIT_CONV1", rakamvn(birimcevrim1))
+                writer.WriteElementString("UNIT_CONV2", rakamvn(birimcevrim2))
                 writer.WriteElementString("EDT_CURR", "1")
 
 
@@ -843,7 +843,7 @@ Module LogoFisiModul
                 lotmiktarlar.Clear()
                 seritrans = 0
                 rcmd.Connection = rcon
-                rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itemss.Rows(ksmlclr)("ID") & "'"
+                rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itemss.Rows(satir)("ID") & "'"
                 rs = rcmd.ExecuteReader
                 Do While rs.Read
                     logicalrefs.Add(rs("SLTRANSREF"))
@@ -853,65 +853,65 @@ Module LogoFisiModul
                 If logicalrefs.Count > 0 Then
                     writer.WriteStartElement("SL_DETAILS")
                     For seriloop = 0 To logicalrefs.Count - 1
-                        slspyeert = "0"
-                        in_sismr = "0"
-                        in_refin = "0"
+                        kaynaktransref = "0"
+                        kaynakserilotref = "0"
+                        serilotref = "0"
 
-                        mkzlmiktar = 0
-                        ksrimktar = 0
-                        kirlvmktar = 0
-                        srlttl = 0
-                        strkttl = 0
+                        anabirimmiktar = 0
+                        kaynakmiktar = 0
+                        serilotmiktar = 0
+                        serilotcevrim1 = 0
+                        serilotcevrim2 = 0
 
                         seritrans += 1
                         cmd.Connection = con
                         cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & logicalrefs(seriloop).ToString & "'"
                         rs = cmd.ExecuteReader
                         Do While rs.Read
-                            slspyeert = rs("STTRANSREF")
-                            in_sismr = rs("LOGICALREF")
-                            in_refin = rs("SLREF")
-                            dzngdri = rs("EXPDATE")
-                            in_sltyprf = rs("SLTYPE")
+                            kaynaktransref = rs("STTRANSREF")
+                            kaynakserilotref = rs("LOGICALREF")
+                            serilotref = rs("SLREF")
+                            sonkullanmatarihi = rs("EXPDATE")
+                            serilottipi = rs("SLTYPE")
                         Loop
                         rs.Close()
 
-                        If in_sltyprf = "1" Then
-                            mkzlmiktar = lotmiktarlar(seriloop) / stlmikt1n * stlmikt2n
-                            ksrimktar = lotmiktarlar(seriloop) / stlmikt1n * stlmikt2n
-                            kirlvmktar = lotmiktarlar(seriloop)
-                            srlttl = itemss.Rows(ksmlclr)("MIKTAR")
-                            strkttl = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) / stlmikt1n * stlmikt2n
-                        ElseIf in_sltyprf = "2" Then
-                            mkzlmiktar = 1
-                            ksrimktar = 1
-                            kirlvmktar = 1
-                            srlttl = 1
-                            strkttl = 1
+                        If serilottipi = "1" Then
+                            anabirimmiktar = lotmiktarlar(seriloop) / birimkatsayi1 * birimkatsayi2
+                            kaynakmiktar = lotmiktarlar(seriloop) / birimkatsayi1 * birimkatsayi2
+                            serilotmiktar = lotmiktarlar(seriloop)
+                            serilotcevrim1 = itemss.Rows(satir)("MIKTAR")
+                            serilotcevrim2 = CDbl(itemss.Rows(satir)("MIKTAR")) / birimkatsayi1 * birimkatsayi2
+                        ElseIf serilottipi = "2" Then
+                            anabirimmiktar = 1
+                            kaynakmiktar = 1
+                            serilotmiktar = 1
+                            serilotcevrim1 = 1
+                            serilotcevrim2 = 1
                         End If
-                        Dim sldnrr As String = ""
+                        Dim serilotkodu As String = ""
                         rcmd.Connection = rcon
                         rcmd.CommandText = "SELECT SERILOT FROM DEPOSERILOT WHERE PLACE='1' AND SLTRANSREF='" & logicalrefs(seriloop).ToString & "'"
                         rs = rcmd.ExecuteReader
                         Do While rs.Read
-                            sldnrr = rs("SERILOT")
+                            serilotkodu = rs("SERILOT")
                         Loop
                         rs.Close()
 
                         writer.WriteStartElement("SERIAL_LOT_TRN")
-                        writer.WriteElementString("SOURCE_MT_REFERENCE", slspyeert)
-                        writer.WriteElementString("SOURCE_SLT_REFERENCE", in_sismr)
-                        writer.WriteElementString("SOURCE_QUANTITY", rakamvn(ksrimktar))
+                        writer.WriteElementString("SOURCE_MT_REFERENCE", kaynaktransref)
+                        writer.WriteElementString("SOURCE_SLT_REFERENCE", kaynakserilotref)
+                        writer.WriteElementString("SOURCE_QUANTITY", rakamvn(kaynakmiktar))
                         writer.WriteElementString("IOCODE", "3")
-                        writer.WriteElementString("SOURCE_WH", CInt(Split(xscyrm, ",")(0)))
-                        writer.WriteElementString("SL_TYPE", in_sltyprf)
-                        writer.WriteElementString("SL_CODE", sldnrr)
-                        writer.WriteElementString("MU_QUANTITY", rakamvn(ksrimktar))
-                        writer.WriteElementString("UNIT_CODE", itemss.Rows(ksmlclr)("BIRIM"))
-                        writer.WriteElementString("QUANTITY", rakamvn(kirlvmktar))
-                        writer.WriteElementString("UNIT_CONV1", rakamvn(srlttl))
-                        writer.WriteElementString("UNIT_CONV2", rakamvn(strkttl))
-                        writer.WriteElementString("DATE_EXPIRED", Format(dzngdri.Day, "00") & "." & Format(dzngdri.Month, "00") & "." & dzngdri.Year)
+                        writer.WriteElementString("SOURCE_WH", CInt(Split(cikisambar, ",")(0)))
+                        writer.WriteElementString("SL_TYPE", serilottipi)
+                        writer.WriteElementString("SL_CODE", serilotkodu)
+                        writer.WriteElementString("MU_QUANTITY", rakamvn(kaynakmiktar))
+                        writer.WriteElementString("UNIT_CODE", itemss.Rows(satir)("BIRIM"))
+                        writer.WriteElementString("QUANTITY", rakamvn(serilotmiktar))
+                        writer.WriteElementString("UNIT_CONV1", rakamvn(serilotcevrim1))
+                        writer.WriteElementString("UNIT_CONV2", rakamvn(serilotcevrim2))
+                        writer.WriteElementString("DATE_EXPIRED", Format(sonkullanmatarihi.Day, "00") & "." & Format(sonkullanmatarihi.Month, "00") & "." & sonkullanmatarihi.Year)
                         writer.WriteEndElement()
                     Next
                     writer.WriteEndElement()
