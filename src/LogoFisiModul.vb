@@ -952,14 +952,14 @@ Module LogoFisiModul
         writer.Formatting = Formatting.Indented
         writer.Indentation = 2
         writer.WriteStartElement("SERIAL_LOT_RECORDS")
-        For sernmbrs = 0 To kmt.Count - 1
+        For satir = 0 To kmt.Count - 1
             rcmd.Connection = rcon
-            rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & Split(kmt(sernmbrs).ToString, "<>")(0) & "'"
+            rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & Split(kmt(satir).ToString, "<>")(0) & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 writer.WriteStartElement("ITEM_SERIAL_LOT")
                 writer.WriteAttributeString("DBOP", "INS")
-                writer.WriteElementString("ITEM_CODE", Split(kmt(sernmbrs).ToString, "<>")(1))
+                writer.WriteElementString("ITEM_CODE", Split(kmt(satir).ToString, "<>")(1))
                 writer.WriteElementString("TYPE", rs("TIP"))
                 writer.WriteElementString("CODE", rs("SERILOT"))
                 writer.WriteElementString("CREATED_BY", "1")
@@ -998,50 +998,50 @@ Module LogoFisiModul
         End If
 
         Dim seritoplam As Integer = 0
-        Dim tplmmktr As Double = 0
+        Dim toplammiktar As Double = 0
         Dim satisseritoplam As Double = 0
-        Dim itmrfds As New List(Of String)
-        Dim pridsrfcld As New List(Of String)
+        Dim satiridler As New List(Of String)
+        Dim malzemerefler As New List(Of String)
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR,ITEMREF FROM KMKTRANS WHERE TRACKTYPE IN(1,2) AND FISREF='" & id & "'"
         rs = rcmd.ExecuteReader
         Do While rs.Read
-            tplmmktr += rs("MIKTAR")
-            itmrfds.Add(rs("ID"))
-            pridsrfcld.Add(rs("ITEMREF"))
+            toplammiktar += rs("MIKTAR")
+            satiridler.Add(rs("ID"))
+            malzemerefler.Add(rs("ITEMREF"))
             seritoplam = 1
         Loop
         rs.Close()
 
-        Dim dayttimess As DateTime = Now.ToShortDateString
+        Dim fistarihi As DateTime = Now.ToShortDateString
 
-        Dim xsynrrfc As String = ""
-        Dim xsglmtll As String = ""
-        Dim std_acklm As String = ""
-        Dim std_crkln As String = ""
-        Dim std_bknm As String = ""
-        Dim std_frnm As String = ""
+        Dim isyeri As String = ""
+        Dim ambar As String = ""
+        Dim fiscarikodu As String = ""
+        Dim fiscariref As String = ""
+        Dim aciklama As String = ""
+        Dim fisno As String = ""
 
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT * FROM KMKFIS WHERE ID='" & id & "'"
         rs = rcmd.ExecuteReader
         Do While rs.Read
-            dayttimess = rs("TARIH")
-            xsynrrfc = rs("ISYERI")
-            xsglmtll = rs("AMBAR")
+            fistarihi = rs("TARIH")
+            isyeri = rs("ISYERI")
+            ambar = rs("AMBAR")
 
-            std_acklm = rs("CARIKODU")
-            std_crkln = rs("CARIREF")
+            fiscarikodu = rs("CARIKODU")
+            fiscariref = rs("CARIREF")
 
-            std_bknm = rs("ACK")
+            aciklama = rs("ACK")
 
-            std_frnm = rs("FISNO")
+            fisno = rs("FISNO")
         Loop
         rs.Close()
 
-        For satysts = 0 To itmrfds.Count - 1
+        For serisatir = 0 To satiridler.Count - 1
             rcmd.Connection = rcon
-            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & itmrfds(satysts).ToString & "'"
+            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & satiridler(serisatir).ToString & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 satisseritoplam += rs("MIKTAR")
@@ -1051,14 +1051,14 @@ Module LogoFisiModul
 
 
 
-        If seritoplam = 1 And Not satisseritoplam = tplmmktr Then
+        If seritoplam = 1 And Not satisseritoplam = toplammiktar Then
             Return "Seri/Lot numaralarında eksikler var. İşlem Durduruldu."
         End If
 
         If seritoplam = 1 And satisseritoplam <= 0 Then
             Return "Seri/Lot numaralarında eksikler var. İşlem Durduruldu."
         End If
-        If seritoplam = 1 And tplmmktr <= 0 Then
+        If seritoplam = 1 And toplammiktar <= 0 Then
             Return "Seri/Lot numaralarında eksikler var. İşlem Durduruldu."
         End If
 
@@ -1108,19 +1108,19 @@ Module LogoFisiModul
             writer.WriteStartElement("DISPATCH")
             writer.WriteAttributeString("DBOP", "INS")
             writer.WriteElementString("TYPE", "1")
-            writer.WriteElementString("NUMBER", std_frnm)
-            writer.WriteElementString("DATE", Format(dayttimess.Day, "00") & "." & Format(dayttimess.Month, "00") & "." & dayttimess.Year)
+            writer.WriteElementString("NUMBER", fisno)
+            writer.WriteElementString("DATE", Format(fistarihi.Day, "00") & "." & Format(fistarihi.Month, "00") & "." & fistarihi.Year)
             writer.WriteElementString("TIME", saathesaplama(Now))
-            writer.WriteElementString("DOC_NUMBER", std_frnm)
-            writer.WriteElementString("DOC_TRACK_NR", std_frnm)
+            writer.WriteElementString("DOC_NUMBER", fisno)
+            writer.WriteElementString("DOC_TRACK_NR", fisno)
             writer.WriteElementString("AUXIL_CODE", "")
             writer.WriteElementString("AUTH_CODE", "")
-            writer.WriteElementString("ARP_CODE", std_acklm)
-            writer.WriteElementString("SOURCE_WH", CInt(Split(xsglmtll, ",")(0)))
-            writer.WriteElementString("SOURCE_COST_GRP", CInt(Split(xsglmtll, ",")(0)))
-            writer.WriteElementString("DIVISION", CInt(Split(xsynrrfc, ",")(0)))
+            writer.WriteElementString("ARP_CODE", fiscarikodu)
+            writer.WriteElementString("SOURCE_WH", CInt(Split(ambar, ",")(0)))
+            writer.WriteElementString("SOURCE_COST_GRP", CInt(Split(ambar, ",")(0)))
+            writer.WriteElementString("DIVISION", CInt(Split(isyeri, ",")(0)))
 
-            writer.WriteElementString("NOTES1", Mid(std_bknm, 1, 50))
+            writer.WriteElementString("NOTES1", Mid(aciklama, 1, 50))
             writer.WriteElementString("CREATED_BY", "1")
             writer.WriteElementString("DATE_CREATED", Format(Now.Day, "00") & "." & Format(Now.Month, "00") & "." & Now.Year)
             writer.WriteElementString("HOUR_CREATED", Format(Now.Hour, "00"))
@@ -1128,64 +1128,64 @@ Module LogoFisiModul
             writer.WriteElementString("SEC_CREATED", Format(Now.Second, "00"))
             writer.WriteElementString("CURRSEL_TOTALS", "1")
 
-            Dim sktralgy As Integer = 0
+            Dim satirsirano As Integer = 0
             Dim seritrans As Integer = 0
 
-            Dim stlmikt1n As Double = 1
-            Dim stlmikt2n As Double = 1
+            Dim birimkatsayi1 As Double = 1
+            Dim birimkatsayi2 As Double = 1
 
-            Dim ssmktar As Double = 0
-            Dim srspmktar As Double = 0
-            Dim srpmiktar As Double = 0
+            Dim satirmiktar As Double = 0
+            Dim birimcevrim1 As Double = 0
+            Dim birimcevrim2 As Double = 0
 
 
-            Dim dzngdri As DateTime = "21-12-" & Now.Year
+            Dim sonkullanmatarihi As DateTime = "21-12-" & Now.Year
             Dim logicalrefs As New List(Of String)
 
             writer.WriteStartElement("TRANSACTIONS")
-            For ksmlclr = 0 To itemss.Rows.Count - 1
-                stlmikt1n = 1
-                stlmikt2n = 1
+            For satir = 0 To itemss.Rows.Count - 1
+                birimkatsayi1 = 1
+                birimkatsayi2 = 1
 
                 cmd.Connection = con
                 cmd.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2 " & _
                     " FROM " & sorgufirmalı & "_UNITSETL UNIT WITH(NOLOCK) " & _
-                    " LEFT OUTER JOIN " & sorgufirmalı & "_ITMUNITA ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & itemss.Rows(ksmlclr)("LOGICALREF") & "')" & _
-                    " WHERE UNIT.LOGICALREF='" & itemss.Rows(ksmlclr)("BIRIMREF") & "'"
+                    " LEFT OUTER JOIN " & sorgufirmalı & "_ITMUNITA ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & itemss.Rows(satir)("LOGICALREF") & "')" & _
+                    " WHERE UNIT.LOGICALREF='" & itemss.Rows(satir)("BIRIMREF") & "'"
                 rs = cmd.ExecuteReader
                 Do While rs.Read
-                    stlmikt1n = rs("ITMUCONVFACT1")
-                    stlmikt2n = rs("ITMUCONVFACT2")
+                    birimkatsayi1 = rs("ITMUCONVFACT1")
+                    birimkatsayi2 = rs("ITMUCONVFACT2")
                 Loop
                 rs.Close()
 
                 '1:standart , 2:sabit , Miktar2 'den giriliyor 
-                If itemss.Rows(ksmlclr)("TRACKTYPE") = "1" Then
-                    ssmktar = itemss.Rows(ksmlclr)("MIKTAR")
-                    srspmktar = itemss.Rows(ksmlclr)("MIKTAR")
-                    srpmiktar = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) / stlmikt1n * stlmikt2n
-                ElseIf itemss.Rows(ksmlclr)("TRACKTYPE") = "2" Then
-                    ssmktar = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) * stlmikt1n / stlmikt2n
-                    srspmktar = stlmikt1n
-                    srpmiktar = stlmikt2n
+                If itemss.Rows(satir)("TRACKTYPE") = "1" Then
+                    satirmiktar = itemss.Rows(satir)("MIKTAR")
+                    birimcevrim1 = itemss.Rows(satir)("MIKTAR")
+                    birimcevrim2 = CDbl(itemss.Rows(satir)("MIKTAR")) / birimkatsayi1 * birimkatsayi2
+                ElseIf itemss.Rows(satir)("TRACKTYPE") = "2" Then
+                    satirmiktar = CDbl(itemss.Rows(satir)("MIKTAR")) * birimkatsayi1 / birimkatsayi2
+                    birimcevrim1 = birimkatsayi1
+                    birimcevrim2 = birimkatsayi2
                 Else
-                    ssmktar = itemss.Rows(ksmlclr)("MIKTAR")
-                    srspmktar = stlmikt1n
-                    srpmiktar = stlmikt2n
+                    satirmiktar = itemss.Rows(satir)("MIKTAR")
+                    birimcevrim1 = birimkatsayi1
+                    birimcevrim2 = birimkatsayi2
                 End If
-                sktralgy += 1
+                satirsirano += 1
 
                 writer.WriteStartElement("TRANSACTION")
                 writer.WriteElementString("TYPE", "0")
-                writer.WriteElementString("MASTER_CODE", itemss.Rows(ksmlclr)("CODE"))
-                writer.WriteElementString("SOURCEINDEX", CInt(Split(xsglmtll, ",")(0)))
-                writer.WriteElementString("SOURCECOSTGRP", CInt(Split(xsglmtll, ",")(0)))
-                writer.WriteElementString("QUANTITY", rakamvn(ssmktar))
-                writer.WriteElementString("PRICE", rakamvn(itemss.Rows(ksmlclr)("FIYAT")))
-                writer.WriteElementString("UNIT_CODE", itemss.Rows(ksmlclr)("BIRIM"))
-                writer.WriteElementString("UNIT_CONV1", rakamvn(srspmktar))
-                writer.WriteElementString("UNIT_CONV2", rakamvn(srpmiktar))
-                writer.WriteElementString("VAT_RATE", itemss.Rows(ksmlclr)("KDV"))
+                writer.WriteElementString("MASTER_CODE", itemss.Rows(satir)("CODE"))
+                writer.WriteElementString("SOURCEINDEX", CInt(Split(ambar, ",")(0)))
+                writer.WriteElementString("SOURCECOSTGRP", CInt(Split(ambar, ",")(0)))
+                writer.WriteElementString("QUANTITY", rakamvn(satirmiktar))
+                writer.WriteElementString("PRICE", rakamvn(itemss.Rows(satir)("FIYAT")))
+                writer.WriteElementString("UNIT_CODE", itemss.Rows(satir)("BIRIM"))
+                writer.WriteElementString("UNIT_CONV1", rakamvn(birimcevrim1))
+                writer.WriteElementString("UNIT_CONV2", rakamvn(birimcevrim2))
+                writer.WriteElementString("VAT_RATE", itemss.Rows(satir)("KDV"))
 
 
                 seritrans += 1
@@ -1194,24 +1194,24 @@ Module LogoFisiModul
                 logicalrefs.Clear()
                 seritrans = 0
                 rcmd.Connection = rcon
-                rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & itemss.Rows(ksmlclr)("ID") & "'"
+                rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & itemss.Rows(satir)("ID") & "'"
                 rs = rcmd.ExecuteReader
                 Do While rs.Read
-                    dzngdri = rs("EXPDATE")
+                    sonkullanmatarihi = rs("EXPDATE")
                     writer.WriteStartElement("SERIAL_LOT_TRN")
                     writer.WriteElementString("SOURCE_MT_REFERENCE", "0")
                     writer.WriteElementString("SOURCE_SLT_REFERENCE", "0")
                     writer.WriteElementString("SOURCE_QUANTITY", rakamvn(rs("MIKTAR")))
                     writer.WriteElementString("IOCODE", "1")
-                    writer.WriteElementString("SOURCE_WH", CInt(Split(xsglmtll, ",")(0)))
+                    writer.WriteElementString("SOURCE_WH", CInt(Split(ambar, ",")(0)))
                     writer.WriteElementString("SL_TYPE", rs("TIP"))
                     writer.WriteElementString("SL_CODE", rs("SERILOT"))
                     writer.WriteElementString("MU_QUANTITY", rakamvn(rs("MIKTAR")))
-                    writer.WriteElementString("UNIT_CODE", itemss.Rows(ksmlclr)("BIRIM"))
+                    writer.WriteElementString("UNIT_CODE", itemss.Rows(satir)("BIRIM"))
                     writer.WriteElementString("QUANTITY", rakamvn(rs("MIKTAR")))
-                    writer.WriteElementString("UNIT_CONV1", rakamvn(srspmktar))
-                    writer.WriteElementString("UNIT_CONV2", rakamvn(srpmiktar))
-                    writer.WriteElementString("DATE_EXPIRED", Format(dzngdri.Day, "00") & "." & Format(dzngdri.Month, "00") & "." & dzngdri.Year)
+                    writer.WriteElementString("UNIT_CONV1", rakamvn(birimcevrim1))
+                    writer.WriteElementString("UNIT_CONV2", rakamvn(birimcevrim2))
+                    writer.WriteElementString("DATE_EXPIRED", Format(sonkullanmatarihi.Day, "00") & "." & Format(sonkullanmatarihi.Month, "00") & "." & sonkullanmatarihi.Year)
                     writer.WriteEndElement()
                 Loop
                 rs.Close()
