@@ -360,7 +360,7 @@ Module LogoFisiModul
                 kalem = kalem + 1
 
                 cmd.Connection = con
-                cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & sltransrefler(i).ToString & "'"
+                cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & sltransrefler(i) & "'"
                 rs = cmd.ExecuteReader
                 Do While rs.Read
 
@@ -448,7 +448,7 @@ Module LogoFisiModul
                 End If
 
                 rcmd.Connection = rcon
-                rcmd.CommandText = "UPDATE DEPOSERILOT SET OUTLFISREF='1' WHERE PLACE='1' AND SLTRANSREF='" & sltransrefler(i).ToString & "' AND DTRANSREF='" & itemss.Rows(satir)("ID") & "'"
+                rcmd.CommandText = "UPDATE DEPOSERILOT SET OUTLFISREF='1' WHERE PLACE='1' AND SLTRANSREF='" & sltransrefler(i) & "' AND DTRANSREF='" & itemss.Rows(satir)("ID") & "'"
                 rcmd.ExecuteNonQuery()
                 sltransduzelt(sltransref)
 
@@ -654,7 +654,7 @@ Module LogoFisiModul
 
         For serisatir = 0 To satiridler.Count - 1
             rcmd.Connection = rcon
-            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & satiridler(serisatir).ToString & "'"
+            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & satiridler(serisatir) & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 satisseritoplam += rs("MIKTAR")
@@ -664,7 +664,7 @@ Module LogoFisiModul
             '{Logoda Irsaliye Satır Bazında İşleniyordu Esasında Oda İşlenmesi Lazım}
             'Logo Kendi Yaptığın Satılan Kalemleri Stok Düşmüş Şekle Çevriyor
             cmd.Connection = con
-            cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR FROM " & sorgufirmalıdonemlı & "_SLTRANS TRANS With(NOLOCK) WHERE (TRANS.ITEMREF = '" & malzemerefler(serisatir).ToString & "') " & _
+            cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR FROM " & sorgufirmalıdonemlı & "_SLTRANS TRANS With(NOLOCK) WHERE (TRANS.ITEMREF = '" & malzemerefler(serisatir) & "') " & _
                               "AND (TRANS.SLTYPE IN (1,2)) AND (TRANS.CANCELLED = 0) AND (TRANS.LPRODSTAT = 0) " & _
                               "AND (TRANS.INVENNO = '" & CInt(Split(cikisambar, ",")(0)) & "') " & _
                               "AND (TRANS.EXIMFCTYPE IN ( 0 , 4 , 7 )) AND (TRANS.STATUS = 0) " & _
@@ -865,7 +865,7 @@ Module LogoFisiModul
 
                         seritrans += 1
                         cmd.Connection = con
-                        cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & logicalrefs(seriloop).ToString & "'"
+                        cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & logicalrefs(seriloop) & "'"
                         rs = cmd.ExecuteReader
                         Do While rs.Read
                             kaynaktransref = rs("STTRANSREF")
@@ -891,7 +891,7 @@ Module LogoFisiModul
                         End If
                         Dim serilotkodu As String = ""
                         rcmd.Connection = rcon
-                        rcmd.CommandText = "SELECT SERILOT FROM DEPOSERILOT WHERE PLACE='1' AND SLTRANSREF='" & logicalrefs(seriloop).ToString & "'"
+                        rcmd.CommandText = "SELECT SERILOT FROM DEPOSERILOT WHERE PLACE='1' AND SLTRANSREF='" & logicalrefs(seriloop) & "'"
                         rs = rcmd.ExecuteReader
                         Do While rs.Read
                             serilotkodu = rs("SERILOT")
@@ -954,12 +954,12 @@ Module LogoFisiModul
         writer.WriteStartElement("SERIAL_LOT_RECORDS")
         For satir = 0 To kmt.Count - 1
             rcmd.Connection = rcon
-            rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & Split(kmt(satir).ToString, "<>")(0) & "'"
+            rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & Split(kmt(satir), "<>")(0) & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 writer.WriteStartElement("ITEM_SERIAL_LOT")
                 writer.WriteAttributeString("DBOP", "INS")
-                writer.WriteElementString("ITEM_CODE", Split(kmt(satir).ToString, "<>")(1))
+                writer.WriteElementString("ITEM_CODE", Split(kmt(satir), "<>")(1))
                 writer.WriteElementString("TYPE", rs("TIP"))
                 writer.WriteElementString("CODE", rs("SERILOT"))
                 writer.WriteElementString("CREATED_BY", "1")
@@ -1041,7 +1041,7 @@ Module LogoFisiModul
 
         For serisatir = 0 To satiridler.Count - 1
             rcmd.Connection = rcon
-            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & satiridler(serisatir).ToString & "'"
+            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & satiridler(serisatir) & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 satisseritoplam += rs("MIKTAR")
