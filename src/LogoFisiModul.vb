@@ -9,7 +9,6 @@ Module LogoFisiModul
 
     Function LogoNormalFisisle(id As String) As String()
         Dim sonuc(2) As String
-        Dim logocevirdimi As New List(Of String)
         Dim tarih As DateTime = Now
         Dim cikisambar As String = ""
         Dim kalem As Integer = 0
@@ -57,19 +56,18 @@ Module LogoFisiModul
         itemss.Load(rs)
         rs.Close()
         Dim sevkno As String = ""
-        Dim st_bndno As Integer = 0
-        Dim ssnytt As String = ""
-        Dim smtlbb As String = ""
-        Dim sgsynrr As String = ""
-        Dim sglmtll As String = ""
-        Dim scklms As String = ""
-        Dim srcnm As String = ""
-        Dim scrknm As String = ""
-        Dim std_acklm As String = ""
-        Dim std_crkln As String = ""
+        Dim cikisisyeri As String = ""
+        Dim aciklama As String = ""
+        Dim girisisyeri As String = ""
+        Dim girisambar As String = ""
+        Dim fiscarikodunvan As String = ""
+        Dim fiscarikodu As String = ""
+        Dim fiscariref As String = ""
+        Dim teslimeden As String = ""
+        Dim teslimalan As String = ""
         Dim st_trh As Date
-        Dim st_k1 As String = ""
-        Dim st_k2 As String = ""
+        Dim cikissatirref As String = ""
+        Dim girissatirref As String = ""
         Dim st_onay As String = ""
 
         Try
@@ -78,19 +76,19 @@ Module LogoFisiModul
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 sevkno = rs("FISNO").ToString
-                ssnytt = rs("CISYERI").ToString
+                cikisisyeri = rs("CISYERI").ToString
                 cikisambar = rs("CAMBAR").ToString
-                sgsynrr = rs("GISYERI").ToString
-                sglmtll = rs("GAMBAR").ToString
+                girisisyeri = rs("GISYERI").ToString
+                girisambar = rs("GAMBAR").ToString
 
-                scrknm = rs("CARIREF").ToString
-                srcnm = rs("CRKOD").ToString
-                scklms = rs("CRKOD").ToString & "-" & rs("CARI").ToString
+                fiscariref = rs("CARIREF").ToString
+                fiscarikodu = rs("CRKOD").ToString
+                fiscarikodunvan = rs("CRKOD").ToString & "-" & rs("CARI").ToString
 
-                std_acklm = rs("TED").ToString
-                std_crkln = rs("TAL").ToString
+                teslimeden = rs("TED").ToString
+                teslimalan = rs("TAL").ToString
 
-                smtlbb = rs("ACK").ToString
+                aciklama = rs("ACK").ToString
                 st_trh = rs("TARIH").ToString
                 st_onay = rs("ONAY").ToString
             Loop
@@ -107,57 +105,56 @@ Module LogoFisiModul
             Return sonuc
         End If
 
-        Dim qqqsipissqqq As String
-        Dim stinserttyeec As String
-        Dim stinsertstokspec As String
-        Dim spfisno As String = ""
+        Dim serilotinsertsql As String
+        Dim fisinsertsql As String
+        Dim stokfisref As String = ""
 
-        Dim htkkPspr111 As String = "1"
+        Dim teslimedenkodu As String = "1"
         Try
-            htkkPspr111 = Split(std_acklm, "-")(0)
+            teslimedenkodu = Split(teslimeden, "-")(0)
         Catch ex As Exception
-            htkkPspr111 = "1"
+            teslimedenkodu = "1"
         End Try
 
 
 
-        stinserttyeec = My.Resources.AMBARFIS.ToString
-        stinserttyeec = Replace(stinserttyeec, "<VERITABANI>", Sqldatabase)
-        stinserttyeec = Replace(stinserttyeec, "<sorgufirmalıdonemlı>", sorgufirmalıdonemlı)
+        fisinsertsql = My.Resources.AMBARFIS.ToString
+        fisinsertsql = Replace(fisinsertsql, "<VERITABANI>", Sqldatabase)
+        fisinsertsql = Replace(fisinsertsql, "<sorgufirmalıdonemlı>", sorgufirmalıdonemlı)
 
-        stinserttyeec = Replace(stinserttyeec, "<FISNO>", sevkno)
-        stinserttyeec = Replace(stinserttyeec, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
-        stinserttyeec = Replace(stinserttyeec, "<SAAT>", saathesaplama(Now))
-        stinserttyeec = Replace(stinserttyeec, "<BELGENO>", sevkno)
-        stinserttyeec = Replace(stinserttyeec, "<OZELKOD>", "")
-        stinserttyeec = Replace(stinserttyeec, "<DOKIZNO>", sevkno)
-        stinserttyeec = Replace(stinserttyeec, "<CIKISAMBARNO>", CInt(Split(cikisambar, ",")(0)))
-        stinserttyeec = Replace(stinserttyeec, "<CIKISISYERI>", CInt(Split(ssnytt, ",")(0)))
-        stinserttyeec = Replace(stinserttyeec, "<CIKISFABRIKANO>", "0")
-        stinserttyeec = Replace(stinserttyeec, "<GIRISAMBARNO>", CInt(Split(sglmtll, ",")(0)))
-        stinserttyeec = Replace(stinserttyeec, "<GIRISISYERI>", CInt(Split(sgsynrr, ",")(0)))
-        stinserttyeec = Replace(stinserttyeec, "<GIRISFABRIKA>", "0")
+        fisinsertsql = Replace(fisinsertsql, "<FISNO>", sevkno)
+        fisinsertsql = Replace(fisinsertsql, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
+        fisinsertsql = Replace(fisinsertsql, "<SAAT>", saathesaplama(Now))
+        fisinsertsql = Replace(fisinsertsql, "<BELGENO>", sevkno)
+        fisinsertsql = Replace(fisinsertsql, "<OZELKOD>", "")
+        fisinsertsql = Replace(fisinsertsql, "<DOKIZNO>", sevkno)
+        fisinsertsql = Replace(fisinsertsql, "<CIKISAMBARNO>", CInt(Split(cikisambar, ",")(0)))
+        fisinsertsql = Replace(fisinsertsql, "<CIKISISYERI>", CInt(Split(cikisisyeri, ",")(0)))
+        fisinsertsql = Replace(fisinsertsql, "<CIKISFABRIKANO>", "0")
+        fisinsertsql = Replace(fisinsertsql, "<GIRISAMBARNO>", CInt(Split(girisambar, ",")(0)))
+        fisinsertsql = Replace(fisinsertsql, "<GIRISISYERI>", CInt(Split(girisisyeri, ",")(0)))
+        fisinsertsql = Replace(fisinsertsql, "<GIRISFABRIKA>", "0")
 
-        stinserttyeec = Replace(stinserttyeec, "<KULLANICI>", "1")
+        fisinsertsql = Replace(fisinsertsql, "<KULLANICI>", "1")
 
-        stinserttyeec = Replace(stinserttyeec, "<ACIKLAMA1>", sqltirnak(Mid(smtlbb, 1, 50)))
+        fisinsertsql = Replace(fisinsertsql, "<ACIKLAMA1>", sqltirnak(Mid(aciklama, 1, 50)))
 
-        stinserttyeec = Replace(stinserttyeec, "<ACIKLAMA2>", sqltirnak(Mid(std_acklm, 1, 50)))
-        stinserttyeec = Replace(stinserttyeec, "<ACIKLAMA3>", sqltirnak(Mid(std_crkln, 1, 50)))
-        stinserttyeec = Replace(stinserttyeec, "<ACIKLAMA4>", "")
-        stinserttyeec = Replace(stinserttyeec, "<CARIREF>", sqltirnak(scrknm))
-        stinserttyeec = Replace(stinserttyeec, "<SATELREF>", "0")
-        stinserttyeec = Replace(stinserttyeec, "<GENEXCTYP>", "3")
-        stinserttyeec = Replace(stinserttyeec, "<LINEEXCTYP>", "0")
-        stinserttyeec = Replace(stinserttyeec, "<GUID>", Guid.NewGuid.ToString)
+        fisinsertsql = Replace(fisinsertsql, "<ACIKLAMA2>", sqltirnak(Mid(teslimeden, 1, 50)))
+        fisinsertsql = Replace(fisinsertsql, "<ACIKLAMA3>", sqltirnak(Mid(teslimalan, 1, 50)))
+        fisinsertsql = Replace(fisinsertsql, "<ACIKLAMA4>", "")
+        fisinsertsql = Replace(fisinsertsql, "<CARIREF>", sqltirnak(fiscariref))
+        fisinsertsql = Replace(fisinsertsql, "<SATELREF>", "0")
+        fisinsertsql = Replace(fisinsertsql, "<GENEXCTYP>", "3")
+        fisinsertsql = Replace(fisinsertsql, "<LINEEXCTYP>", "0")
+        fisinsertsql = Replace(fisinsertsql, "<GUID>", Guid.NewGuid.ToString)
 
         cmd.Connection = con
-        cmd.CommandText = stinserttyeec
+        cmd.CommandText = fisinsertsql
         cmd.Transaction = con.BeginTransaction
         Try
             rs = cmd.ExecuteReader
             Do While rs.Read
-                spfisno = rs("SCOPE_ID_COLUMN")
+                stokfisref = rs("SCOPE_ID_COLUMN")
             Loop
             rs.Close()
         Catch ex As Exception
@@ -169,107 +166,105 @@ Module LogoFisiModul
         End Try
 
 
-        If spfisno = "" Then
+        If stokfisref = "" Then
             sonuc(0) = "error"
             sonuc(1) = "6: Fiş İşlenmedi"
             cmd.Transaction.Rollback()
             Return sonuc
         End If
 
-        Dim lincountt As Integer = 0
-        Dim linetyeec As String = ""
+        Dim satirsirano As Integer = 0
+        Dim satirinsertsql As String = ""
 
-        Dim stlmiktmo As Double = 1
-        Dim stlmikt2n As Double = 1
-        Dim stlmikt1n As Double = 1
+        Dim birimkatsayi1 As Double = 1
+        Dim birimkatsayi2 As Double = 1
+        Dim satirmiktar As Double = 1
 
-        Dim spmiktar As Double = 0
-        Dim uinfoc1 As Double = 0
-        Dim uinfoc2 As Double = 0
+        Dim birimcevrim1 As Double = 0
+        Dim birimcevrim2 As Double = 0
 
-        Dim smtlminsert1 As Double = 0
-        Dim smtlminsert2 As Double = 0
-        Dim smtlminsert3 As Double = 0
-        Dim smtlminsert4 As Double = 0
-        Dim smtlminsert5 As Double = 0
-        Dim smtlminsert6 As Double = 0
-        Dim smtlminsert7 As Double = 0
+        Dim kaynakmiktar As Double = 0
+        Dim anabirimmiktar As Double = 0
+        Dim serilotmiktar As Double = 0
+        Dim kalanmiktar As Double = 0
+        Dim kalanbirimmiktar As Double = 0
+        Dim serilotcevrim1 As Double = 0
+        Dim serilotcevrim2 As Double = 0
 
-        Dim slspyeert As String = ""
-        Dim in_sismr As String = ""
-        Dim in_sltyprf As String = ""
-        Dim in_refin As String = ""
-        Dim in_sontt As Date = "21-12-" & Now.Year
-        Dim outtransstyprd As String = ""
+        Dim kaynaktransref As String = ""
+        Dim kaynakserilotref As String = ""
+        Dim serilottipi As String = ""
+        Dim serilotref As String = ""
+        Dim sonkullanmatarihi As Date = "21-12-" & Now.Year
+        Dim sltransref As String = ""
 
-        Dim kmcksadedlprdodr As New List(Of String)
+        Dim sltransrefler As New List(Of String)
         Dim lotmiktarlar As New List(Of Double)
 
-        For itmsktrn = 0 To itemss.Rows.Count - 1
-            stlmiktmo = 1
-            stlmikt2n = 1
-            uinfoc2 = 0
+        For satir = 0 To itemss.Rows.Count - 1
+            birimkatsayi1 = 1
+            birimkatsayi2 = 1
             '=========================================================================
             cmd.Connection = con
             cmd.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2 " & _
                               " FROM " & sorgufirmalı & "_UNITSETL UNIT WITH(NOLOCK) " & _
-                              " LEFT OUTER JOIN " & sorgufirmalı & "_ITMUNITA ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & itemss.Rows(itmsktrn)("LOGICALREF") & "')" & _
-                              " WHERE UNIT.LOGICALREF='" & itemss.Rows(itmsktrn)("BIRIMREF") & "'"
+                              " LEFT OUTER JOIN " & sorgufirmalı & "_ITMUNITA ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & itemss.Rows(satir)("LOGICALREF") & "')" & _
+                              " WHERE UNIT.LOGICALREF='" & itemss.Rows(satir)("BIRIMREF") & "'"
             rs = cmd.ExecuteReader
             Do While rs.Read
-                stlmiktmo = rs("ITMUCONVFACT1")
-                stlmikt2n = rs("ITMUCONVFACT2")
+                birimkatsayi1 = rs("ITMUCONVFACT1")
+                birimkatsayi2 = rs("ITMUCONVFACT2")
             Loop
             rs.Close()
 
 
             '1:standart , 2:sabit , Miktar2 'den giriliyor 
-            If itemss.Rows(itmsktrn)("TRACKTYPE") = "1" Then
-                stlmikt1n = itemss.Rows(itmsktrn)("MIKTAR")
-                spmiktar = itemss.Rows(itmsktrn)("MIKTAR")
-                uinfoc1 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-            ElseIf itemss.Rows(itmsktrn)("TRACKTYPE") = "2" Then
-                stlmikt1n = (CDbl(itemss.Rows(itmsktrn)("MIKTAR")) * stlmiktmo / stlmikt2n)
-                spmiktar = stlmiktmo
-                uinfoc1 = stlmikt2n
+            If itemss.Rows(satir)("TRACKTYPE") = "1" Then
+                satirmiktar = itemss.Rows(satir)("MIKTAR")
+                birimcevrim1 = itemss.Rows(satir)("MIKTAR")
+                birimcevrim2 = CDbl(itemss.Rows(satir)("MIKTAR")) / birimkatsayi1 * birimkatsayi2
+            ElseIf itemss.Rows(satir)("TRACKTYPE") = "2" Then
+                satirmiktar = (CDbl(itemss.Rows(satir)("MIKTAR")) * birimkatsayi1 / birimkatsayi2)
+                birimcevrim1 = birimkatsayi1
+                birimcevrim2 = birimkatsayi2
             Else
-                stlmikt1n = itemss.Rows(itmsktrn)("MIKTAR")
-                spmiktar = stlmiktmo
-                uinfoc1 = stlmikt2n
+                satirmiktar = itemss.Rows(satir)("MIKTAR")
+                birimcevrim1 = birimkatsayi1
+                birimcevrim2 = birimkatsayi2
             End If
 
-            lincountt += 1
-            linetyeec = My.Resources.AMBARLINE.ToString
-            linetyeec = Replace(linetyeec, "<VERITABANI>", Sqldatabase)
-            linetyeec = Replace(linetyeec, "<sorgufirmalıdonemlı>", sorgufirmalıdonemlı)
-            linetyeec = Replace(linetyeec, "<STOKREF>", itemss.Rows(itmsktrn)("LOGICALREF"))
-            linetyeec = Replace(linetyeec, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
-            linetyeec = Replace(linetyeec, "<SAAT>", saathesaplama(Now))
-            linetyeec = Replace(linetyeec, "<IOCODE>", "3")
-            linetyeec = Replace(linetyeec, "<CIKISAMBAR>", CInt(Split(cikisambar, ",")(0)))
-            linetyeec = Replace(linetyeec, "<GIRISAMBAR>", CInt(Split(sglmtll, ",")(0)))
-            linetyeec = Replace(linetyeec, "<CIKISFABRIKANO>", "0")
-            linetyeec = Replace(linetyeec, "<STOKFISREF>", spfisno)
-            linetyeec = Replace(linetyeec, "<MIKTAR>", rakamvn(stlmikt1n))
-            linetyeec = Replace(linetyeec, "<BIRIMREF>", itemss.Rows(itmsktrn)("BIRIMREF"))
-            linetyeec = Replace(linetyeec, "<BIRIMSETREF>", itemss.Rows(itmsktrn)("UNITSETREF"))
-            linetyeec = Replace(linetyeec, "<UINFO1>", rakamvn(spmiktar))
-            linetyeec = Replace(linetyeec, "<UINFO2>", rakamvn(uinfoc1))
-            linetyeec = Replace(linetyeec, "<CARIREF>", sqltirnak(scrknm))
-            linetyeec = Replace(linetyeec, "<AY>", tarih.Month)
-            linetyeec = Replace(linetyeec, "<YIL>", tarih.Year)
-            linetyeec = Replace(linetyeec, "<SIRANO>", lincountt)
-            linetyeec = Replace(linetyeec, "<GUID>", Guid.NewGuid.ToString)
+            satirsirano += 1
+            satirinsertsql = My.Resources.AMBARLINE.ToString
+            satirinsertsql = Replace(satirinsertsql, "<VERITABANI>", Sqldatabase)
+            satirinsertsql = Replace(satirinsertsql, "<sorgufirmalıdonemlı>", sorgufirmalıdonemlı)
+            satirinsertsql = Replace(satirinsertsql, "<STOKREF>", itemss.Rows(satir)("LOGICALREF"))
+            satirinsertsql = Replace(satirinsertsql, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
+            satirinsertsql = Replace(satirinsertsql, "<SAAT>", saathesaplama(Now))
+            satirinsertsql = Replace(satirinsertsql, "<IOCODE>", "3")
+            satirinsertsql = Replace(satirinsertsql, "<CIKISAMBAR>", CInt(Split(cikisambar, ",")(0)))
+            satirinsertsql = Replace(satirinsertsql, "<GIRISAMBAR>", CInt(Split(girisambar, ",")(0)))
+            satirinsertsql = Replace(satirinsertsql, "<CIKISFABRIKANO>", "0")
+            satirinsertsql = Replace(satirinsertsql, "<STOKFISREF>", stokfisref)
+            satirinsertsql = Replace(satirinsertsql, "<MIKTAR>", rakamvn(satirmiktar))
+            satirinsertsql = Replace(satirinsertsql, "<BIRIMREF>", itemss.Rows(satir)("BIRIMREF"))
+            satirinsertsql = Replace(satirinsertsql, "<BIRIMSETREF>", itemss.Rows(satir)("UNITSETREF"))
+            satirinsertsql = Replace(satirinsertsql, "<UINFO1>", rakamvn(birimcevrim1))
+            satirinsertsql = Replace(satirinsertsql, "<UINFO2>", rakamvn(birimcevrim2))
+            satirinsertsql = Replace(satirinsertsql, "<CARIREF>", sqltirnak(fiscariref))
+            satirinsertsql = Replace(satirinsertsql, "<AY>", tarih.Month)
+            satirinsertsql = Replace(satirinsertsql, "<YIL>", tarih.Year)
+            satirinsertsql = Replace(satirinsertsql, "<SIRANO>", satirsirano)
+            satirinsertsql = Replace(satirinsertsql, "<GUID>", Guid.NewGuid.ToString)
 
 
             cmd.Connection = con
-            cmd.CommandText = linetyeec
-            st_k1 = ""
+            cmd.CommandText = satirinsertsql
+            cikissatirref = ""
 
             Try
                 rs = cmd.ExecuteReader
                 Do While rs.Read
-                    st_k1 = rs("SCOPE_ID_COLUMN")
+                    cikissatirref = rs("SCOPE_ID_COLUMN")
                 Loop
                 rs.Close()
             Catch ex As Exception
@@ -280,44 +275,44 @@ Module LogoFisiModul
                 Return sonuc
             End Try
 
-            If st_k1 = "" Then
+            If cikissatirref = "" Then
                 sonuc(0) = "error"
                 sonuc(1) = "8: Fiş İşlenmedi"
                 cmd.Transaction.Rollback()
                 Return sonuc
             End If
 
-            linetyeec = My.Resources.AMBARLINE.ToString
-            linetyeec = Replace(linetyeec, "<VERITABANI>", Sqldatabase)
-            linetyeec = Replace(linetyeec, "<sorgufirmalıdonemlı>", sorgufirmalıdonemlı)
-            linetyeec = Replace(linetyeec, "<STOKREF>", itemss.Rows(itmsktrn)("LOGICALREF"))
-            linetyeec = Replace(linetyeec, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
-            linetyeec = Replace(linetyeec, "<SAAT>", saathesaplama(Now))
-            linetyeec = Replace(linetyeec, "<IOCODE>", "2")
-            linetyeec = Replace(linetyeec, "<CIKISAMBAR>", CInt(Split(sglmtll, ",")(0)))
-            linetyeec = Replace(linetyeec, "<GIRISAMBAR>", CInt(Split(cikisambar, ",")(0)))
-            linetyeec = Replace(linetyeec, "<CIKISFABRIKANO>", "0")
-            linetyeec = Replace(linetyeec, "<STOKFISREF>", spfisno)
-            linetyeec = Replace(linetyeec, "<MIKTAR>", rakamvn(stlmikt1n))
-            linetyeec = Replace(linetyeec, "<BIRIMREF>", itemss.Rows(itmsktrn)("BIRIMREF"))
-            linetyeec = Replace(linetyeec, "<BIRIMSETREF>", itemss.Rows(itmsktrn)("UNITSETREF"))
-            linetyeec = Replace(linetyeec, "<UINFO1>", rakamvn(spmiktar))
-            linetyeec = Replace(linetyeec, "<UINFO2>", rakamvn(uinfoc1))
-            linetyeec = Replace(linetyeec, "<CARIREF>", sqltirnak(scrknm))
-            linetyeec = Replace(linetyeec, "<AY>", tarih.Month)
-            linetyeec = Replace(linetyeec, "<YIL>", tarih.Year)
-            linetyeec = Replace(linetyeec, "<SIRANO>", lincountt)
-            linetyeec = Replace(linetyeec, "<GUID>", Guid.NewGuid.ToString)
+            satirinsertsql = My.Resources.AMBARLINE.ToString
+            satirinsertsql = Replace(satirinsertsql, "<VERITABANI>", Sqldatabase)
+            satirinsertsql = Replace(satirinsertsql, "<sorgufirmalıdonemlı>", sorgufirmalıdonemlı)
+            satirinsertsql = Replace(satirinsertsql, "<STOKREF>", itemss.Rows(satir)("LOGICALREF"))
+            satirinsertsql = Replace(satirinsertsql, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
+            satirinsertsql = Replace(satirinsertsql, "<SAAT>", saathesaplama(Now))
+            satirinsertsql = Replace(satirinsertsql, "<IOCODE>", "2")
+            satirinsertsql = Replace(satirinsertsql, "<CIKISAMBAR>", CInt(Split(girisambar, ",")(0)))
+            satirinsertsql = Replace(satirinsertsql, "<GIRISAMBAR>", CInt(Split(cikisambar, ",")(0)))
+            satirinsertsql = Replace(satirinsertsql, "<CIKISFABRIKANO>", "0")
+            satirinsertsql = Replace(satirinsertsql, "<STOKFISREF>", stokfisref)
+            satirinsertsql = Replace(satirinsertsql, "<MIKTAR>", rakamvn(satirmiktar))
+            satirinsertsql = Replace(satirinsertsql, "<BIRIMREF>", itemss.Rows(satir)("BIRIMREF"))
+            satirinsertsql = Replace(satirinsertsql, "<BIRIMSETREF>", itemss.Rows(satir)("UNITSETREF"))
+            satirinsertsql = Replace(satirinsertsql, "<UINFO1>", rakamvn(birimcevrim1))
+            satirinsertsql = Replace(satirinsertsql, "<UINFO2>", rakamvn(birimcevrim2))
+            satirinsertsql = Replace(satirinsertsql, "<CARIREF>", sqltirnak(fiscariref))
+            satirinsertsql = Replace(satirinsertsql, "<AY>", tarih.Month)
+            satirinsertsql = Replace(satirinsertsql, "<YIL>", tarih.Year)
+            satirinsertsql = Replace(satirinsertsql, "<SIRANO>", satirsirano)
+            satirinsertsql = Replace(satirinsertsql, "<GUID>", Guid.NewGuid.ToString)
 
 
             cmd.Connection = con
-            cmd.CommandText = linetyeec
-            st_k2 = ""
+            cmd.CommandText = satirinsertsql
+            girissatirref = ""
 
             Try
                 rs = cmd.ExecuteReader
                 Do While rs.Read
-                    st_k2 = rs("SCOPE_ID_COLUMN")
+                    girissatirref = rs("SCOPE_ID_COLUMN")
                 Loop
                 rs.Close()
             Catch ex As Exception
@@ -328,7 +323,7 @@ Module LogoFisiModul
                 Return sonuc
             End Try
 
-            If st_k2 = "" Then
+            If girissatirref = "" Then
                 sonuc(0) = "error"
                 sonuc(1) = "10: Fiş İşlenmedi"
                 cmd.Transaction.Rollback()
@@ -337,104 +332,104 @@ Module LogoFisiModul
 
             '=========================================================================
 
-            kmcksadedlprdodr.Clear()
+            sltransrefler.Clear()
             lotmiktarlar.Clear()
             kalem = 0
             rcmd.Connection = rcon
-            rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itemss.Rows(itmsktrn)("ID") & "'"
+            rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itemss.Rows(satir)("ID") & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
-                kmcksadedlprdodr.Add(rs("SLTRANSREF"))
+                sltransrefler.Add(rs("SLTRANSREF"))
                 lotmiktarlar.Add(rs("MIKTAR"))
             Loop
             rs.Close()
 
-            For i = 0 To kmcksadedlprdodr.Count - 1
+            For i = 0 To sltransrefler.Count - 1
 
-                slspyeert = "0"
-                in_sismr = "0"
-                in_refin = "0"
+                kaynaktransref = "0"
+                kaynakserilotref = "0"
+                serilotref = "0"
 
-                smtlminsert1 = 0
-                smtlminsert2 = 0
-                smtlminsert3 = 0
-                smtlminsert4 = 0
-                smtlminsert5 = 0
-                smtlminsert6 = 0
-                smtlminsert7 = 0
+                kaynakmiktar = 0
+                anabirimmiktar = 0
+                serilotmiktar = 0
+                kalanmiktar = 0
+                kalanbirimmiktar = 0
+                serilotcevrim1 = 0
+                serilotcevrim2 = 0
                 kalem = kalem + 1
 
                 cmd.Connection = con
-                cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & kmcksadedlprdodr(i).ToString & "'"
+                cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & sltransrefler(i) & "'"
                 rs = cmd.ExecuteReader
                 Do While rs.Read
 
-                    slspyeert = rs("STTRANSREF")
-                    in_sismr = rs("LOGICALREF")
-                    in_refin = rs("SLREF")
-                    in_sontt = rs("EXPDATE")
-                    in_sltyprf = rs("SLTYPE")
+                    kaynaktransref = rs("STTRANSREF")
+                    kaynakserilotref = rs("LOGICALREF")
+                    serilotref = rs("SLREF")
+                    sonkullanmatarihi = rs("EXPDATE")
+                    serilottipi = rs("SLTYPE")
                 Loop
                 rs.Close()
 
-                If in_sltyprf = "1" Then
-                    smtlminsert1 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
-                    smtlminsert2 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
-                    smtlminsert3 = lotmiktarlar(i)
-                    smtlminsert4 = 0
-                    smtlminsert5 = 0
-                    smtlminsert6 = itemss.Rows(itmsktrn)("MIKTAR")
-                    smtlminsert7 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                ElseIf in_sltyprf = "2" Then
-                    smtlminsert1 = 1
-                    smtlminsert2 = 1
-                    smtlminsert3 = 1
-                    smtlminsert4 = 0
-                    smtlminsert5 = 0
-                    smtlminsert6 = 1
-                    smtlminsert7 = 1
+                If serilottipi = "1" Then
+                    kaynakmiktar = lotmiktarlar(i) / birimkatsayi1 * birimkatsayi2
+                    anabirimmiktar = lotmiktarlar(i) / birimkatsayi1 * birimkatsayi2
+                    serilotmiktar = lotmiktarlar(i)
+                    kalanmiktar = 0
+                    kalanbirimmiktar = 0
+                    serilotcevrim1 = itemss.Rows(satir)("MIKTAR")
+                    serilotcevrim2 = CDbl(itemss.Rows(satir)("MIKTAR")) / birimkatsayi1 * birimkatsayi2
+                ElseIf serilottipi = "2" Then
+                    kaynakmiktar = 1
+                    anabirimmiktar = 1
+                    serilotmiktar = 1
+                    kalanmiktar = 0
+                    kalanbirimmiktar = 0
+                    serilotcevrim1 = 1
+                    serilotcevrim2 = 1
                 End If
 
-                qqqsipissqqq = My.Resources.SLTRANS
-                qqqsipissqqq = Replace(qqqsipissqqq, "<VERITABANI>", Sqldatabase)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<FIRMADONEM>", sorgufirmalıdonemlı)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<STFISREF>", spfisno)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<STLINEREF>", st_k1)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<INTRANSREF>", slspyeert)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<INSLTRANSREF>", in_sismr)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<INSLAMOUNT>", rakamvn(smtlminsert1))
+                serilotinsertsql = My.Resources.SLTRANS
+                serilotinsertsql = Replace(serilotinsertsql, "<VERITABANI>", Sqldatabase)
+                serilotinsertsql = Replace(serilotinsertsql, "<FIRMADONEM>", sorgufirmalıdonemlı)
+                serilotinsertsql = Replace(serilotinsertsql, "<STFISREF>", stokfisref)
+                serilotinsertsql = Replace(serilotinsertsql, "<STLINEREF>", cikissatirref)
+                serilotinsertsql = Replace(serilotinsertsql, "<INTRANSREF>", kaynaktransref)
+                serilotinsertsql = Replace(serilotinsertsql, "<INSLTRANSREF>", kaynakserilotref)
+                serilotinsertsql = Replace(serilotinsertsql, "<INSLAMOUNT>", rakamvn(kaynakmiktar))
 
 
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SIRANO>", kalem)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<STOKREF>", itemss.Rows(itmsktrn)("LOGICALREF"))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<IOKOD>", "3")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<AMBARNO>", CInt(Split(cikisambar, ",")(0)))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<FISTYPE>", "25")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SLTYPE>", in_sltyprf)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SLREF>", in_refin)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<MAINAMOUNT>", rakamvn(smtlminsert2))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<BIRIMREF>", itemss.Rows(itmsktrn)("BIRIMREF"))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<MIKTAR>", rakamvn(smtlminsert3))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<REMAMOUNT>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<REMLNUNITAMNT>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<UINFO1>", rakamvn(smtlminsert6))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<UINFO2>", rakamvn(smtlminsert7))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SONKULTARIH>", Format(in_sontt.Day, "00") & "-" & Format(in_sontt.Month, "00") & "-" & in_sontt.Year)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOST>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOSTCURR>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOSTUFRS>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOSTCURRUFRS>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<GUID>", Guid.NewGuid.ToString)
+                serilotinsertsql = Replace(serilotinsertsql, "<SIRANO>", kalem)
+                serilotinsertsql = Replace(serilotinsertsql, "<STOKREF>", itemss.Rows(satir)("LOGICALREF"))
+                serilotinsertsql = Replace(serilotinsertsql, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
+                serilotinsertsql = Replace(serilotinsertsql, "<IOKOD>", "3")
+                serilotinsertsql = Replace(serilotinsertsql, "<AMBARNO>", CInt(Split(cikisambar, ",")(0)))
+                serilotinsertsql = Replace(serilotinsertsql, "<FISTYPE>", "25")
+                serilotinsertsql = Replace(serilotinsertsql, "<SLTYPE>", serilottipi)
+                serilotinsertsql = Replace(serilotinsertsql, "<SLREF>", serilotref)
+                serilotinsertsql = Replace(serilotinsertsql, "<MAINAMOUNT>", rakamvn(anabirimmiktar))
+                serilotinsertsql = Replace(serilotinsertsql, "<BIRIMREF>", itemss.Rows(satir)("BIRIMREF"))
+                serilotinsertsql = Replace(serilotinsertsql, "<MIKTAR>", rakamvn(serilotmiktar))
+                serilotinsertsql = Replace(serilotinsertsql, "<REMAMOUNT>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<REMLNUNITAMNT>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<UINFO1>", rakamvn(serilotcevrim1))
+                serilotinsertsql = Replace(serilotinsertsql, "<UINFO2>", rakamvn(serilotcevrim2))
+                serilotinsertsql = Replace(serilotinsertsql, "<SONKULTARIH>", Format(sonkullanmatarihi.Day, "00") & "-" & Format(sonkullanmatarihi.Month, "00") & "-" & sonkullanmatarihi.Year)
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOST>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOSTCURR>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOSTUFRS>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOSTCURRUFRS>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<GUID>", Guid.NewGuid.ToString)
 
                 cmd.Connection = con
-                cmd.CommandText = qqqsipissqqq
-                outtransstyprd = ""
+                cmd.CommandText = serilotinsertsql
+                sltransref = ""
 
                 Try
                     rs = cmd.ExecuteReader
                     Do While rs.Read
-                        outtransstyprd = rs("SCOPE_ID_COLUMN")
+                        sltransref = rs("SCOPE_ID_COLUMN")
                     Loop
                     rs.Close()
                 Catch ex As Exception
@@ -445,7 +440,7 @@ Module LogoFisiModul
                     Return sonuc
                 End Try
 
-                If outtransstyprd = "" Then
+                If sltransref = "" Then
                     sonuc(0) = "error"
                     sonuc(1) = "12: Serilot İşlenmedi"
                     cmd.Transaction.Rollback()
@@ -453,84 +448,84 @@ Module LogoFisiModul
                 End If
 
                 rcmd.Connection = rcon
-                rcmd.CommandText = "UPDATE DEPOSERILOT SET OUTLFISREF='1' WHERE PLACE='1' AND SLTRANSREF='" & kmcksadedlprdodr(i).ToString & "' AND DTRANSREF='" & itemss.Rows(itmsktrn)("ID") & "'"
+                rcmd.CommandText = "UPDATE DEPOSERILOT SET OUTLFISREF='1' WHERE PLACE='1' AND SLTRANSREF='" & sltransrefler(i) & "' AND DTRANSREF='" & itemss.Rows(satir)("ID") & "'"
                 rcmd.ExecuteNonQuery()
-                sltransduzelt(outtransstyprd)
+                sltransduzelt(sltransref)
 
-                slspyeert = "0"
-                in_sismr = "0"
-                in_refin = "0"
+                kaynaktransref = "0"
+                kaynakserilotref = "0"
+                serilotref = "0"
 
                 cmd.Connection = con
-                cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & outtransstyprd & "'"
+                cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & sltransref & "'"
                 rs = cmd.ExecuteReader
                 Do While rs.Read
-                    slspyeert = rs("STTRANSREF")
-                    in_sismr = rs("LOGICALREF")
-                    in_refin = rs("SLREF")
-                    in_sontt = rs("EXPDATE")
-                    in_sltyprf = rs("SLTYPE")
+                    kaynaktransref = rs("STTRANSREF")
+                    kaynakserilotref = rs("LOGICALREF")
+                    serilotref = rs("SLREF")
+                    sonkullanmatarihi = rs("EXPDATE")
+                    serilottipi = rs("SLTYPE")
                 Loop
                 rs.Close()
 
-                If in_sltyprf = "1" Then
-                    smtlminsert1 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
-                    smtlminsert2 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
-                    smtlminsert3 = lotmiktarlar(i)
-                    smtlminsert4 = lotmiktarlar(i) / stlmiktmo * stlmikt2n
-                    smtlminsert5 = lotmiktarlar(i)
-                    smtlminsert6 = itemss.Rows(itmsktrn)("MIKTAR")
-                    smtlminsert7 = CDbl(itemss.Rows(itmsktrn)("MIKTAR")) / stlmiktmo * stlmikt2n
-                ElseIf in_sltyprf = "2" Then
-                    smtlminsert1 = 1
-                    smtlminsert2 = 1
-                    smtlminsert3 = 1
-                    smtlminsert4 = 1
-                    smtlminsert5 = 1
-                    smtlminsert6 = 1
-                    smtlminsert7 = 1
+                If serilottipi = "1" Then
+                    kaynakmiktar = lotmiktarlar(i) / birimkatsayi1 * birimkatsayi2
+                    anabirimmiktar = lotmiktarlar(i) / birimkatsayi1 * birimkatsayi2
+                    serilotmiktar = lotmiktarlar(i)
+                    kalanmiktar = lotmiktarlar(i) / birimkatsayi1 * birimkatsayi2
+                    kalanbirimmiktar = lotmiktarlar(i)
+                    serilotcevrim1 = itemss.Rows(satir)("MIKTAR")
+                    serilotcevrim2 = CDbl(itemss.Rows(satir)("MIKTAR")) / birimkatsayi1 * birimkatsayi2
+                ElseIf serilottipi = "2" Then
+                    kaynakmiktar = 1
+                    anabirimmiktar = 1
+                    serilotmiktar = 1
+                    kalanmiktar = 1
+                    kalanbirimmiktar = 1
+                    serilotcevrim1 = 1
+                    serilotcevrim2 = 1
                 End If
 
-                qqqsipissqqq = My.Resources.SLTRANS
-                qqqsipissqqq = Replace(qqqsipissqqq, "<VERITABANI>", Sqldatabase)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<FIRMADONEM>", sorgufirmalıdonemlı)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<STFISREF>", spfisno)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<STLINEREF>", st_k2)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<INTRANSREF>", slspyeert)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<INSLTRANSREF>", in_sismr)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<INSLAMOUNT>", rakamvn(smtlminsert1))
+                serilotinsertsql = My.Resources.SLTRANS
+                serilotinsertsql = Replace(serilotinsertsql, "<VERITABANI>", Sqldatabase)
+                serilotinsertsql = Replace(serilotinsertsql, "<FIRMADONEM>", sorgufirmalıdonemlı)
+                serilotinsertsql = Replace(serilotinsertsql, "<STFISREF>", stokfisref)
+                serilotinsertsql = Replace(serilotinsertsql, "<STLINEREF>", girissatirref)
+                serilotinsertsql = Replace(serilotinsertsql, "<INTRANSREF>", kaynaktransref)
+                serilotinsertsql = Replace(serilotinsertsql, "<INSLTRANSREF>", kaynakserilotref)
+                serilotinsertsql = Replace(serilotinsertsql, "<INSLAMOUNT>", rakamvn(kaynakmiktar))
 
 
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SIRANO>", kalem)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<STOKREF>", itemss.Rows(itmsktrn)("LOGICALREF"))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<IOKOD>", "2")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<AMBARNO>", CInt(Split(sglmtll, ",")(0)))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<FISTYPE>", "25")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SLTYPE>", in_sltyprf)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SLREF>", in_refin)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<MAINAMOUNT>", rakamvn(smtlminsert2))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<BIRIMREF>", itemss.Rows(itmsktrn)("BIRIMREF"))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<MIKTAR>", rakamvn(smtlminsert3))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<REMAMOUNT>", rakamvn(smtlminsert4))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<REMLNUNITAMNT>", rakamvn(smtlminsert5))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<UINFO1>", rakamvn(smtlminsert6))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<UINFO2>", rakamvn(smtlminsert7))
-                qqqsipissqqq = Replace(qqqsipissqqq, "<SONKULTARIH>", Format(in_sontt.Day, "00") & "-" & Format(in_sontt.Month, "00") & "-" & in_sontt.Year)
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOST>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOSTCURR>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOSTUFRS>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<OUTCOSTCURRUFRS>", "0")
-                qqqsipissqqq = Replace(qqqsipissqqq, "<GUID>", Guid.NewGuid.ToString)
+                serilotinsertsql = Replace(serilotinsertsql, "<SIRANO>", kalem)
+                serilotinsertsql = Replace(serilotinsertsql, "<STOKREF>", itemss.Rows(satir)("LOGICALREF"))
+                serilotinsertsql = Replace(serilotinsertsql, "<TARIH>", Format(tarih.Day, "00") & "-" & Format(tarih.Month, "00") & "-" & tarih.Year)
+                serilotinsertsql = Replace(serilotinsertsql, "<IOKOD>", "2")
+                serilotinsertsql = Replace(serilotinsertsql, "<AMBARNO>", CInt(Split(girisambar, ",")(0)))
+                serilotinsertsql = Replace(serilotinsertsql, "<FISTYPE>", "25")
+                serilotinsertsql = Replace(serilotinsertsql, "<SLTYPE>", serilottipi)
+                serilotinsertsql = Replace(serilotinsertsql, "<SLREF>", serilotref)
+                serilotinsertsql = Replace(serilotinsertsql, "<MAINAMOUNT>", rakamvn(anabirimmiktar))
+                serilotinsertsql = Replace(serilotinsertsql, "<BIRIMREF>", itemss.Rows(satir)("BIRIMREF"))
+                serilotinsertsql = Replace(serilotinsertsql, "<MIKTAR>", rakamvn(serilotmiktar))
+                serilotinsertsql = Replace(serilotinsertsql, "<REMAMOUNT>", rakamvn(kalanmiktar))
+                serilotinsertsql = Replace(serilotinsertsql, "<REMLNUNITAMNT>", rakamvn(kalanbirimmiktar))
+                serilotinsertsql = Replace(serilotinsertsql, "<UINFO1>", rakamvn(serilotcevrim1))
+                serilotinsertsql = Replace(serilotinsertsql, "<UINFO2>", rakamvn(serilotcevrim2))
+                serilotinsertsql = Replace(serilotinsertsql, "<SONKULTARIH>", Format(sonkullanmatarihi.Day, "00") & "-" & Format(sonkullanmatarihi.Month, "00") & "-" & sonkullanmatarihi.Year)
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOST>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOSTCURR>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOSTUFRS>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<OUTCOSTCURRUFRS>", "0")
+                serilotinsertsql = Replace(serilotinsertsql, "<GUID>", Guid.NewGuid.ToString)
 
                 cmd.Connection = con
-                cmd.CommandText = qqqsipissqqq
-                outtransstyprd = ""
+                cmd.CommandText = serilotinsertsql
+                sltransref = ""
 
                 Try
                     rs = cmd.ExecuteReader
                     Do While rs.Read
-                        outtransstyprd = rs("SCOPE_ID_COLUMN")
+                        sltransref = rs("SCOPE_ID_COLUMN")
                     Loop
                     rs.Close()
                 Catch ex As Exception
@@ -541,21 +536,21 @@ Module LogoFisiModul
                     Return sonuc
                 End Try
 
-                If outtransstyprd = "" Then
+                If sltransref = "" Then
                     sonuc(0) = "error"
                     sonuc(1) = "14: Serilot İşlenmedi"
                     cmd.Transaction.Rollback()
                     Return sonuc
                 End If
 
-                sltransduzelt(outtransstyprd)
+                sltransduzelt(sltransref)
 
             Next
         Next
 
         cmd.Transaction.Commit()
         sonuc(0) = "ok"
-        sonuc(2) = spfisno
+        sonuc(2) = stokfisref
         Return sonuc
     End Function
 
@@ -610,56 +605,56 @@ Module LogoFisiModul
         End If
 
         Dim seritoplam As Integer = 0
-        Dim tplmmktr As Double = 0
+        Dim toplammiktar As Double = 0
         Dim satisseritoplam As Double = 0
-        Dim itmrfds As New List(Of String)
-        Dim pridsrfcld As New List(Of String)
-        Dim slstkmkt As Double = 0
+        Dim satiridler As New List(Of String)
+        Dim malzemerefler As New List(Of String)
+        Dim logoserilotmiktar As Double = 0
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR,ITEMREF FROM DEPOTRANS WHERE TRACKTYPE IN(1,2) AND FISREF='" & id & "'"
         rs = rcmd.ExecuteReader
         Do While rs.Read
-            tplmmktr += rs("MIKTAR")
-            itmrfds.Add(rs("ID"))
-            pridsrfcld.Add(rs("ITEMREF"))
+            toplammiktar += rs("MIKTAR")
+            satiridler.Add(rs("ID"))
+            malzemerefler.Add(rs("ITEMREF"))
             seritoplam = 1
         Loop
         rs.Close()
 
-        Dim dayttimess As DateTime = Now.ToShortDateString
+        Dim fistarihi As DateTime = Now.ToShortDateString
 
-        Dim xsystitm As String = ""
-        Dim xsynrrfc As String = ""
-        Dim xsglmtll As String = ""
-        Dim xscyrm As String = ""
-        Dim std_acklm As String = ""
-        Dim std_crkln As String = ""
-        Dim std_stcknm As String = ""
-        Dim std_crcinm As String = ""
-        Dim std_bknm As String = ""
+        Dim cikisisyeri As String = ""
+        Dim girisisyeri As String = ""
+        Dim girisambar As String = ""
+        Dim cikisambar As String = ""
+        Dim teslimeden As String = ""
+        Dim teslimalan As String = ""
+        Dim fiscarikodu As String = ""
+        Dim fiscariref As String = ""
+        Dim aciklama As String = ""
 
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT * FROM DEPOTRANSFIS WHERE ID='" & id & "'"
         rs = rcmd.ExecuteReader
         Do While rs.Read
-            dayttimess = rs("TARIH")
-            xsynrrfc = rs("GISYERI")
-            xsglmtll = rs("GAMBAR")
-            xsystitm = rs("CISYERI")
-            xscyrm = rs("CAMBAR")
+            fistarihi = rs("TARIH")
+            girisisyeri = rs("GISYERI")
+            girisambar = rs("GAMBAR")
+            cikisisyeri = rs("CISYERI")
+            cikisambar = rs("CAMBAR")
 
-            std_stcknm = rs("CRKOD")
-            std_crcinm = rs("CARIREF")
+            fiscarikodu = rs("CRKOD")
+            fiscariref = rs("CARIREF")
 
-            std_acklm = rs("TED")
-            std_crkln = rs("TAL")
-            std_bknm = rs("ACK")
+            teslimeden = rs("TED")
+            teslimalan = rs("TAL")
+            aciklama = rs("ACK")
         Loop
         rs.Close()
 
-        For satysts = 0 To itmrfds.Count - 1
+        For serisatir = 0 To satiridler.Count - 1
             rcmd.Connection = rcon
-            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itmrfds(satysts).ToString & "'"
+            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & satiridler(serisatir) & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 satisseritoplam += rs("MIKTAR")
@@ -669,30 +664,30 @@ Module LogoFisiModul
             '{Logoda Irsaliye Satır Bazında İşleniyordu Esasında Oda İşlenmesi Lazım}
             'Logo Kendi Yaptığın Satılan Kalemleri Stok Düşmüş Şekle Çevriyor
             cmd.Connection = con
-            cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR FROM " & sorgufirmalıdonemlı & "_SLTRANS TRANS With(NOLOCK) WHERE (TRANS.ITEMREF = '" & pridsrfcld(satysts).ToString & "') " & _
+            cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR FROM " & sorgufirmalıdonemlı & "_SLTRANS TRANS With(NOLOCK) WHERE (TRANS.ITEMREF = '" & malzemerefler(serisatir) & "') " & _
                               "AND (TRANS.SLTYPE IN (1,2)) AND (TRANS.CANCELLED = 0) AND (TRANS.LPRODSTAT = 0) " & _
-                              "AND (TRANS.INVENNO = '" & CInt(Split(xscyrm, ",")(0)) & "') " & _
+                              "AND (TRANS.INVENNO = '" & CInt(Split(cikisambar, ",")(0)) & "') " & _
                               "AND (TRANS.EXIMFCTYPE IN ( 0 , 4 , 7 )) AND (TRANS.STATUS = 0) " & _
                               "AND (TRANS.DATE_ <= '" & System.DateTime.Now.Date & "') AND (TRANS.IOCODE IN (1,2))"
             rs = cmd.ExecuteReader
             Do While rs.Read
-                slstkmkt += rs("KMIKTAR")
+                logoserilotmiktar += rs("KMIKTAR")
             Loop
             rs.Close()
         Next
 
-        If seritoplam = 1 And satisseritoplam > slstkmkt Then
+        If seritoplam = 1 And satisseritoplam > logoserilotmiktar Then
             Return "Logo Seri/Lot Miktarlarında eksikler var. İşlem Durduruldu."
         End If
 
-        If seritoplam = 1 And Not satisseritoplam = tplmmktr Then
+        If seritoplam = 1 And Not satisseritoplam = toplammiktar Then
             Return "Seri/Lot numaralarında eksikler var. İşlem Durduruldu."
         End If
 
         If seritoplam = 1 And satisseritoplam <= 0 Then
             Return "Seri/Lot numaralarında eksikler var. İşlem Durduruldu."
         End If
-        If seritoplam = 1 And tplmmktr <= 0 Then
+        If seritoplam = 1 And toplammiktar <= 0 Then
             Return "Seri/Lot numaralarında eksikler var. İşlem Durduruldu."
         End If
 
@@ -727,14 +722,9 @@ Module LogoFisiModul
 
 
         '==========================================
-        Dim transtyper As String = ""
-        Dim dtailtyer As String = ""
-        Dim dtailnotr As String = ""
-        Dim sekksovnt As String = ""
-        Dim prdordlgdr As String = ""
-        Dim spriteet As String = ""
+        Dim fisno As String = ""
 
-        spriteet = "AT" & Mid(Now.Year, 3, 2) & Format(Now.Month, "00") & Format(Now.Day, "00") & Format(Now.Hour, "00") & Format(Now.Minute, "00") & Format(Now.Second, "00") & Mid(Now.Millisecond, 1, 1)
+        fisno = "AT" & Mid(Now.Year, 3, 2) & Format(Now.Month, "00") & Format(Now.Day, "00") & Format(Now.Hour, "00") & Format(Now.Minute, "00") & Format(Now.Second, "00") & Mid(Now.Millisecond, 1, 1)
 
         Dim sw As New StringWriter(New StringBuilder())
         Dim writer As New XmlTextWriter(sw)
@@ -749,23 +739,23 @@ Module LogoFisiModul
             writer.WriteAttributeString("DBOP", "INS")
             writer.WriteElementString("GROUP", "3")
             writer.WriteElementString("TYPE", "25")
-            writer.WriteElementString("NUMBER", spriteet)
-            writer.WriteElementString("DATE", Format(dayttimess.Day, "00") & "." & Format(dayttimess.Month, "00") & "." & dayttimess.Year)
+            writer.WriteElementString("NUMBER", fisno)
+            writer.WriteElementString("DATE", Format(fistarihi.Day, "00") & "." & Format(fistarihi.Month, "00") & "." & fistarihi.Year)
             writer.WriteElementString("TIME", saathesaplama(Now))
-            writer.WriteElementString("DOC_NUMBER", spriteet)
-            writer.WriteElementString("DOC_TRACK_NR", spriteet)
+            writer.WriteElementString("DOC_NUMBER", fisno)
+            writer.WriteElementString("DOC_TRACK_NR", fisno)
             writer.WriteElementString("AUXIL_CODE", "")
             writer.WriteElementString("AUTH_CODE", "")
-            writer.WriteElementString("ARP_CODE", std_stcknm)
-            writer.WriteElementString("SOURCE_WH", CInt(Split(xscyrm, ",")(0)))
-            writer.WriteElementString("SOURCE_COST_GRP", CInt(Split(xscyrm, ",")(0)))
-            writer.WriteElementString("SOURCE_DIVISION_NR", CInt(Split(xsystitm, ",")(0)))
-            writer.WriteElementString("DEST_WH", CInt(Split(xsglmtll, ",")(0)))
-            writer.WriteElementString("DEST_COST_GRP", CInt(Split(xsglmtll, ",")(0)))
-            writer.WriteElementString("DEST_DIVISION_NR", CInt(Split(xsynrrfc, ",")(0)))
-            writer.WriteElementString("FOOTNOTE1", Mid(std_bknm, 1, 50))
-            writer.WriteElementString("FOOTNOTE2", Mid(std_acklm, 1, 50))
-            writer.WriteElementString("FOOTNOTE3", Mid(std_crkln, 1, 50))
+            writer.WriteElementString("ARP_CODE", fiscarikodu)
+            writer.WriteElementString("SOURCE_WH", CInt(Split(cikisambar, ",")(0)))
+            writer.WriteElementString("SOURCE_COST_GRP", CInt(Split(cikisambar, ",")(0)))
+            writer.WriteElementString("SOURCE_DIVISION_NR", CInt(Split(cikisisyeri, ",")(0)))
+            writer.WriteElementString("DEST_WH", CInt(Split(girisambar, ",")(0)))
+            writer.WriteElementString("DEST_COST_GRP", CInt(Split(girisambar, ",")(0)))
+            writer.WriteElementString("DEST_DIVISION_NR", CInt(Split(girisisyeri, ",")(0)))
+            writer.WriteElementString("FOOTNOTE1", Mid(aciklama, 1, 50))
+            writer.WriteElementString("FOOTNOTE2", Mid(teslimeden, 1, 50))
+            writer.WriteElementString("FOOTNOTE3", Mid(teslimalan, 1, 50))
             writer.WriteElementString("FOOTNOTE4", "")
             writer.WriteElementString("CREATED_BY", "1")
             writer.WriteElementString("DATE_CREATED", Format(Now.Day, "00") & "." & Format(Now.Month, "00") & "." & Now.Year)
@@ -775,80 +765,76 @@ Module LogoFisiModul
             writer.WriteElementString("CURRSEL_TOTALS", "1")
             writer.WriteElementString("RC_RATE", "0")
 
-            Dim sktralgy As Integer = 0
+            Dim satirsirano As Integer = 0
             Dim seritrans As Integer = 0
 
-            Dim strkttl As Double = 0
-            Dim srlttl As Double = 0
-            Dim srlslmal As Double = 0
+            Dim serilotcevrim2 As Double = 0
+            Dim serilotcevrim1 As Double = 0
 
-            Dim stlmikt1n As Double = 1
-            Dim stlmikt2n As Double = 1
-            Dim stlmiktr As Double = 0
+            Dim birimkatsayi1 As Double = 1
+            Dim birimkatsayi2 As Double = 1
 
-            Dim kslmiktar As Double = 0
-            Dim mkzlmiktar As Double = 0
-            Dim ssmktar As Double = 0
-            Dim srspmktar As Double = 0
-            Dim srpmiktar As Double = 0
-            Dim ksrimktar As Double = 0
-            Dim kirlvmktar As Double = 0
+            Dim anabirimmiktar As Double = 0
+            Dim satirmiktar As Double = 0
+            Dim birimcevrim1 As Double = 0
+            Dim birimcevrim2 As Double = 0
+            Dim kaynakmiktar As Double = 0
+            Dim serilotmiktar As Double = 0
 
-            Dim slspyeert As String = ""
-            Dim in_sismr As String = ""
-            Dim in_sltyprf As String = ""
-            Dim in_refin As String = ""
-            Dim dzngdri As DateTime = "21-12-" & Now.Year
+            Dim kaynaktransref As String = ""
+            Dim kaynakserilotref As String = ""
+            Dim serilottipi As String = ""
+            Dim serilotref As String = ""
+            Dim sonkullanmatarihi As DateTime = "21-12-" & Now.Year
             Dim logicalrefs As New List(Of String)
             Dim lotmiktarlar As New List(Of Double)
 
             writer.WriteStartElement("TRANSACTIONS")
-            For ksmlclr = 0 To itemss.Rows.Count - 1
-                stlmikt1n = 1
-                stlmikt2n = 1
-                stlmiktr = 0
+            For satir = 0 To itemss.Rows.Count - 1
+                birimkatsayi1 = 1
+                birimkatsayi2 = 1
 
                 cmd.Connection = con
                 cmd.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2 " & _
                           " FROM " & sorgufirmalı & "_UNITSETL UNIT WITH(NOLOCK) " & _
-                          " LEFT OUTER JOIN " & sorgufirmalı & "_ITMUNITA ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & itemss.Rows(ksmlclr)("LOGICALREF") & "')" & _
-                          " WHERE UNIT.LOGICALREF='" & itemss.Rows(ksmlclr)("BIRIMREF") & "'"
+                          " LEFT OUTER JOIN " & sorgufirmalı & "_ITMUNITA ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & itemss.Rows(satir)("LOGICALREF") & "')" & _
+                          " WHERE UNIT.LOGICALREF='" & itemss.Rows(satir)("BIRIMREF") & "'"
                 rs = cmd.ExecuteReader
                 Do While rs.Read
-                    stlmikt1n = rs("ITMUCONVFACT1")
-                    stlmikt2n = rs("ITMUCONVFACT2")
+                    birimkatsayi1 = rs("ITMUCONVFACT1")
+                    birimkatsayi2 = rs("ITMUCONVFACT2")
                 Loop
                 rs.Close()
 
                 '1:standart , 2:sabit , Miktar2 'den giriliyor 
-                If itemss.Rows(ksmlclr)("TRACKTYPE") = "1" Then
-                    ssmktar = itemss.Rows(ksmlclr)("MIKTAR")
-                    srspmktar = itemss.Rows(ksmlclr)("MIKTAR")
-                    srpmiktar = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) / stlmikt1n * stlmikt2n
-                ElseIf itemss.Rows(ksmlclr)("TRACKTYPE") = "2" Then
-                    ssmktar = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) * stlmikt1n / stlmikt2n
-                    srspmktar = stlmikt1n
-                    srpmiktar = stlmikt2n
+                If itemss.Rows(satir)("TRACKTYPE") = "1" Then
+                    satirmiktar = itemss.Rows(satir)("MIKTAR")
+                    birimcevrim1 = itemss.Rows(satir)("MIKTAR")
+                    birimcevrim2 = CDbl(itemss.Rows(satir)("MIKTAR")) / birimkatsayi1 * birimkatsayi2
+                ElseIf itemss.Rows(satir)("TRACKTYPE") = "2" Then
+                    satirmiktar = CDbl(itemss.Rows(satir)("MIKTAR")) * birimkatsayi1 / birimkatsayi2
+                    birimcevrim1 = birimkatsayi1
+                    birimcevrim2 = birimkatsayi2
                 Else
-                    ssmktar = itemss.Rows(ksmlclr)("MIKTAR")
-                    srspmktar = stlmikt1n
-                    srpmiktar = stlmikt2n
+                    satirmiktar = itemss.Rows(satir)("MIKTAR")
+                    birimcevrim1 = birimkatsayi1
+                    birimcevrim2 = birimkatsayi2
                 End If
-                sktralgy += 1
+                satirsirano += 1
 
                 writer.WriteStartElement("TRANSACTION")
-                writer.WriteElementString("ITEM_CODE", itemss.Rows(ksmlclr)("CODE"))
+                writer.WriteElementString("ITEM_CODE", itemss.Rows(satir)("CODE"))
                 writer.WriteElementString("LINE_TYPE", "0")
-                writer.WriteElementString("SOURCEINDEX", CInt(Split(xscyrm, ",")(0)))
-                writer.WriteElementString("SOURCECOSTGRP", CInt(Split(xscyrm, ",")(0)))
-                writer.WriteElementString("DESTINDEX", CInt(Split(xsglmtll, ",")(0)))
-                writer.WriteElementString("DESTCOSTGRP", CInt(Split(xsglmtll, ",")(0)))
-                writer.WriteElementString("LINE_NUMBER", sktralgy)
-                writer.WriteElementString("QUANTITY", rakamvn(ssmktar))
+                writer.WriteElementString("SOURCEINDEX", CInt(Split(cikisambar, ",")(0)))
+                writer.WriteElementString("SOURCECOSTGRP", CInt(Split(cikisambar, ",")(0)))
+                writer.WriteElementString("DESTINDEX", CInt(Split(girisambar, ",")(0)))
+                writer.WriteElementString("DESTCOSTGRP", CInt(Split(girisambar, ",")(0)))
+                writer.WriteElementString("LINE_NUMBER", satirsirano)
+                writer.WriteElementString("QUANTITY", rakamvn(satirmiktar))
                 writer.WriteElementString("RC_XRATE", "1")
-                writer.WriteElementString("UNIT_CODE", itemss.Rows(ksmlclr)("BIRIM"))
-                writer.WriteElementString("UNIT_CONV1", rakamvn(srspmktar))
-                writer.WriteElementString("UNIT_CONV2", rakamvn(srpmiktar))
+                writer.WriteElementString("UNIT_CODE", itemss.Rows(satir)("BIRIM"))
+                writer.WriteElementString("UNIT_CONV1", rakamvn(birimcevrim1))
+                writer.WriteElementString("UNIT_CONV2", rakamvn(birimcevrim2))
                 writer.WriteElementString("EDT_CURR", "1")
 
 
@@ -857,7 +843,7 @@ Module LogoFisiModul
                 lotmiktarlar.Clear()
                 seritrans = 0
                 rcmd.Connection = rcon
-                rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itemss.Rows(ksmlclr)("ID") & "'"
+                rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='1' AND DTRANSREF='" & itemss.Rows(satir)("ID") & "'"
                 rs = rcmd.ExecuteReader
                 Do While rs.Read
                     logicalrefs.Add(rs("SLTRANSREF"))
@@ -867,71 +853,65 @@ Module LogoFisiModul
                 If logicalrefs.Count > 0 Then
                     writer.WriteStartElement("SL_DETAILS")
                     For seriloop = 0 To logicalrefs.Count - 1
-                        slspyeert = "0"
-                        in_sismr = "0"
-                        in_refin = "0"
+                        kaynaktransref = "0"
+                        kaynakserilotref = "0"
+                        serilotref = "0"
 
-                        mkzlmiktar = 0
-                        ksrimktar = 0
-                        kirlvmktar = 0
-                        kslmiktar = 0
-                        srlslmal = 0
-                        srlttl = 0
-                        strkttl = 0
+                        anabirimmiktar = 0
+                        kaynakmiktar = 0
+                        serilotmiktar = 0
+                        serilotcevrim1 = 0
+                        serilotcevrim2 = 0
 
                         seritrans += 1
                         cmd.Connection = con
-                        cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & logicalrefs(seriloop).ToString & "'"
+                        cmd.CommandText = "SELECT * FROM " & sorgufirmalıdonemlı & "_SLTRANS WITH(NOLOCK) WHERE LOGICALREF='" & logicalrefs(seriloop) & "'"
                         rs = cmd.ExecuteReader
                         Do While rs.Read
-                            slspyeert = rs("STTRANSREF")
-                            in_sismr = rs("LOGICALREF")
-                            in_refin = rs("SLREF")
-                            dzngdri = rs("EXPDATE")
-                            in_sltyprf = rs("SLTYPE")
+                            kaynaktransref = rs("STTRANSREF")
+                            kaynakserilotref = rs("LOGICALREF")
+                            serilotref = rs("SLREF")
+                            sonkullanmatarihi = rs("EXPDATE")
+                            serilottipi = rs("SLTYPE")
                         Loop
                         rs.Close()
 
-                        If in_sltyprf = "1" Then
-                            mkzlmiktar = lotmiktarlar(seriloop) / stlmikt1n * stlmikt2n
-                            ksrimktar = lotmiktarlar(seriloop) / stlmikt1n * stlmikt2n
-                            kirlvmktar = lotmiktarlar(seriloop)
-                            kslmiktar = 0
-                            srlslmal = 0
-                            srlttl = itemss.Rows(ksmlclr)("MIKTAR")
-                            strkttl = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) / stlmikt1n * stlmikt2n
-                        ElseIf in_sltyprf = "2" Then
-                            mkzlmiktar = 1
-                            ksrimktar = 1
-                            kirlvmktar = 1
-                            kslmiktar = 0
-                            srlslmal = 0
-                            srlttl = 1
-                            strkttl = 1
+                        If serilottipi = "1" Then
+                            anabirimmiktar = lotmiktarlar(seriloop) / birimkatsayi1 * birimkatsayi2
+                            kaynakmiktar = lotmiktarlar(seriloop) / birimkatsayi1 * birimkatsayi2
+                            serilotmiktar = lotmiktarlar(seriloop)
+                            serilotcevrim1 = itemss.Rows(satir)("MIKTAR")
+                            serilotcevrim2 = CDbl(itemss.Rows(satir)("MIKTAR")) / birimkatsayi1 * birimkatsayi2
+                        ElseIf serilottipi = "2" Then
+                            anabirimmiktar = 1
+                            kaynakmiktar = 1
+                            serilotmiktar = 1
+                            serilotcevrim1 = 1
+                            serilotcevrim2 = 1
                         End If
-                        Dim sldnrr As String = ""
+                        Dim serilotkodu As String = ""
                         rcmd.Connection = rcon
-                        rcmd.CommandText = "SELECT SERILOT FROM DEPOSERILOT WHERE PLACE='1' AND SLTRANSREF='" & logicalrefs(seriloop).ToString & "'"
+                        rcmd.CommandText = "SELECT SERILOT FROM DEPOSERILOT WHERE PLACE='1' AND SLTRANSREF='" & logicalrefs(seriloop) & "'"
                         rs = rcmd.ExecuteReader
                         Do While rs.Read
-                            sldnrr = rs("SERILOT")
+                            serilotkodu = rs("SERILOT")
                         Loop
                         rs.Close()
 
                         writer.WriteStartElement("SERIAL_LOT_TRN")
-                        writer.WriteElementString("SOURCE_MT_REFERENCE", slspyeert)
-                        writer.WriteElementString("SOURCE_SLT_REFERENCE", in_sismr)
-                        writer.WriteElementString("SOURCE_QUANTITY", rakamvn(ksrimktar))
+                        writer.WriteElementString("SOURCE_MT_REFERENCE", kaynaktransref)
+                        writer.WriteElementString("SOURCE_SLT_REFERENCE", kaynakserilotref)
+                        writer.WriteElementString("SOURCE_QUANTITY", rakamvn(kaynakmiktar))
                         writer.WriteElementString("IOCODE", "3")
-                        writer.WriteElementString("SOURCE_WH", CInt(Split(xscyrm, ",")(0)))
-                        writer.WriteElementString("SL_TYPE", in_sltyprf)
-                        writer.WriteElementString("SL_CODE", sldnrr)
-                        writer.WriteElementString("MU_QUANTITY", rakamvn(ksrimktar))
-                        writer.WriteElementString("UNIT_CODE", itemss.Rows(ksmlclr)("BIRIM"))
-                        writer.WriteElementString("QUANTITY", rakamvn(kirlvmktar))
-                        writer.WriteElementString("UNIT_CONV1", rakamvn(srlttl))
-                        writer.WriteElementString("UNIT_CONV2", rakamvn(strkttl))
-                        writer.WriteElementString("DATE_EXPIRED", Format(dzngdri.Day, "00") & "." & Format(dzngdri.Month, "00") & "." & dzngdri.Year)
+                        writer.WriteElementString("SOURCE_WH", CInt(Split(cikisambar, ",")(0)))
+                        writer.WriteElementString("SL_TYPE", serilottipi)
+                        writer.WriteElementString("SL_CODE", serilotkodu)
+                        writer.WriteElementString("MU_QUANTITY", rakamvn(kaynakmiktar))
+                        writer.WriteElementString("UNIT_CODE", itemss.Rows(satir)("BIRIM"))
+                        writer.WriteElementString("QUANTITY", rakamvn(serilotmiktar))
+                        writer.WriteElementString("UNIT_CONV1", rakamvn(serilotcevrim1))
+                        writer.WriteElementString("UNIT_CONV2", rakamvn(serilotcevrim2))
+                        writer.WriteElementString("DATE_EXPIRED", Format(sonkullanmatarihi.Day, "00") & "." & Format(sonkullanmatarihi.Month, "00") & "." & sonkullanmatarihi.Year)
                         writer.WriteEndElement()
                     Next
                     writer.WriteEndElement()
@@ -972,14 +952,14 @@ Module LogoFisiModul
         writer.Formatting = Formatting.Indented
         writer.Indentation = 2
         writer.WriteStartElement("SERIAL_LOT_RECORDS")
-        For sernmbrs = 0 To kmt.Count - 1
+        For satir = 0 To kmt.Count - 1
             rcmd.Connection = rcon
-            rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & Split(kmt(sernmbrs).ToString, "<>")(0) & "'"
+            rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & Split(kmt(satir), "<>")(0) & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 writer.WriteStartElement("ITEM_SERIAL_LOT")
                 writer.WriteAttributeString("DBOP", "INS")
-                writer.WriteElementString("ITEM_CODE", Split(kmt(sernmbrs).ToString, "<>")(1))
+                writer.WriteElementString("ITEM_CODE", Split(kmt(satir), "<>")(1))
                 writer.WriteElementString("TYPE", rs("TIP"))
                 writer.WriteElementString("CODE", rs("SERILOT"))
                 writer.WriteElementString("CREATED_BY", "1")
@@ -1018,51 +998,50 @@ Module LogoFisiModul
         End If
 
         Dim seritoplam As Integer = 0
-        Dim tplmmktr As Double = 0
+        Dim toplammiktar As Double = 0
         Dim satisseritoplam As Double = 0
-        Dim itmrfds As New List(Of String)
-        Dim pridsrfcld As New List(Of String)
-        Dim slstkmkt As Double = 0
+        Dim satiridler As New List(Of String)
+        Dim malzemerefler As New List(Of String)
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT ID, ISNULL(MIKTAR,'0') AS MIKTAR,ITEMREF FROM KMKTRANS WHERE TRACKTYPE IN(1,2) AND FISREF='" & id & "'"
         rs = rcmd.ExecuteReader
         Do While rs.Read
-            tplmmktr += rs("MIKTAR")
-            itmrfds.Add(rs("ID"))
-            pridsrfcld.Add(rs("ITEMREF"))
+            toplammiktar += rs("MIKTAR")
+            satiridler.Add(rs("ID"))
+            malzemerefler.Add(rs("ITEMREF"))
             seritoplam = 1
         Loop
         rs.Close()
 
-        Dim dayttimess As DateTime = Now.ToShortDateString
+        Dim fistarihi As DateTime = Now.ToShortDateString
 
-        Dim xsynrrfc As String = ""
-        Dim xsglmtll As String = ""
-        Dim std_acklm As String = ""
-        Dim std_crkln As String = ""
-        Dim std_bknm As String = ""
-        Dim std_frnm As String = ""
+        Dim isyeri As String = ""
+        Dim ambar As String = ""
+        Dim fiscarikodu As String = ""
+        Dim fiscariref As String = ""
+        Dim aciklama As String = ""
+        Dim fisno As String = ""
 
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT * FROM KMKFIS WHERE ID='" & id & "'"
         rs = rcmd.ExecuteReader
         Do While rs.Read
-            dayttimess = rs("TARIH")
-            xsynrrfc = rs("ISYERI")
-            xsglmtll = rs("AMBAR")
+            fistarihi = rs("TARIH")
+            isyeri = rs("ISYERI")
+            ambar = rs("AMBAR")
 
-            std_acklm = rs("CARIKODU")
-            std_crkln = rs("CARIREF")
+            fiscarikodu = rs("CARIKODU")
+            fiscariref = rs("CARIREF")
 
-            std_bknm = rs("ACK")
+            aciklama = rs("ACK")
 
-            std_frnm = rs("FISNO")
+            fisno = rs("FISNO")
         Loop
         rs.Close()
 
-        For satysts = 0 To itmrfds.Count - 1
+        For serisatir = 0 To satiridler.Count - 1
             rcmd.Connection = rcon
-            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & itmrfds(satysts).ToString & "'"
+            rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & satiridler(serisatir) & "'"
             rs = rcmd.ExecuteReader
             Do While rs.Read
                 satisseritoplam += rs("MIKTAR")
@@ -1072,14 +1051,14 @@ Module LogoFisiModul
 
 
 
-        If seritoplam = 1 And Not satisseritoplam = tplmmktr Then
+        If seritoplam = 1 And Not satisseritoplam = toplammiktar Then
             Return "Seri/Lot numaralarında eksikler var. İşlem Durduruldu."
         End If
 
         If seritoplam = 1 And satisseritoplam <= 0 Then
             Return "Seri/Lot numaralarında eksikler var. İşlem Durduruldu."
         End If
-        If seritoplam = 1 And tplmmktr <= 0 Then
+        If seritoplam = 1 And toplammiktar <= 0 Then
             Return "Seri/Lot numaralarında eksikler var. İşlem Durduruldu."
         End If
 
@@ -1118,11 +1097,6 @@ Module LogoFisiModul
         End If
 
         '==========================================
-        Dim transtyper As String = ""
-        Dim dtailtyer As String = ""
-        Dim dtailnotr As String = ""
-        Dim sekksovnt As String = ""
-        Dim prdordlgdr As String = ""
 
         Dim sw As New StringWriter(New StringBuilder())
         Dim writer As New XmlTextWriter(sw)
@@ -1134,19 +1108,19 @@ Module LogoFisiModul
             writer.WriteStartElement("DISPATCH")
             writer.WriteAttributeString("DBOP", "INS")
             writer.WriteElementString("TYPE", "1")
-            writer.WriteElementString("NUMBER", std_frnm)
-            writer.WriteElementString("DATE", Format(dayttimess.Day, "00") & "." & Format(dayttimess.Month, "00") & "." & dayttimess.Year)
+            writer.WriteElementString("NUMBER", fisno)
+            writer.WriteElementString("DATE", Format(fistarihi.Day, "00") & "." & Format(fistarihi.Month, "00") & "." & fistarihi.Year)
             writer.WriteElementString("TIME", saathesaplama(Now))
-            writer.WriteElementString("DOC_NUMBER", std_frnm)
-            writer.WriteElementString("DOC_TRACK_NR", std_frnm)
+            writer.WriteElementString("DOC_NUMBER", fisno)
+            writer.WriteElementString("DOC_TRACK_NR", fisno)
             writer.WriteElementString("AUXIL_CODE", "")
             writer.WriteElementString("AUTH_CODE", "")
-            writer.WriteElementString("ARP_CODE", std_acklm)
-            writer.WriteElementString("SOURCE_WH", CInt(Split(xsglmtll, ",")(0)))
-            writer.WriteElementString("SOURCE_COST_GRP", CInt(Split(xsglmtll, ",")(0)))
-            writer.WriteElementString("DIVISION", CInt(Split(xsynrrfc, ",")(0)))
+            writer.WriteElementString("ARP_CODE", fiscarikodu)
+            writer.WriteElementString("SOURCE_WH", CInt(Split(ambar, ",")(0)))
+            writer.WriteElementString("SOURCE_COST_GRP", CInt(Split(ambar, ",")(0)))
+            writer.WriteElementString("DIVISION", CInt(Split(isyeri, ",")(0)))
 
-            writer.WriteElementString("NOTES1", Mid(std_bknm, 1, 50))
+            writer.WriteElementString("NOTES1", Mid(aciklama, 1, 50))
             writer.WriteElementString("CREATED_BY", "1")
             writer.WriteElementString("DATE_CREATED", Format(Now.Day, "00") & "." & Format(Now.Month, "00") & "." & Now.Year)
             writer.WriteElementString("HOUR_CREATED", Format(Now.Hour, "00"))
@@ -1154,78 +1128,64 @@ Module LogoFisiModul
             writer.WriteElementString("SEC_CREATED", Format(Now.Second, "00"))
             writer.WriteElementString("CURRSEL_TOTALS", "1")
 
-            Dim sktralgy As Integer = 0
+            Dim satirsirano As Integer = 0
             Dim seritrans As Integer = 0
 
-            Dim strkttl As String = ""
-            Dim srlttl As String = ""
+            Dim birimkatsayi1 As Double = 1
+            Dim birimkatsayi2 As Double = 1
 
-            Dim stlmikt1n As Double = 1
-            Dim stlmikt2n As Double = 1
-            Dim stlmiktr As Double = 0
-            Dim mikrand1 As Double = 1
-            Dim uinfosit As Double = 0
-            Dim uinfoc2 As Double = 0
-
-            Dim kslmiktar As Double = 0
-            Dim mkzlmiktar As Double = 0
-            Dim ssmktar As Double = 0
-            Dim srspmktar As Double = 0
-            Dim srpmiktar As Double = 0
+            Dim satirmiktar As Double = 0
+            Dim birimcevrim1 As Double = 0
+            Dim birimcevrim2 As Double = 0
 
 
-            Dim slspyeert As String = ""
-            Dim in_sismr As String = ""
-            Dim in_sltyprf As String = ""
-            Dim in_refin As String = ""
-            Dim dzngdri As DateTime = "21-12-" & Now.Year
+            Dim sonkullanmatarihi As DateTime = "21-12-" & Now.Year
             Dim logicalrefs As New List(Of String)
 
             writer.WriteStartElement("TRANSACTIONS")
-            For ksmlclr = 0 To itemss.Rows.Count - 1
-                stlmikt1n = 1
-                stlmikt2n = 1
-                stlmiktr = 0
+            For satir = 0 To itemss.Rows.Count - 1
+                birimkatsayi1 = 1
+                birimkatsayi2 = 1
 
                 cmd.Connection = con
                 cmd.CommandText = "SELECT UNIT.LOGICALREF AS UNITLOGICALREF,UNIT.CODE AS UNITCODE,UNIT.NAME AS UNITNAME,UNIT.UNITSETREF AS UNITUNITSETREF,UNIT.LINENR AS UNITLINENR,ITMU.LOGICALREF AS ITMULOGICALREF,ISNULL(ITMU.CONVFACT1,UNIT.CONVFACT1) AS ITMUCONVFACT1,ISNULL(ITMU.CONVFACT2,UNIT.CONVFACT2) AS ITMUCONVFACT2 " & _
                     " FROM " & sorgufirmalı & "_UNITSETL UNIT WITH(NOLOCK) " & _
-                    " LEFT OUTER JOIN " & sorgufirmalı & "_ITMUNITA ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & itemss.Rows(ksmlclr)("LOGICALREF") & "')" & _
-                    " WHERE UNIT.LOGICALREF='" & itemss.Rows(ksmlclr)("BIRIMREF") & "'"
+                    " LEFT OUTER JOIN " & sorgufirmalı & "_ITMUNITA ITMU WITH(NOLOCK) ON (UNIT.LOGICALREF  =  ITMU.UNITLINEREF AND ITMU.ITEMREF='" & itemss.Rows(satir)("LOGICALREF") & "')" & _
+                    " WHERE UNIT.LOGICALREF='" & itemss.Rows(satir)("BIRIMREF") & "'"
                 rs = cmd.ExecuteReader
                 Do While rs.Read
-                    stlmikt1n = rs("ITMUCONVFACT1")
-                    stlmikt2n = rs("ITMUCONVFACT2")
+                    birimkatsayi1 = rs("ITMUCONVFACT1")
+                    birimkatsayi2 = rs("ITMUCONVFACT2")
                 Loop
                 rs.Close()
 
                 '1:standart , 2:sabit , Miktar2 'den giriliyor 
-                If itemss.Rows(ksmlclr)("TRACKTYPE") = "1" Then
-                    ssmktar = itemss.Rows(ksmlclr)("MIKTAR")
-                    srspmktar = itemss.Rows(ksmlclr)("MIKTAR")
-                    srpmiktar = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) / stlmikt1n * stlmikt2n
-                ElseIf itemss.Rows(ksmlclr)("TRACKTYPE") = "2" Then
-                    ssmktar = CDbl(itemss.Rows(ksmlclr)("MIKTAR")) * stlmikt1n / stlmikt2n
-                    srspmktar = stlmikt1n
-                    srpmiktar = stlmikt2n
+                If itemss.Rows(satir)("TRACKTYPE") = "1" Then
+                    satirmiktar = itemss.Rows(satir)("MIKTAR")
+                    birimcevrim1 = itemss.Rows(satir)("MIKTAR")
+                    birimcevrim2 = CDbl(itemss.Rows(satir)("MIKTAR")) / birimkatsayi1 * birimkatsayi2
+                ElseIf itemss.Rows(satir)("TRACKTYPE") = "2" Then
+                    satirmiktar = CDbl(itemss.Rows(satir)("MIKTAR")) * birimkatsayi1 / birimkatsayi2
+                    birimcevrim1 = birimkatsayi1
+                    birimcevrim2 = birimkatsayi2
                 Else
-                    ssmktar = itemss.Rows(ksmlclr)("MIKTAR")
-                    srspmktar = stlmikt1n
-                    srpmiktar = stlmikt2n
+                    satirmiktar = itemss.Rows(satir)("MIKTAR")
+                    birimcevrim1 = birimkatsayi1
+                    birimcevrim2 = birimkatsayi2
                 End If
-                sktralgy += 1
+                satirsirano += 1
 
                 writer.WriteStartElement("TRANSACTION")
                 writer.WriteElementString("TYPE", "0")
-                writer.WriteElementString("MASTER_CODE", itemss.Rows(ksmlclr)("CODE"))
-                writer.WriteElementString("SOURCEINDEX", CInt(Split(xsglmtll, ",")(0)))
-                writer.WriteElementString("SOURCECOSTGRP", CInt(Split(xsglmtll, ",")(0)))
-                writer.WriteElementString("QUANTITY", rakamvn(ssmktar))
-                writer.WriteElementString("PRICE", rakamvn(itemss.Rows(ksmlclr)("FIYAT")))
-                writer.WriteElementString("UNIT_CODE", itemss.Rows(ksmlclr)("BIRIM"))
-                writer.WriteElementString("UNIT_CONV1", rakamvn(srspmktar))
-                writer.WriteElementString("UNIT_CONV2", rakamvn(srpmiktar))
-                writer.WriteElementString("VAT_RATE", itemss.Rows(ksmlclr)("KDV"))
+                writer.WriteElementString("MASTER_CODE", itemss.Rows(satir)("CODE"))
+                writer.WriteElementString("SOURCEINDEX", CInt(Split(ambar, ",")(0)))
+                writer.WriteElementString("SOURCECOSTGRP", CInt(Split(ambar, ",")(0)))
+                writer.WriteElementString("QUANTITY", rakamvn(satirmiktar))
+                writer.WriteElementString("PRICE", rakamvn(itemss.Rows(satir)("FIYAT")))
+                writer.WriteElementString("UNIT_CODE", itemss.Rows(satir)("BIRIM"))
+                writer.WriteElementString("UNIT_CONV1", rakamvn(birimcevrim1))
+                writer.WriteElementString("UNIT_CONV2", rakamvn(birimcevrim2))
+                writer.WriteElementString("VAT_RATE", itemss.Rows(satir)("KDV"))
 
 
                 seritrans += 1
@@ -1234,24 +1194,24 @@ Module LogoFisiModul
                 logicalrefs.Clear()
                 seritrans = 0
                 rcmd.Connection = rcon
-                rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & itemss.Rows(ksmlclr)("ID") & "'"
+                rcmd.CommandText = "SELECT * FROM DEPOSERILOT WHERE PLACE='2' AND DTRANSREF='" & itemss.Rows(satir)("ID") & "'"
                 rs = rcmd.ExecuteReader
                 Do While rs.Read
-                    dzngdri = rs("EXPDATE")
+                    sonkullanmatarihi = rs("EXPDATE")
                     writer.WriteStartElement("SERIAL_LOT_TRN")
                     writer.WriteElementString("SOURCE_MT_REFERENCE", "0")
                     writer.WriteElementString("SOURCE_SLT_REFERENCE", "0")
                     writer.WriteElementString("SOURCE_QUANTITY", rakamvn(rs("MIKTAR")))
                     writer.WriteElementString("IOCODE", "1")
-                    writer.WriteElementString("SOURCE_WH", CInt(Split(xsglmtll, ",")(0)))
+                    writer.WriteElementString("SOURCE_WH", CInt(Split(ambar, ",")(0)))
                     writer.WriteElementString("SL_TYPE", rs("TIP"))
                     writer.WriteElementString("SL_CODE", rs("SERILOT"))
                     writer.WriteElementString("MU_QUANTITY", rakamvn(rs("MIKTAR")))
-                    writer.WriteElementString("UNIT_CODE", itemss.Rows(ksmlclr)("BIRIM"))
+                    writer.WriteElementString("UNIT_CODE", itemss.Rows(satir)("BIRIM"))
                     writer.WriteElementString("QUANTITY", rakamvn(rs("MIKTAR")))
-                    writer.WriteElementString("UNIT_CONV1", rakamvn(srspmktar))
-                    writer.WriteElementString("UNIT_CONV2", rakamvn(srpmiktar))
-                    writer.WriteElementString("DATE_EXPIRED", Format(dzngdri.Day, "00") & "." & Format(dzngdri.Month, "00") & "." & dzngdri.Year)
+                    writer.WriteElementString("UNIT_CONV1", rakamvn(birimcevrim1))
+                    writer.WriteElementString("UNIT_CONV2", rakamvn(birimcevrim2))
+                    writer.WriteElementString("DATE_EXPIRED", Format(sonkullanmatarihi.Day, "00") & "." & Format(sonkullanmatarihi.Month, "00") & "." & sonkullanmatarihi.Year)
                     writer.WriteEndElement()
                 Loop
                 rs.Close()
