@@ -469,8 +469,8 @@ Partial Public Class DepoForm
         End While
         rs.Close()
         '----------
-        Dim ijon As Integer = cikisisyr.Properties.Items.Count - 1
-        For i = 0 To ijon
+        Dim cikisisyrson As Integer = cikisisyr.Properties.Items.Count - 1
+        For i = 0 To cikisisyrson
             ' CISAMB must contain the full item text followed by "_". If several items match, the
             ' last one wins.
             If InStr(cisamb, cikisisyr.Properties.Items(i) & "_") > 0 Then
@@ -479,8 +479,8 @@ Partial Public Class DepoForm
         Next
         ' This must run after the exit workplace is selected, because it reads cikisisyr.Text.
         cikisambar_yukleme()
-        Dim jijon As Integer = girisisyr.Properties.Items.Count - 1
-        For j = 0 To jijon
+        Dim girisisyrson As Integer = girisisyr.Properties.Items.Count - 1
+        For j = 0 To girisisyrson
             ' GISAMB must contain the full item text followed by "_". If several items match, the
             ' last one wins.
             If InStr(gisamb, girisisyr.Properties.Items(j) & "_") > 0 Then
@@ -501,14 +501,14 @@ Partial Public Class DepoForm
         Dim yetkiler As String = ""
         Dim cisamb As String = ""
         Dim gisamb As String = ""
-        Dim divisnr As Integer
-        Dim ambsnr As Integer
+        Dim isyerino As Integer
+        Dim ambarno As Integer
         Try
             ' The text "001, <NAME>" becomes 1. Empty or non-numeric text fails the conversion and
             ' gives -1, which is then used in both the query and the permission check.
-            divisnr = Split(cikisisyr.Text, ",")(0)
+            isyerino = Split(cikisisyr.Text, ",")(0)
         Catch
-            divisnr = -1
+            isyerino = -1
         End Try
         'ŞUBEYİ AL
 
@@ -523,19 +523,19 @@ Partial Public Class DepoForm
             gisamb = rs.Item("GISAMB").ToString
         End While
         rs.Close()
-        ambsnr = 0
+        ambarno = 0
         cmd.Connection = con
-        cmd.CommandText = "Select * FROM L_CAPIWHOUSE Where FIRMNR='" & firmasec & "' AND DIVISNR='" & divisnr & "' ORDER BY LOGICALREF ASC"
+        cmd.CommandText = "Select * FROM L_CAPIWHOUSE Where FIRMNR='" & firmasec & "' AND DIVISNR='" & isyerino & "' ORDER BY LOGICALREF ASC"
         rs = cmd.ExecuteReader
         While rs.Read
-            ambsnr = rs.Item("NR")
+            ambarno = rs.Item("NR")
 
             ' A warehouse is offered only if AYETKI contains "-<workplace>_<warehouse>-". For
             ' example, workplace 1 and warehouse 2 require "-1_2-".
-            If InStr(yetkiler, "-" & divisnr & "_" & ambsnr & "-") > 0 Then
+            If InStr(yetkiler, "-" & isyerino & "_" & ambarno & "-") > 0 Then
                 ' As with workplaces, the number is padded to three digits, so NR 2 shows as "002,
                 ' <NAME>".
-                cikisambar.Properties.Items.Add(ambsnr.ToString("000") & ", " & rs.Item("NAME"))
+                cikisambar.Properties.Items.Add(ambarno.ToString("000") & ", " & rs.Item("NAME"))
             End If
 
         End While
@@ -547,8 +547,8 @@ Partial Public Class DepoForm
         ' names one.
         cikisambar.SelectedIndex = 0
 
-        Dim cialsijon As Integer = cikisambar.Properties.Items.Count - 1
-        For i = 0 To cialsijon
+        Dim cikisambarson As Integer = cikisambar.Properties.Items.Count - 1
+        For i = 0 To cikisambarson
             ' CISAMB must contain "_" followed by the full warehouse item text. If several items
             ' match, the last one wins.
             If InStr(cisamb, "_" & cikisambar.Properties.Items(i)) > 0 Then
