@@ -6,13 +6,13 @@ Partial Public Class DepoForm
         Dim izin As String = ""
         Dim cisamb As String = ""
         Dim gisamb As String = ""
-        Dim ambarno As Integer
+        Dim isyerino As Integer
         Try
             ' The division number is the text before the first comma of the selected entry. If
             ' that text is not a number, -1 is used instead.
-            ambarno = Split(girisisyr.EditValue, ",")(0)
+            isyerino = Split(girisisyr.EditValue, ",")(0)
         Catch
-            ambarno = -1
+            isyerino = -1
         End Try
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT * FROM DEPOUSER WHERE KUL=@kul"
@@ -29,7 +29,7 @@ Partial Public Class DepoForm
         rcmd.Parameters.Clear()
         Dim nr As Integer = 0
         cmd.Connection = con
-        cmd.CommandText = "Select * FROM L_CAPIWHOUSE Where FIRMNR=@firma AND DIVISNR='" & ambarno & "' ORDER BY LOGICALREF ASC"
+        cmd.CommandText = "Select * FROM L_CAPIWHOUSE Where FIRMNR=@firma AND DIVISNR='" & isyerino & "' ORDER BY LOGICALREF ASC"
         cmd.Parameters.Clear()
         parametreekle(cmd, "@firma", firmasec)
         rs = cmd.ExecuteReader
@@ -38,7 +38,7 @@ Partial Public Class DepoForm
             ' A warehouse is listed only if the user's permission string contains the token
             ' "-division_nr-". For example, division 2 and warehouse 5 need "-2_5-" somewhere in
             ' AYETKI.
-            If InStr(izin, "-" & ambarno & "_" & nr & "-") > 0 Then
+            If InStr(izin, "-" & isyerino & "_" & nr & "-") > 0 Then
                 ' Entries look like "005, NAME". The zero-padded number is the part the default
                 ' selection below matches against.
                 girisambar.Properties.Items.Add(nr.ToString("000") & ", " & rs.Item("NAME"))
@@ -126,7 +126,7 @@ Partial Public Class DepoForm
         GridControl1.DataSource = data1
     End Sub
     Sub stokekle(ByVal tip As Integer)
-        Dim ek1 As String = ""
+        Dim eksorgu As String = ""
         Dim r As DataRow
         Dim barkodditemref As String = ""
         Dim itemrefdeger As String = ""
@@ -146,19 +146,19 @@ Partial Public Class DepoForm
                 Loop
                 rs.Close()
                 cmd.Parameters.Clear()
-                ek1 = " AND ITEM.LOGICALREF=@itemref"
+                eksorgu = " AND ITEM.LOGICALREF=@itemref"
                 itemrefdeger = barkodditemref
             Else
                 Exit Sub
             End If
         ElseIf tip = 2 Then
-            ek1 = " AND ITEM.LOGICALREF=@itemref"
+            eksorgu = " AND ITEM.LOGICALREF=@itemref"
             itemrefdeger = Convert.ToString(malzemesecimref)
         End If
         cmd.Connection = con
-        cmd.CommandText = "Select ITEM.LOGICALREF AS LOGICALREF, ITEM.CODE AS CODE, ITEM.NAME AS NAME, ITEM.TRACKTYPE AS TRACKTYPE, ITEM.UNITSETREF AS UNITSETREF, BIRIM=ISNULL((SELECT TOP 1 CODE FROM " & sorgufirmalı & "_UNITSETL WHERE MAINUNIT='1' AND UNITSETREF=ITEM.UNITSETREF),''), BIRIMREF=(SELECT TOP 1 LOGICALREF FROM " & sorgufirmalı & "_UNITSETL UNITL WHERE MAINUNIT='1' AND UNITSETREF=ITEM.UNITSETREF), BARCODE=ISNULL((SELECT TOP 1 BARCODE FROM " & sorgufirmalı & "_UNITBARCODE WHERE ITEMREF=ITEM.LOGICALREF AND LINENR=1),'') FROM " & sorgufirmalı & "_ITEMS ITEM WHERE ITEM.LOGICALREF>0" & ek1
+        cmd.CommandText = "Select ITEM.LOGICALREF AS LOGICALREF, ITEM.CODE AS CODE, ITEM.NAME AS NAME, ITEM.TRACKTYPE AS TRACKTYPE, ITEM.UNITSETREF AS UNITSETREF, BIRIM=ISNULL((SELECT TOP 1 CODE FROM " & sorgufirmalı & "_UNITSETL WHERE MAINUNIT='1' AND UNITSETREF=ITEM.UNITSETREF),''), BIRIMREF=(SELECT TOP 1 LOGICALREF FROM " & sorgufirmalı & "_UNITSETL UNITL WHERE MAINUNIT='1' AND UNITSETREF=ITEM.UNITSETREF), BARCODE=ISNULL((SELECT TOP 1 BARCODE FROM " & sorgufirmalı & "_UNITBARCODE WHERE ITEMREF=ITEM.LOGICALREF AND LINENR=1),'') FROM " & sorgufirmalı & "_ITEMS ITEM WHERE ITEM.LOGICALREF>0" & eksorgu
         cmd.Parameters.Clear()
-        If ek1 <> "" Then parametreekle(cmd, "@itemref", itemrefdeger)
+        If eksorgu <> "" Then parametreekle(cmd, "@itemref", itemrefdeger)
         rs = cmd.ExecuteReader
         Do While rs.Read
             r = data1.NewRow
@@ -213,15 +213,15 @@ Partial Public Class DepoForm
         ' Each entry shows CODE and stores LOGICALREF, so BIRIM holds the unit's reference.
         If View.FocusedColumn.FieldName = "BIRIM" Then
             Dim edit As DevExpress.XtraEditors.ImageComboBoxEdit = View.ActiveEditor
-            Dim icbprop1 As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox = edit.Properties
-            icbprop1.Items.Clear()
+            Dim combo As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox = edit.Properties
+            combo.Items.Clear()
             cmd.Connection = con
             cmd.CommandText = "SELECT * FROM " & sorgufirmalı & "_UNITSETL WHERE UNITSETREF=@bsetref"
             cmd.Parameters.Clear()
             parametreekle(cmd, "@bsetref", View.GetRowCellValue(View.FocusedRowHandle, "BSETREF"))
             rs = cmd.ExecuteReader
             Do While rs.Read
-                icbprop1.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(rs.Item("CODE").ToString, rs.Item("LOGICALREF").ToString))
+                combo.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(rs.Item("CODE").ToString, rs.Item("LOGICALREF").ToString))
             Loop
             rs.Close()
             cmd.Parameters.Clear()
