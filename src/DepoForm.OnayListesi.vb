@@ -152,10 +152,10 @@ Partial Public Class DepoForm
         ' removed slip.
         listedata.Tables(1).Rows.Clear()  'Dataları Her Çağırmada Temizle
         listedata.Tables(0).Rows.Clear()  'Dataları Her Çağırmada Temizle
-        Dim kudurum As String = ""
-        Dim antlisteref As String = ""
-        Dim gisyertlisteref As String = ""
-        Dim cisyertlisteref As String = ""
+        Dim cikisgorur As String = ""
+        Dim girisgorur As String = ""
+        Dim cikisonay As String = ""
+        Dim girisonay As String = ""
 
 
         rcmd.Connection = rcon
@@ -167,10 +167,10 @@ Partial Public Class DepoForm
         ' If several DEPOUSER rows match, the last one wins. If none match, the lists stay empty
         ' and no slip is listed.
         While rs.Read
-            kudurum = rs("TLCIKGY")
-            antlisteref = rs("TLGIRGY")
-            gisyertlisteref = rs("TLCIKOY")
-            cisyertlisteref = rs("TLGIROY")
+            cikisgorur = rs("TLCIKGY")
+            girisgorur = rs("TLGIRGY")
+            cikisonay = rs("TLCIKOY")
+            girisonay = rs("TLGIROY")
         End While
         rs.Close()
 
@@ -194,7 +194,7 @@ Partial Public Class DepoForm
             ' A slip is listed when "-outputWorkplace_outputDepot-" appears in TLCIKGY or
             ' "-inputWorkplace_inputDepot-" appears in TLGIRGY. For example, workplace 1 and depot
             ' 5 are matched as "-1_5-".
-            If InStr(kudurum, "-" & cisyeri & "_" & cambar & "-") > 0 Or InStr(antlisteref, "-" & gisyeri & "_" & gambar & "-") > 0 Then
+            If InStr(cikisgorur, "-" & cisyeri & "_" & cambar & "-") > 0 Or InStr(girisgorur, "-" & gisyeri & "_" & gambar & "-") > 0 Then
                 ys = listedata.Tables(0).NewRow()
                 ys("ID") = rrs("ID").ToString
                 ' Shown as dd.MM.yyyy HH:mm.
@@ -218,7 +218,7 @@ Partial Public Class DepoForm
         End While
         rrs.Close()
         TabFormPage2.Text = "Onay Bekleyenler" & " (" & listedata.Tables(0).Rows.Count & ")"
-        Dim i As Integer, sdrmiktar As Double, tracktype As String, slrefr As String = "0"
+        Dim i As Integer, kalanmiktar As Double, slref As String, sltransref As String = "0"
         For i = 0 To listedata.Tables(0).Rows.Count - 1
             rcmd.Connection = rcon
             rcmd.Parameters.Clear()
@@ -276,13 +276,13 @@ Partial Public Class DepoForm
             End While
             rrs.Close()
         Next
-        sdrmiktar = 0
-        tracktype = 0
-        slrefr = "0"
+        kalanmiktar = 0
+        slref = 0
+        sltransref = "0"
 
         For o As Integer = 0 To listedata.Tables(1).Rows.Count - 1
-            slrefr = ""
-            sdrmiktar = 0
+            sltransref = ""
+            kalanmiktar = 0
             rcmd.Connection = rcon
             rcmd.Parameters.Clear()
             rcmd.Parameters.AddWithValue("@DTRANSREF", listedata.Tables(1).Rows(o)("ID"))
@@ -294,27 +294,27 @@ Partial Public Class DepoForm
             serilotlar.Load(rrs)
             rrs.Close()
             For Each serilot As DataRow In serilotlar.Rows
-                slrefr = serilot("SLTRANSREF")
-                sdrmiktar = 0
+                sltransref = serilot("SLTRANSREF")
+                kalanmiktar = 0
 
-                tracktype = "0"
+                slref = "0"
                 cmd.Connection = con
                 cmd.Parameters.Clear()
-                cmd.Parameters.AddWithValue("@LOGICALREF", slrefr)
-                ' REMAMOUNT is the ERP's remaining quantity for that serial/lot transaction. tracktype
-                ' is reused here to hold SLREF. If no row is found, it stays "0" and sdrmiktar stays
+                cmd.Parameters.AddWithValue("@LOGICALREF", sltransref)
+                ' REMAMOUNT is the ERP's remaining quantity for that serial/lot transaction, and slref
+                ' holds its SLREF. If no row is found, slref stays "0" and kalanmiktar stays
                 ' 0.
                 cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR,SLREF FROM " & sorgufirmalıdonemlı & "_SLTRANS TRANS With(NOLOCK) WHERE TRANS.LOGICALREF = @LOGICALREF"
                 rs = cmd.ExecuteReader()
                 While rs.Read
-                    tracktype = rs("SLREF")
-                    sdrmiktar = rs("KMIKTAR")
+                    slref = rs("SLREF")
+                    kalanmiktar = rs("KMIKTAR")
                 End While
                 rs.Close()
 
                 rcmd.Connection = rcon
                 rcmd.Parameters.Clear()
-                rcmd.Parameters.AddWithValue("@SLREF", tracktype)
+                rcmd.Parameters.AddWithValue("@SLREF", slref)
                 ' Subtracts quantities already held on the same serial/lot in DEPOSERILOT rows whose
                 ' OUTLFISREF or INLFISREF is still '0', this row among them. For example, 10
                 ' remaining in the ERP minus 7 held (this row's 4 included) leaves 3, which is
@@ -322,22 +322,22 @@ Partial Public Class DepoForm
                 rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR  FROM DEPOSERILOT WHERE SLREF=@SLREF AND (OUTLFISREF='0' OR INLFISREF='0')"
                 rrs = rcmd.ExecuteReader()
                 While rrs.Read
-                    sdrmiktar = sdrmiktar - CDbl(rrs("MIKTAR"))
+                    kalanmiktar = kalanmiktar - CDbl(rrs("MIKTAR"))
                 End While
                 rrs.Close()
 
                 Dim newtracker As String = Mid(listedata.Tables(1).Rows(o)("TRACKTYPE"), 1, 1)
                 ' Only type 1 lines get a message here. Type 2 lines are only switched to "2-0", so
                 ' their ERR is unchanged.
-                If sdrmiktar < 0 Then
+                If kalanmiktar < 0 Then
                     If newtracker = "1" Then listedata.Tables(1).Rows(o)("ERR") = "Logo Seri/Lot Miktarı Yetersiz." : listedata.Tables(1).Rows(o)("TRACKTYPE") = "1-0"
                     If newtracker = "2" Then listedata.Tables(1).Rows(o)("TRACKTYPE") = "2-0"
                 End If
             Next
 
             ' Any slip with a faulty line is marked "ERR" so its row turns red.
-            Dim findseri As DataRow() = listedata.Tables(0).Select("ID = '" & listedata.Tables(1).Rows(o)("FISREF") & "'")
-            For Each ff As DataRow In findseri
+            Dim fisler As DataRow() = listedata.Tables(0).Select("ID = '" & listedata.Tables(1).Rows(o)("FISREF") & "'")
+            For Each ff As DataRow In fisler
                 If Trim(listedata.Tables(1).Rows(o)("ERR")) <> "" Then
                     ff("ERR") = "ERR"
                 End If
