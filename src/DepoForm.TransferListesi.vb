@@ -188,9 +188,9 @@ Partial Public Class DepoForm
 
 
         Dim row As DataRow
-        Dim BUEMGI As String = ""
-        Dim GIRGY As String = ""
         Dim CIKGY As String = ""
+        Dim GIRGY As String = ""
+        Dim CIKOY As String = ""
         Dim GIROY As String = ""
 
         rcmd.Connection = rcon
@@ -200,9 +200,9 @@ Partial Public Class DepoForm
         ' comes up empty.
         Do While rs.Read
 
-            BUEMGI = rs.Item("TLCIKGY")
+            CIKGY = rs.Item("TLCIKGY")
             GIRGY = rs.Item("TLGIRGY")
-            CIKGY = rs.Item("TLCIKOY")
+            CIKOY = rs.Item("TLCIKOY")
             GIROY = rs.Item("TLGIROY")
         Loop
         rs.Close()
@@ -226,7 +226,7 @@ Partial Public Class DepoForm
 
             ' The permission strings hold tokens like "-2_5-" (workplace 2, warehouse 5). A slip
             ' is listed if the user matches its exit side or its entry side.
-            If InStr(BUEMGI, "-" + CISYER.ToString + "_" + CAMBR.ToString + "-") > 0 Or InStr(GIRGY, "-" + GISYER.ToString + "_" + GAMBR.ToString + "-") > 0 Then
+            If InStr(CIKGY, "-" + CISYER.ToString + "_" + CAMBR.ToString + "-") > 0 Or InStr(GIRGY, "-" + GISYER.ToString + "_" + GAMBR.ToString + "-") > 0 Then
 
                 row = listedata2.Tables(0).NewRow
                 row("ID") = rrs.Item("ID").ToString
@@ -253,7 +253,7 @@ Partial Public Class DepoForm
         rrs.Close()
 
         Dim MIKTARKAYNAK As Double
-        Dim SLTRANSREF As String
+        Dim SLREF As String
         For i = 0 To listedata2.Tables(0).Rows.Count - 1
             rcmd.Connection = rcon
             ' A missing quantity defaults to 1 and a missing unit set to '0'. SRMIKTAR is the sum
@@ -328,11 +328,11 @@ Partial Public Class DepoForm
             rrs.Close()
         Next
         MIKTARKAYNAK = 0
-        SLTRANSREF = 0
-        Dim GEREF As String = "0"
+        SLREF = 0
+        Dim SLTRANSREF As String = "0"
         For i = 0 To listedata2.Tables(1).Rows.Count - 1
 
-            GEREF = ""
+            SLTRANSREF = ""
             MIKTARKAYNAK = 0
             rcmd.Connection = rcon
             ' Each serial/lot row of the line is checked in turn. The rows are read first, so the
@@ -343,17 +343,17 @@ Partial Public Class DepoForm
             serilotlar.Load(rrs)
             rrs.Close()
             For Each serilot As DataRow In serilotlar.Rows
-                GEREF = serilot("SLTRANSREF")
+                SLTRANSREF = serilot("SLTRANSREF")
                 MIKTARKAYNAK = 0
-                SLTRANSREF = "0"
+                SLREF = "0"
                 cmd.Connection = con
 
                 ' Remaining stock for that serial/lot transaction comes from the firm/period SLTRANS
                 ' table.
-                cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR,SLREF FROM " + sorgufirmalıdonemlı + "_SLTRANS TRANS With(NOLOCK) WHERE TRANS.LOGICALREF = '" + sqlmetin(GEREF) + "'"
+                cmd.CommandText = "SELECT ISNULL(TRANS.REMAMOUNT,0) AS KMIKTAR,SLREF FROM " + sorgufirmalıdonemlı + "_SLTRANS TRANS With(NOLOCK) WHERE TRANS.LOGICALREF = '" + sqlmetin(SLTRANSREF) + "'"
                 rs = cmd.ExecuteReader
                 Do While rs.Read
-                    SLTRANSREF = rs.Item("SLREF")
+                    SLREF = rs.Item("SLREF")
                     MIKTARKAYNAK = rs.Item("KMIKTAR")
                 Loop
                 rs.Close()
@@ -361,7 +361,7 @@ Partial Public Class DepoForm
                 ' Quantities on rows with the same SLREF that are not yet posted on both sides are
                 ' taken off, this row's among them. Example: remaining 10, pending 6 (this row's 5
                 ' included), leaves 4, which is enough; only a remainder below 0 is short.
-                rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR  FROM DEPOSERILOT WHERE SLREF='" + sqlmetin(SLTRANSREF) + "' AND (OUTLFISREF='0' OR INLFISREF='0')"
+                rcmd.CommandText = "SELECT ISNULL(SUM(MIKTAR),'0') AS MIKTAR  FROM DEPOSERILOT WHERE SLREF='" + sqlmetin(SLREF) + "' AND (OUTLFISREF='0' OR INLFISREF='0')"
                 rrs = rcmd.ExecuteReader
                 Do While rrs.Read
                     MIKTARKAYNAK = MIKTARKAYNAK - CDbl(rrs.Item("MIKTAR"))
@@ -382,10 +382,10 @@ Partial Public Class DepoForm
                 End If
             Next
 
-            Dim drr() As DataRow
+            Dim fisler() As DataRow
             ' The line's error is copied up to its slip so the shortage shows on the master row.
-            drr = listedata2.Tables(0).Select("ID = '" & listedata2.Tables(1).Rows(i).Item("FISREF") & "'")
-            For Each dr As DataRow In drr
+            fisler = listedata2.Tables(0).Select("ID = '" & listedata2.Tables(1).Rows(i).Item("FISREF") & "'")
+            For Each dr As DataRow In fisler
 
                 If listedata2.Tables(1).Rows(i).Item("ERR") <> "" Then
                     dr("ERR") = listedata2.Tables(1).Rows(i).Item("ERR")
