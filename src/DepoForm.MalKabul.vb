@@ -37,19 +37,19 @@ Partial Public Class DepoForm
                     logofispanel.Visible = False
                     Exit Sub
                 End If
-                Dim logipref0 As String = "0"
-                Dim slogipref As String() = Encoding.UTF8.GetString(rc.ReceivedData).Split("|")
+                Dim logofisref As String = "0"
+                Dim cevapparcalari As String() = Encoding.UTF8.GetString(rc.ReceivedData).Split("|")
                 ' Only a reply whose second "|" field is "logicalref" supplies the reference from
                 ' the third field. Otherwise LFREF is stored as "0".
-                If slogipref(1) = "logicalref" Then
-                    logipref0 = slogipref(2)
+                If cevapparcalari(1) = "logicalref" Then
+                    logofisref = cevapparcalari(2)
                 End If
                 rcmd.Connection = rcon
                 rcmd.CommandText = "UPDATE DEPOTRANSFIS SET ONAY='5',LFREF=@LFREF WHERE ID=@ID"
                 ' rcmd is shared by every method here. Parameters are cleared before and after
                 ' each statement so a leftover @ID does not reach the next one.
                 rcmd.Parameters.Clear()
-                rcmd.Parameters.AddWithValue("@LFREF", logipref0)
+                rcmd.Parameters.AddWithValue("@LFREF", logofisref)
                 rcmd.Parameters.AddWithValue("@ID", If(id, ""))
                 rcmd.ExecuteNonQuery()
                 rcmd.Parameters.Clear()
@@ -159,10 +159,10 @@ Partial Public Class DepoForm
     End Sub
 
     Private Sub SimpleButton16_Click(sender As Object, e As EventArgs) Handles SimpleButton16.Click
-        Dim satis As New malfisi
-        satis.Tag = ""
-        satis.ShowDialog()
-        satis.Dispose()
+        Dim fisformu As New malfisi
+        fisformu.Tag = ""
+        fisformu.ShowDialog()
+        fisformu.Dispose()
         kmkyukle()
     End Sub
 
@@ -173,21 +173,21 @@ Partial Public Class DepoForm
             Exit Sub
         End If
 
-        Dim satis As New malfisi
+        Dim fisformu As New malfisi
         ' Tag format is "ID<>mode<>". New slips get an empty Tag, editing passes an empty mode,
         ' and the inspect button passes "1".
-        satis.Tag = GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "ID") & "<><>"
-        satis.ShowDialog()
-        satis.Dispose()
+        fisformu.Tag = GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "ID") & "<><>"
+        fisformu.ShowDialog()
+        fisformu.Dispose()
         kmkyukle()
     End Sub
 
     Private Sub SimpleButton13_Click(sender As Object, e As EventArgs) Handles SimpleButton13.Click
-        Dim satis As New malfisi
+        Dim fisformu As New malfisi
         ' Unlike new and edit, the list is not reloaded after this dialog closes.
-        satis.Tag = GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "ID") & "<>1<>"
-        satis.ShowDialog()
-        satis.Dispose()
+        fisformu.Tag = GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "ID") & "<>1<>"
+        fisformu.ShowDialog()
+        fisformu.Dispose()
     End Sub
 
     Private Sub malkabulincelemenu_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles malkabulincelemenu.ItemClick
@@ -238,13 +238,13 @@ Partial Public Class DepoForm
 
     Private Sub GridView6_PopupMenuShowing(sender As Object, e As DevExpress.XtraGrid.Views.Grid.PopupMenuShowingEventArgs) Handles GridView6.PopupMenuShowing
 
-        Dim drm As String = GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "DRM")
+        Dim durum As String = GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "DRM")
         ' Approve is enabled only for DRM '0' and take-back only for DRM '1'. Any other value
         ' disables both.
-        If drm = "0" Then
+        If durum = "0" Then
             malkabulonaymenu.Enabled = True
             malkabulfisgerialmenu.Enabled = False
-        ElseIf drm = "1" Then
+        ElseIf durum = "1" Then
             malkabulonaymenu.Enabled = False
             malkabulfisgerialmenu.Enabled = True
         Else
@@ -269,9 +269,9 @@ Partial Public Class DepoForm
     Private Sub malkabulonaymenu_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles malkabulonaymenu.ItemClick
         Dim id As String = GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "ID")
 
-        Dim drm As String = GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "DRM")
+        Dim durum As String = GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "DRM")
         ' A slip already at DRM '1' is not posted a second time.
-        If drm = "1" Then
+        If durum = "1" Then
             Exit Sub
         End If
 
@@ -317,17 +317,17 @@ Partial Public Class DepoForm
                         logofispanel.Visible = False
                         Exit Sub
                     End If
-                    Dim logipref0 As String = "0"
-                    Dim slogipref As String() = Encoding.UTF8.GetString(rc.ReceivedData).Split("|")
+                    Dim logofisref As String = "0"
+                    Dim cevapparcalari As String() = Encoding.UTF8.GetString(rc.ReceivedData).Split("|")
                     ' Only a reply whose second "|" field is "logicalref" supplies the reference
                     ' from the third field. Otherwise LFREF is stored as "0".
-                    If slogipref(1) = "logicalref" Then
-                        logipref0 = slogipref(2)
+                    If cevapparcalari(1) = "logicalref" Then
+                        logofisref = cevapparcalari(2)
                     End If
                     rcmd.Connection = rcon
                     rcmd.CommandText = "UPDATE KMKFIS SET DRM='1',LFREF=@LFREF WHERE ID=@ID"
                     rcmd.Parameters.Clear()
-                    rcmd.Parameters.AddWithValue("@LFREF", logipref0)
+                    rcmd.Parameters.AddWithValue("@LFREF", logofisref)
                     rcmd.Parameters.AddWithValue("@ID", If(id, ""))
                     rcmd.ExecuteNonQuery()
                     rcmd.Parameters.Clear()
@@ -354,8 +354,8 @@ Partial Public Class DepoForm
         Dim id As String = GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "ID")
 
 
-        Dim drm As String = GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "DRM")
-        If drm = "1" Then
+        Dim durum As String = GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "DRM")
+        If durum = "1" Then
             malkabulLogofisigerial(id)
         End If
     End Sub
@@ -467,12 +467,12 @@ Partial Public Class DepoForm
         Dim row As DataRow
 
 
-        Dim saydir As Int32 = 0
-        Dim saydirt As Int32 = 0
+        Dim kopyasayisi As Int32 = 0
+        Dim kolonsayisi As Int32 = 0
 
         ' The design must be loaded before ColumnCount is read, because the count comes from the
         ' stored layout.
-        saydirt = raports.Detail.MultiColumn.ColumnCount
+        kolonsayisi = raports.Detail.MultiColumn.ColumnCount
 
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT TRANS.CODE AS CODE,TRANS.NAME AS NAME,TRANS.BIRIM AS BIRIM,
@@ -486,15 +486,15 @@ Partial Public Class DepoForm
 
         rrs = rcmd.ExecuteReader
         Do While rrs.Read
-            saydir = 1
+            kopyasayisi = 1
             ' A design with exactly 10 columns gives each result row 1 + 10 = 11 copies, and any
             ' other column count gives 1. For example, 3 result rows on a 10-column design fill 33
             ' label rows.
-            If saydirt = 10 Then
-                saydir = saydir + 10
+            If kolonsayisi = 10 Then
+                kopyasayisi = kopyasayisi + 10
             End If
 
-            For i = 1 To saydir
+            For i = 1 To kopyasayisi
 
                 row = raports.Rapordata1.ETIKET_TABLO.NewRow
                 row("URUNKODU") = rrs.Item("CODE").ToString
