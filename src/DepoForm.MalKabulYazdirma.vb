@@ -69,14 +69,14 @@ Partial Public Class DepoForm
         rcmd.Parameters.Clear()
         ' A matching REPORTDESIGN row with REPDATA bytes must exist before the layout can be
         ' loaded.
-        Dim memats As New MemoryStream(repdatavar)
-        rapor.LoadLayout(memats)
+        Dim ms As New MemoryStream(repdatavar)
+        rapor.LoadLayout(ms)
 
         Dim yazrow As System.Data.DataRow
-        Dim synchk As Integer = 0
-        Dim rowcount As Integer = 0
+        Dim kopyasayisi As Integer = 0
+        Dim kolonsayisi As Integer = 0
         ' This is read after LoadLayout because the stored layout sets the column count.
-        rowcount = rapor.Detail.MultiColumn.ColumnCount
+        kolonsayisi = rapor.Detail.MultiColumn.ColumnCount
 
         Cursor = Cursors.WaitCursor
 
@@ -95,13 +95,13 @@ Partial Public Class DepoForm
         rcmd.Parameters.AddWithValue("@FISREF", If(GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "ID"), DBNull.Value))
         rrs = rcmd.ExecuteReader
         Do While rrs.Read
-            synchk = 1
+            kopyasayisi = 1
             ' A layout with exactly 10 columns gets 11 copies of each line (1 + 10). Any other
             ' column count gets one copy per line.
-            If rowcount = 10 Then
-                synchk = synchk + 10
+            If kolonsayisi = 10 Then
+                kopyasayisi = kopyasayisi + 10
             End If
-            For i As Integer = 1 To synchk
+            For i As Integer = 1 To kopyasayisi
                 yazrow = rapor.Rapordata1.ETIKET_TABLO.NewRow
                 yazrow("URUNKODU") = rrs("CODE").ToString
                 yazrow("URUNADI") = rrs("NAME").ToString
@@ -164,13 +164,13 @@ Partial Public Class DepoForm
         Loop
         rrs.Close()
         rcmd.Parameters.Clear()
-        Dim memats As New MemoryStream(repdatavar)
-        rapor.LoadLayout(memats)
+        Dim ms As New MemoryStream(repdatavar)
+        rapor.LoadLayout(ms)
 
         Dim yazrow As System.Data.DataRow
-        Dim synchk As Integer = 0
-        Dim rowcount As Integer = 0
-        rowcount = rapor.Detail.MultiColumn.ColumnCount
+        Dim kopyasayisi As Integer = 0
+        Dim kolonsayisi As Integer = 0
+        kolonsayisi = rapor.Detail.MultiColumn.ColumnCount
 
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT TRANS.CODE AS CODE,TRANS.NAME AS NAME,TRANS.BIRIM AS BIRIM,TRANS.MIKTAR AS MIKTAR,TRANS.TRACKTYPE AS TRACKTYPE  
@@ -180,14 +180,14 @@ Partial Public Class DepoForm
         rcmd.Parameters.AddWithValue("@FISREF", If(GridView6.GetRowCellValue(GridView6.FocusedRowHandle, "ID"), DBNull.Value))
         rrs = rcmd.ExecuteReader
         Do While rrs.Read
-            synchk = 1
+            kopyasayisi = 1
             ' Lines with TRACKTYPE "2" get one checklist row per unit. For example, MIKTAR 5 gives
             ' 5 rows, each showing quantity 1. A quantity of 0 or less gives no rows for that
             ' line.
             If rrs("TRACKTYPE") = "2" Then
-                synchk = rrs("MIKTAR")
+                kopyasayisi = rrs("MIKTAR")
             End If
-            For i As Integer = 1 To synchk
+            For i As Integer = 1 To kopyasayisi
                 yazrow = rapor.Rapordata1.KONTROL_FORM_TABLO.NewRow
                 yazrow("URUNKODU") = rrs("CODE").ToString
                 yazrow("URUNADI") = rrs("NAME").ToString
