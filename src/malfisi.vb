@@ -96,7 +96,7 @@ Public Class malfisi
     Sub isyeriyukleme()
         girisisyr.Properties.Items.Clear()
         Dim ayetkili As String = ""
-        Dim rnr As Double = 0
+        Dim isyerino As Double = 0
         Dim ambar As String = ""
         Dim cambar As String = ""
         Dim gambar As String = ""
@@ -113,8 +113,8 @@ Public Class malfisi
         cmd.CommandText = "Select * FROM L_CAPIDIV Where FIRMNR='" & Rstfirma & "' ORDER BY LOGICALREF ASC"
         rs = cmd.ExecuteReader
         While rs.Read
-            rnr = rs("NR")
-            girisisyr.Properties.Items.Add(rnr.ToString("000") & ", " & rs("NAME"))
+            isyerino = rs("NR")
+            girisisyr.Properties.Items.Add(isyerino.ToString("000") & ", " & rs("NAME"))
         End While
         rs.Close()
         For i As Int32 = 0 To girisisyr.Properties.Items.Count - 1
@@ -132,11 +132,11 @@ Public Class malfisi
         Dim ayetkili As String = ""
         Dim cambar As String = ""
         Dim gambar As String = ""
-        Dim isyerirnr As Integer
+        Dim isyerino As Integer
         Try
-            isyerirnr = CInt(Split(CType(girisisyr.EditValue, String), ",")(0))
+            isyerino = CInt(Split(CType(girisisyr.EditValue, String), ",")(0))
         Catch
-            isyerirnr = -1
+            isyerino = -1
         End Try
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT * FROM DEPOUSER WHERE KUL='" & sqltirnak(girisyapankullanici) & "'"
@@ -147,13 +147,13 @@ Public Class malfisi
             gambar = rs("GISAMB").ToString
         End While
         rs.Close()
-        Dim rnr As Integer = 0
+        Dim ambarno As Integer = 0
         cmd.Connection = con
-        cmd.CommandText = "Select * FROM L_CAPIWHOUSE Where FIRMNR='" & firmasec & "' AND DIVISNR='" & isyerirnr & "' ORDER BY LOGICALREF ASC"
+        cmd.CommandText = "Select * FROM L_CAPIWHOUSE Where FIRMNR='" & firmasec & "' AND DIVISNR='" & isyerino & "' ORDER BY LOGICALREF ASC"
         rs = cmd.ExecuteReader
         While rs.Read
-            rnr = rs("NR")
-            girisambar.Properties.Items.Add(rnr.ToString("000") & ", " & rs("NAME"))
+            ambarno = rs("NR")
+            girisambar.Properties.Items.Add(ambarno.ToString("000") & ", " & rs("NAME"))
         End While
         rs.Close()
         girisambar.SelectedIndex = 0
