@@ -288,10 +288,10 @@ Module Module1
     ''' comma as the decimal mark and the dot only for grouping.
     ''' </summary>
     Public Function rakamvn(rakam As String) As String
-        Dim reak As String = "0"
+        Dim sonuc As String = "0"
 
         Try
-            reak = rakam
+            sonuc = rakam
         Catch
 
         End Try
@@ -299,22 +299,22 @@ Module Module1
         Try
             ' Grouping dots are removed before commas become dots. In the reverse order the
             ' decimal point itself would be removed.
-            reak = Replace(reak, ".", "")
-            reak = Replace(reak, ",", ".")
+            sonuc = Replace(sonuc, ".", "")
+            sonuc = Replace(sonuc, ",", ".")
 
         Catch
-            reak = "0"
+            sonuc = "0"
         End Try
         Try
             ' The string converts to Double here. Text that does not convert falls into the Catch
             ' and returns "0"; NaN or infinity also becomes "0".
-            If Double.IsNaN(reak) Or Double.IsInfinity(reak) Then
-                reak = 0
+            If Double.IsNaN(sonuc) Or Double.IsInfinity(sonuc) Then
+                sonuc = 0
             End If
         Catch
-            reak = "0"
+            sonuc = "0"
         End Try
-        Return reak
+        Return sonuc
     End Function
     ''' <summary>
     ''' Parses with the current culture and rounds to two decimals by formatting with "n2" and
@@ -322,7 +322,7 @@ Module Module1
     ''' "1234.57". Unparseable input returns "0".
     ''' </summary>
     Public Function rakamvn1(rakam As String) As String
-        Dim reak As String = "0"
+        Dim sonuc As String = "0"
         Dim decimalrakam As Double = 0
         Try
             decimalrakam = CDbl(rakam)
@@ -340,17 +340,17 @@ Module Module1
         Try
             ' This number-to-string conversion uses the current culture, so the separator swap
             ' below expects comma-decimal output.
-            reak = decimalrakam
+            sonuc = decimalrakam
         Catch
         End Try
         Try
-            reak = Replace(reak, ".", "")
-            reak = Replace(reak, ",", ".")
+            sonuc = Replace(sonuc, ".", "")
+            sonuc = Replace(sonuc, ",", ".")
 
         Catch
-            reak = "0"
+            sonuc = "0"
         End Try
-        Return reak
+        Return sonuc
     End Function
     ''' <summary>
     ''' Packs a date as year*65536 + month*256 + day, so later dates always give larger numbers. For
@@ -756,8 +756,8 @@ Module Module1
             yazi = yazi & " TL "
         End If
 
-        Dim instep1 As Integer
-        instep1 = yazi.Length
+        Dim kurusoncesiuzunluk As Integer
+        kurusoncesiuzunluk = yazi.Length
         If Not kurus.Substring(0, 1) = "0" Then
             yazi = yazi & onarray(Convert.ToInt32(kurus.Substring(0, 1)))
         End If
@@ -765,7 +765,7 @@ Module Module1
         If Not kurus.Substring(1, 1) = "0" Then
             yazi = yazi & birarray(Convert.ToInt32(kurus.Substring(1, 1)))
         End If
-        If yazi.Length > instep1 Then
+        If yazi.Length > kurusoncesiuzunluk Then
             yazi = yazi & " Kuruş"
         Else
             yazi = yazi & ""
