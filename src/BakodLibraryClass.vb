@@ -6,11 +6,11 @@ Module BakodLibraryClass
     Public Function barkodhesapla(barkodtex As String, tip As BarTip) As String
         Dim deger As Long = 0
         Try
-            If tip = "0" Then
+            If tip = BarTip.Ean13 Then
                 ' Non-numeric text fails this Long conversion and reaches the Catch.
                 deger = Mid(barkodtex, 1, 12)
                 Return deger.ToString("000000000000") & ChecksumEAN(deger)
-            ElseIf tip = "1" Then
+            ElseIf tip = BarTip.Ean8 Then
                 deger = Mid(barkodtex, 1, 7)
                 Return deger.ToString("0000000") & ChecksumEAN(deger)
             End If
