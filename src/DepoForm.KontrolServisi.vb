@@ -55,7 +55,6 @@ Partial Public Class DepoForm
     End Sub
     Private Sub GridView1_CustomDrawRowIndicator(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowIndicatorCustomDrawEventArgs) Handles GridView1.CustomDrawRowIndicator
 
-        Dim view As GridView = TryCast(sender, GridView)
         ' Clearing the image index removes the focused-row glyph so it does not overlap the
         ' number.
         e.Info.ImageIndex = -1

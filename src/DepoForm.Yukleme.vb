@@ -11,7 +11,6 @@ Partial Public Class DepoForm
     Inherits DevExpress.XtraBars.TabForm
 
     Private Sub GridView2_CustomDrawRowIndicator(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowIndicatorCustomDrawEventArgs) Handles GridView2.CustomDrawRowIndicator
-        Dim View As DevExpress.XtraGrid.Views.Grid.GridView = TryCast(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         e.Info.ImageIndex = -1
         If e.Info.IsRowIndicator = True AndAlso e.RowHandle > -1 Then
             ' RowHandle is zero-based, so the first row shows "1". Negative handles are skipped
@@ -34,7 +33,6 @@ Partial Public Class DepoForm
         End If
     End Sub
     Private Sub GridView5_CustomDrawRowIndicator(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowIndicatorCustomDrawEventArgs) Handles GridView5.CustomDrawRowIndicator
-        Dim View As DevExpress.XtraGrid.Views.Grid.GridView = TryCast(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         e.Info.ImageIndex = -1
         If e.Info.IsRowIndicator = True AndAlso e.RowHandle > -1 Then
             ' RowHandle is zero-based, so the first row shows "1". Negative handles are skipped
@@ -430,8 +428,6 @@ Partial Public Class DepoForm
 
         cikisisyr.Properties.Items.Clear()
         girisisyr.Properties.Items.Clear()
-        Dim ardepo As String = ""
-        Dim cssql As String = ""
         Dim snumara As Double = 0
         Dim yetkiler As String = ""
         Dim cisamb As String = ""

@@ -779,7 +779,6 @@ Module Module1
     ''' name.
     ''' </summary>
     Public Sub programkapat()
-        Dim myId As Integer = Process.GetCurrentProcess.Id
         Dim p As Process
         For Each p In Process.GetProcesses
             If p.ProcessName = "LogoDepoTransfer" Then

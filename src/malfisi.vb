@@ -15,7 +15,6 @@ Public Class malfisi
         End If
     End Sub
     Private Sub GridView1_CustomDrawRowIndicator(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowIndicatorCustomDrawEventArgs)
-        Dim View As DevExpress.XtraGrid.Views.Grid.GridView = TryCast(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         e.Info.ImageIndex = -1
         If e.Info.IsRowIndicator Then
             If e.RowHandle > -1 Then
@@ -97,7 +96,6 @@ Public Class malfisi
         girisisyr.Properties.Items.Clear()
         Dim ayetkili As String = ""
         Dim isyerino As Double = 0
-        Dim ambar As String = ""
         Dim cambar As String = ""
         Dim gambar As String = ""
         rcmd.Connection = rcon
@@ -176,8 +174,6 @@ Public Class malfisi
     Sub yukle()
         Dim fisnot As String = "KMK" & Mid(Date.Now.Year, 3, 2) & Format(Date.Now.Month, "00") & Format(Date.Now.Day, "00") & Format(Date.Now.Hour, "00") & Format(Date.Now.Minute, "00") & Format(Date.Now.Second, "00") & Mid(Date.Now.Millisecond, 1, 1)
         fisno.Text = fisnot
-        Dim CariCode As String = ""
-        Dim CariUnvani As String = ""
         Dim fisambar As String = ""
         If degistirref = 0 Then Exit Sub
         data1.Rows.Clear()
@@ -434,7 +430,6 @@ Public Class malfisi
             rcmd.CommandText = "DELETE FROM KMKFIS WHERE ID='" & degistirref & "'"
             rcmd.ExecuteNonQuery()
         End If
-        Dim newidkl As String = "0"
         rcmd.Connection = rcon
         rcmd.CommandText = "INSERT INTO KMKFIS VALUES('" & "0" & "','" & sqltirnak(fisno.Text) & "','" & sqltirnak(bno.Text) & "','" & Format(tarih.DateTime.Day, "00") & "-" & Format(tarih.DateTime.Month, "00") & "-" & CType(tarih.DateTime.Year, String) & " " & Format(Date.Now.Hour, "00") & ":" & Format(Date.Now.Minute, "00") & "','" & crkod.Tag & "','" & sqltirnak(crkod.Text) & "','" & sqltirnak(unvan.Text) & "','" & sqltirnak(girisisyr.Text) & "','" & sqltirnak(girisambar.Text) & "','" & sqltirnak(ack.Text) & "','" & "0" & "','" & "0" & "','" & sesref & "'); SELECT SCOPE_IDENTITY() AS SCOPE_ID_COLUMN"
         rs = rcmd.ExecuteReader
