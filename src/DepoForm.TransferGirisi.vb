@@ -153,7 +153,7 @@ Partial Public Class DepoForm
             End If
         ElseIf tip = 2 Then
             eksorgu = " AND ITEM.LOGICALREF=@itemref"
-            itemrefdeger = Convert.ToString(malzemesecimref)
+            itemrefdeger = malzemesecimref
         End If
         cmd.Connection = con
         cmd.CommandText = "Select ITEM.LOGICALREF AS LOGICALREF, ITEM.CODE AS CODE, ITEM.NAME AS NAME, ITEM.TRACKTYPE AS TRACKTYPE, ITEM.UNITSETREF AS UNITSETREF, BIRIM=ISNULL((SELECT TOP 1 CODE FROM " & sorgufirmalı & "_UNITSETL WHERE MAINUNIT='1' AND UNITSETREF=ITEM.UNITSETREF),''), BIRIMREF=(SELECT TOP 1 LOGICALREF FROM " & sorgufirmalı & "_UNITSETL UNITL WHERE MAINUNIT='1' AND UNITSETREF=ITEM.UNITSETREF), BARCODE=ISNULL((SELECT TOP 1 BARCODE FROM " & sorgufirmalı & "_UNITBARCODE WHERE ITEMREF=ITEM.LOGICALREF AND LINENR=1),'') FROM " & sorgufirmalı & "_ITEMS ITEM WHERE ITEM.LOGICALREF>0" & eksorgu

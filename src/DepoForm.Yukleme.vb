@@ -15,7 +15,7 @@ Partial Public Class DepoForm
         If e.Info.IsRowIndicator = True AndAlso e.RowHandle > -1 Then
             ' RowHandle is zero-based, so the first row shows "1". Negative handles are skipped
             ' and keep the default indicator text.
-            e.Info.DisplayText = (CInt(e.RowHandle.ToString()) + 1)
+            e.Info.DisplayText = (e.RowHandle + 1)
 
             ' The following code fragment dynamically increases the indicator width to cope with the new indicator text that has
             ' been specified in the CustomDrawRowIndicator event handler
@@ -37,7 +37,7 @@ Partial Public Class DepoForm
         If e.Info.IsRowIndicator = True AndAlso e.RowHandle > -1 Then
             ' RowHandle is zero-based, so the first row shows "1". Negative handles are skipped
             ' and keep the default indicator text.
-            e.Info.DisplayText = (CInt(e.RowHandle.ToString()) + 1)
+            e.Info.DisplayText = (e.RowHandle + 1)
 
             ' The following code fragment dynamically increases the indicator width to cope with the new indicator text that has
             ' been specified in the CustomDrawRowIndicator event handler

@@ -328,14 +328,14 @@ Module Module1
             decimalrakam = CDbl(rakam)
             decimalrakam = CDbl(decimalrakam.ToString("n" & 2))
         Catch
-            decimalrakam = CDbl("0")
+            decimalrakam = 0
         End Try
         Try
             If Double.IsNaN(decimalrakam) Or Double.IsInfinity(decimalrakam) Then
                 decimalrakam = 0
             End If
         Catch
-            decimalrakam = CDbl("0")
+            decimalrakam = 0
         End Try
         Try
             ' This number-to-string conversion uses the current culture, so the separator swap

@@ -18,7 +18,7 @@ Public Class malfisi
         e.Info.ImageIndex = -1
         If e.Info.IsRowIndicator Then
             If e.RowHandle > -1 Then
-                e.Info.DisplayText = (CType(e.RowHandle.ToString(), Integer) + 1).ToString()
+                e.Info.DisplayText = (e.RowHandle + 1).ToString()
                 Dim Size As SizeF = e.Graphics.MeasureString(e.Info.DisplayText, e.Appearance.Font)
                 Dim Width As Integer = Convert.ToInt32(Size.Width) + 16
                 BeginInvoke(New MethodInvoker(Function()
@@ -132,7 +132,7 @@ Public Class malfisi
         Dim gambar As String = ""
         Dim isyerino As Integer
         Try
-            isyerino = CInt(Split(CType(girisisyr.EditValue, String), ",")(0))
+            isyerino = CInt(Split(girisisyr.EditValue, ",")(0))
         Catch
             isyerino = -1
         End Try
@@ -431,7 +431,7 @@ Public Class malfisi
             rcmd.ExecuteNonQuery()
         End If
         rcmd.Connection = rcon
-        rcmd.CommandText = "INSERT INTO KMKFIS VALUES('" & "0" & "','" & sqltirnak(fisno.Text) & "','" & sqltirnak(bno.Text) & "','" & Format(tarih.DateTime.Day, "00") & "-" & Format(tarih.DateTime.Month, "00") & "-" & CType(tarih.DateTime.Year, String) & " " & Format(Date.Now.Hour, "00") & ":" & Format(Date.Now.Minute, "00") & "','" & crkod.Tag & "','" & sqltirnak(crkod.Text) & "','" & sqltirnak(unvan.Text) & "','" & sqltirnak(girisisyr.Text) & "','" & sqltirnak(girisambar.Text) & "','" & sqltirnak(ack.Text) & "','" & "0" & "','" & "0" & "','" & sesref & "'); SELECT SCOPE_IDENTITY() AS SCOPE_ID_COLUMN"
+        rcmd.CommandText = "INSERT INTO KMKFIS VALUES('" & "0" & "','" & sqltirnak(fisno.Text) & "','" & sqltirnak(bno.Text) & "','" & Format(tarih.DateTime.Day, "00") & "-" & Format(tarih.DateTime.Month, "00") & "-" & tarih.DateTime.Year & " " & Format(Date.Now.Hour, "00") & ":" & Format(Date.Now.Minute, "00") & "','" & crkod.Tag & "','" & sqltirnak(crkod.Text) & "','" & sqltirnak(unvan.Text) & "','" & sqltirnak(girisisyr.Text) & "','" & sqltirnak(girisambar.Text) & "','" & sqltirnak(ack.Text) & "','" & "0" & "','" & "0" & "','" & sesref & "'); SELECT SCOPE_IDENTITY() AS SCOPE_ID_COLUMN"
         rs = rcmd.ExecuteReader
         Dim idref As String = "0"
         While rs.Read
