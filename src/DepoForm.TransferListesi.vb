@@ -15,7 +15,6 @@ Partial Public Class DepoForm
         Return Replace(Convert.ToString(deger), "'", "''")
     End Function
 
-#Region "Partial 2"
     Private Sub GridView3_ShownEditor(sender As Object, e As EventArgs) Handles GridView3.ShownEditor
         Dim View As GridView = sender
         ' The unit list is rebuilt each time the editor opens, from the unit set lines of the
@@ -74,8 +73,6 @@ Partial Public Class DepoForm
 
         'Handle for hidden editor
     End Sub
-#End Region
-#Region "Partial 3"
 
     Private Sub girisonaymenu_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles girisonaymenu.ItemClick
         SimpleButton9.PerformClick()
@@ -174,8 +171,6 @@ Partial Public Class DepoForm
             cikisonaymenu.Enabled = True
         End If
     End Sub
-#End Region
-#Region "Partial 5"
     Private Sub SimpleButton12_Click(sender As Object, e As EventArgs) Handles SimpleButton12.Click
         TransferListesiyukle()
 
@@ -417,5 +412,4 @@ Partial Public Class DepoForm
         End If
 
     End Sub
-#End Region
 End Class
