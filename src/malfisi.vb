@@ -15,11 +15,10 @@ Public Class malfisi
         End If
     End Sub
     Private Sub GridView1_CustomDrawRowIndicator(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowIndicatorCustomDrawEventArgs)
-        Dim View As DevExpress.XtraGrid.Views.Grid.GridView = TryCast(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         e.Info.ImageIndex = -1
         If e.Info.IsRowIndicator Then
             If e.RowHandle > -1 Then
-                e.Info.DisplayText = (CType(e.RowHandle.ToString(), Integer) + 1).ToString()
+                e.Info.DisplayText = (e.RowHandle + 1).ToString()
                 Dim Size As SizeF = e.Graphics.MeasureString(e.Info.DisplayText, e.Appearance.Font)
                 Dim Width As Integer = Convert.ToInt32(Size.Width) + 16
                 BeginInvoke(New MethodInvoker(Function()
@@ -96,8 +95,7 @@ Public Class malfisi
     Sub isyeriyukleme()
         girisisyr.Properties.Items.Clear()
         Dim ayetkili As String = ""
-        Dim rnr As Double = 0
-        Dim ambar As String = ""
+        Dim isyerino As Double = 0
         Dim cambar As String = ""
         Dim gambar As String = ""
         rcmd.Connection = rcon
@@ -113,8 +111,8 @@ Public Class malfisi
         cmd.CommandText = "Select * FROM L_CAPIDIV Where FIRMNR='" & Rstfirma & "' ORDER BY LOGICALREF ASC"
         rs = cmd.ExecuteReader
         While rs.Read
-            rnr = rs("NR")
-            girisisyr.Properties.Items.Add(rnr.ToString("000") & ", " & rs("NAME"))
+            isyerino = rs("NR")
+            girisisyr.Properties.Items.Add(isyerino.ToString("000") & ", " & rs("NAME"))
         End While
         rs.Close()
         For i As Int32 = 0 To girisisyr.Properties.Items.Count - 1
@@ -132,11 +130,11 @@ Public Class malfisi
         Dim ayetkili As String = ""
         Dim cambar As String = ""
         Dim gambar As String = ""
-        Dim isyerirnr As Integer
+        Dim isyerino As Integer
         Try
-            isyerirnr = CInt(Split(CType(girisisyr.EditValue, String), ",")(0))
+            isyerino = CInt(Split(girisisyr.EditValue, ",")(0))
         Catch
-            isyerirnr = -1
+            isyerino = -1
         End Try
         rcmd.Connection = rcon
         rcmd.CommandText = "SELECT * FROM DEPOUSER WHERE KUL='" & sqltirnak(girisyapankullanici) & "'"
@@ -147,13 +145,13 @@ Public Class malfisi
             gambar = rs("GISAMB").ToString
         End While
         rs.Close()
-        Dim rnr As Integer = 0
+        Dim ambarno As Integer = 0
         cmd.Connection = con
-        cmd.CommandText = "Select * FROM L_CAPIWHOUSE Where FIRMNR='" & firmasec & "' AND DIVISNR='" & isyerirnr & "' ORDER BY LOGICALREF ASC"
+        cmd.CommandText = "Select * FROM L_CAPIWHOUSE Where FIRMNR='" & firmasec & "' AND DIVISNR='" & isyerino & "' ORDER BY LOGICALREF ASC"
         rs = cmd.ExecuteReader
         While rs.Read
-            rnr = rs("NR")
-            girisambar.Properties.Items.Add(rnr.ToString("000") & ", " & rs("NAME"))
+            ambarno = rs("NR")
+            girisambar.Properties.Items.Add(ambarno.ToString("000") & ", " & rs("NAME"))
         End While
         rs.Close()
         girisambar.SelectedIndex = 0
@@ -176,8 +174,6 @@ Public Class malfisi
     Sub yukle()
         Dim fisnot As String = "KMK" & Mid(Date.Now.Year, 3, 2) & Format(Date.Now.Month, "00") & Format(Date.Now.Day, "00") & Format(Date.Now.Hour, "00") & Format(Date.Now.Minute, "00") & Format(Date.Now.Second, "00") & Mid(Date.Now.Millisecond, 1, 1)
         fisno.Text = fisnot
-        Dim CariCode As String = ""
-        Dim CariUnvani As String = ""
         Dim fisambar As String = ""
         If degistirref = 0 Then Exit Sub
         data1.Rows.Clear()
@@ -434,9 +430,8 @@ Public Class malfisi
             rcmd.CommandText = "DELETE FROM KMKFIS WHERE ID='" & degistirref & "'"
             rcmd.ExecuteNonQuery()
         End If
-        Dim newidkl As String = "0"
         rcmd.Connection = rcon
-        rcmd.CommandText = "INSERT INTO KMKFIS VALUES('" & "0" & "','" & sqltirnak(fisno.Text) & "','" & sqltirnak(bno.Text) & "','" & Format(tarih.DateTime.Day, "00") & "-" & Format(tarih.DateTime.Month, "00") & "-" & CType(tarih.DateTime.Year, String) & " " & Format(Date.Now.Hour, "00") & ":" & Format(Date.Now.Minute, "00") & "','" & crkod.Tag & "','" & sqltirnak(crkod.Text) & "','" & sqltirnak(unvan.Text) & "','" & sqltirnak(girisisyr.Text) & "','" & sqltirnak(girisambar.Text) & "','" & sqltirnak(ack.Text) & "','" & "0" & "','" & "0" & "','" & sesref & "'); SELECT SCOPE_IDENTITY() AS SCOPE_ID_COLUMN"
+        rcmd.CommandText = "INSERT INTO KMKFIS VALUES('" & "0" & "','" & sqltirnak(fisno.Text) & "','" & sqltirnak(bno.Text) & "','" & Format(tarih.DateTime.Day, "00") & "-" & Format(tarih.DateTime.Month, "00") & "-" & tarih.DateTime.Year & " " & Format(Date.Now.Hour, "00") & ":" & Format(Date.Now.Minute, "00") & "','" & crkod.Tag & "','" & sqltirnak(crkod.Text) & "','" & sqltirnak(unvan.Text) & "','" & sqltirnak(girisisyr.Text) & "','" & sqltirnak(girisambar.Text) & "','" & sqltirnak(ack.Text) & "','" & "0" & "','" & "0" & "','" & sesref & "'); SELECT SCOPE_IDENTITY() AS SCOPE_ID_COLUMN"
         rs = rcmd.ExecuteReader
         Dim idref As String = "0"
         While rs.Read
